@@ -1,0 +1,57 @@
+Partial Class frm_Chart_Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_All_Series As System.Windows.Forms.GroupBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox_Chart As System.Windows.Forms.GroupBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents btn_Each_BorderColor As System.Windows.Forms.Button
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents btn_Each_MarkerColor As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents btn_Chart_BackImage As System.Windows.Forms.Button
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents btn_Chart_BackColor As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents btn_ChartTitle_BackColor As System.Windows.Forms.Button
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_DataLabel_Display As System.Windows.Forms.CheckBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TabPage_Pro_2 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents rbt_AxisY_Pos_Right As System.Windows.Forms.RadioButton
+    Friend WithEvents rbt_AxisY_Pos_Left As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl_Axis_Position As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Each_MarkerSize As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents chk_Marker_Display As System.Windows.Forms.CheckBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents btn_Chart_BackImage_None As System.Windows.Forms.Button
+    Friend WithEvents btn_Chart_BackColor_None As System.Windows.Forms.Button
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents cmb_Each_ChartType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents rbt_DrillDown_No As System.Windows.Forms.RadioButton
+    Friend WithEvents rbt_DrillDown_Yes As System.Windows.Forms.RadioButton
+    Friend WithEvents grp_Pro1_Y_Option1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents txt_Axis_Interval_Value As System.Windows.Forms.TextBox
+    Friend WithEvents rbt_Axis_Interval_Manual As System.Windows.Forms.RadioButton
+    Friend WithEvents rbt_Axis_Interval_Auto As System.Windows.Forms.RadioButton
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents chk_Axis_Logarithmic As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents txt_Axis_Max_Value As System.Windows.Forms.TextBox
+    Friend WithEvents rbt_Axis_Max_Manual As System.Windows.Forms.RadioButton
+    Friend WithEvents rbt_Axis_Max_Auto As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents txt_Axis_Min_Value As System.Windows.Forms.TextBox
+    Friend WithEvents rbt_Axis_Min_Manual As System.Windows.Forms.RadioButton
+End Class
