@@ -7,6 +7,6 @@ Module Startup_Module
         System.Windows.Forms.Application.EnableVisualStyles()
         ' This must run before any window is created, otherwise it throws.
         System.Windows.Forms.Application.SetCompatibleTextRenderingDefault(False)
-        System.Windows.Forms.Application.Run(New frm_Main)
+        System.Windows.Forms.Application.Run(My.Forms.frm_Main)
     End Sub
 End Module

@@ -2024,6 +2024,7 @@ Public Class frm_Main
         Dim wb As Object = Nothing
         Dim val As Object = Nothing
 
+        Try
         If sender Is TrackBar_Manual Then
             wb = Me.WebBrowser_Manual.ActiveXInstance
             val = TrackBar_Manual.Value
@@ -2038,6 +2039,8 @@ Public Class frm_Main
             wb = Me.WebBrowser_Purchase.ActiveXInstance
             val = TrackBar_Purchase.Value
         End If
+        Catch ex As NotSupportedException   ' ブラウザーに ActiveX がない時はズームしない
+        End Try
 
 
         If TypeOf wb Is Object Then
