@@ -216,19 +216,22 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 End Using
             End If
             PrintDocument.Print()
-            _chart.Invalidate()
         End Sub
 
-        ' The chart keeps its screen proportions, scaled to fit the page's margins.
+        ' The chart keeps its screen proportions, scaled to fit the page's margins. It is drawn at
+        ' three times its screen size into a bitmap first, as text measured on libgdiplus' printer
+        ' surface does not match the text it draws there.
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
             Dim w As Integer = Math.Max(1, _chart.Width), h As Integer = Math.Max(1, _chart.Height)
             Dim m As Rectangle = e.MarginBounds
             Dim scale As Single = Math.Min(m.Width / CSng(w), m.Height / CSng(h))
-            Dim state = e.Graphics.Save()
-            e.Graphics.TranslateTransform(m.X, m.Y)
-            e.Graphics.ScaleTransform(scale, scale)
-            _chart.Render(e.Graphics, w, h)
-            e.Graphics.Restore(state)
+            Using bmp As New Bitmap(w * 3, h * 3)
+                Using g As Graphics = Graphics.FromImage(bmp)
+                    g.ScaleTransform(3, 3)
+                    _chart.Render(g, w, h)
+                End Using
+                e.Graphics.DrawImage(bmp, New RectangleF(m.X, m.Y, w * scale, h * scale))
+            End Using
             e.HasMorePages = False
         End Sub
     End Class
@@ -243,7 +246,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         ''' <summary>
         ''' MovingAverage: "period" in parameters; input "Name:Yn" (Y is the first value, Y2 the
         ''' second ...); output "Name[:Yn]", created as a line series when missing. The average of
-        ''' each point and the period-1 points before it goes to the output, from point period-1 on.
+        ''' each point and the period-1 points before it (empty points left out) goes to the output,
+        ''' from point period-1 on.
         ''' </summary>
         Public Sub FinancialFormula(formulaName As FinancialFormula, parameters As String, inputSeries As String, outputSeries As String)
             Dim period As Integer = CInt(parameters.Split(","c)(0))
@@ -257,19 +261,23 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 dst.ChartType = SeriesChartType.Line
                 dst.ChartArea = src.ChartArea
             End If
-            Dim ys As Double() = src.Points.Select(Function(p)
-                                                      If inY >= p.YValues.Length Then Throw New ArgumentException($"Series '{inName}' has no Y{inY + 1} values.")
-                                                      Return p.YValues(inY)
-                                                  End Function).ToArray()
+            For Each p As DataPoint In src.Points
+                If inY >= p.YValues.Length Then Throw New ArgumentException($"Series '{inName}' has no Y{inY + 1} values.")
+            Next
+            ' Points placed by index (all X values 0) get empty points before the first average, so
+            ' each average stays under its own category.
+            Dim indexed As Boolean = src.Points.All(Function(p) p.XValue = 0)
             dst.Points.Clear()
-            For i As Integer = period - 1 To ys.Length - 1
-                Dim sum As Double = 0
-                For k As Integer = i - period + 1 To i
-                    sum += ys(k)
-                Next
+            For i As Integer = If(indexed, 0, period - 1) To src.Points.Count - 1
                 Dim p As New DataPoint With {.XValue = src.Points(i).XValue, .AxisLabel = src.Points(i).AxisLabel}
                 ReDim p.YValues(outY)
-                p.YValues(outY) = sum / period
+                ' The average of the non-empty values among this point and the period-1 before it.
+                Dim window = Enumerable.Range(Math.Max(0, i - period + 1), Math.Min(i + 1, period)).Select(Function(k) src.Points(k)).Where(Function(q) Not q.IsEmpty).ToList()
+                If i < period - 1 OrElse window.Count = 0 Then
+                    p.IsEmpty = True
+                Else
+                    p.YValues(outY) = window.Average(Function(q) q.YValues(inY))
+                End If
                 dst.Points.Add(p)
             Next
             _chart.Invalidate()
