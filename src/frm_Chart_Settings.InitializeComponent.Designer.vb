@@ -295,8 +295,8 @@ Partial Public Class frm_Chart_Settings
         Me.Label5.AutoSize = True
         Me.Label5.Location = New Point(6, 64)
         Me.Label5.Text = "３Ｄ表示"
-        Me.chk_3D_Display.AutoSize = True
-        Me.chk_3D_Display.Location = New Point(118, 62)
+        Me.chk_3D_Display.Location = New Point(118, 61)
+        Me.chk_3D_Display.Size = New Size(74, 22)
         Me.chk_3D_Display.Text = "表示する"
         Me.Label51.AutoSize = True
         Me.Label51.Location = New Point(6, 92)
@@ -332,20 +332,20 @@ Partial Public Class frm_Chart_Settings
         Me.Label19.AutoSize = True
         Me.Label19.Location = New Point(6, 8)
         Me.Label19.Text = "データラベル"
-        Me.chk_DataLabel_Display.AutoSize = True
-        Me.chk_DataLabel_Display.Location = New Point(118, 6)
+        Me.chk_DataLabel_Display.Location = New Point(118, 5)
+        Me.chk_DataLabel_Display.Size = New Size(74, 22)
         Me.chk_DataLabel_Display.Text = "表示する"
         Me.Label4.AutoSize = True
         Me.Label4.Location = New Point(6, 36)
         Me.Label4.Text = "マーカー"
-        Me.chk_Marker_Display.AutoSize = True
-        Me.chk_Marker_Display.Location = New Point(118, 34)
+        Me.chk_Marker_Display.Location = New Point(118, 33)
+        Me.chk_Marker_Display.Size = New Size(74, 22)
         Me.chk_Marker_Display.Text = "表示する"
         Me.Label50.AutoSize = True
         Me.Label50.Location = New Point(6, 64)
         Me.Label50.Text = "空白のデータ"
-        Me.chk_EmptyPoint_Display.AutoSize = True
-        Me.chk_EmptyPoint_Display.Location = New Point(118, 62)
+        Me.chk_EmptyPoint_Display.Location = New Point(118, 61)
+        Me.chk_EmptyPoint_Display.Size = New Size(74, 22)
         Me.chk_EmptyPoint_Display.Text = "表示する"
         Me.pnl_Std_1_2.Controls.AddRange(New Control() {Me.Label19, Me.chk_DataLabel_Display, Me.Label4, Me.chk_Marker_Display, Me.Label50, Me.chk_EmptyPoint_Display})
         'pnl_Std_1_3
@@ -355,8 +355,8 @@ Partial Public Class frm_Chart_Settings
         Me.Label9.AutoSize = True
         Me.Label9.Location = New Point(6, 8)
         Me.Label9.Text = "チャートのタイトル"
-        Me.chk_ChartTitle_Display.AutoSize = True
-        Me.chk_ChartTitle_Display.Location = New Point(124, 6)
+        Me.chk_ChartTitle_Display.Location = New Point(124, 5)
+        Me.chk_ChartTitle_Display.Size = New Size(74, 22)
         Me.chk_ChartTitle_Display.Text = "表示する"
         Me.Label14.AutoSize = True
         Me.Label14.Location = New Point(6, 36)
@@ -368,11 +368,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label1.Text = "タイトルの位置"
         Me.Panel_ChartTitle_Position.Location = New Point(118, 59)
         Me.Panel_ChartTitle_Position.Size = New Size(130, 26)
-        Me.rbt_ChartTitlePositionTop.AutoSize = True
-        Me.rbt_ChartTitlePositionTop.Location = New Point(0, 3)
+        Me.rbt_ChartTitlePositionTop.Location = New Point(0, 2)
+        Me.rbt_ChartTitlePositionTop.Size = New Size(35, 22)
         Me.rbt_ChartTitlePositionTop.Text = "上"
-        Me.rbt_ChartTitlePositionBottom.AutoSize = True
-        Me.rbt_ChartTitlePositionBottom.Location = New Point(60, 3)
+        Me.rbt_ChartTitlePositionBottom.Location = New Point(60, 2)
+        Me.rbt_ChartTitlePositionBottom.Size = New Size(35, 22)
         Me.rbt_ChartTitlePositionBottom.Text = "下"
         Me.Panel_ChartTitle_Position.Controls.AddRange(New Control() {Me.rbt_ChartTitlePositionTop, Me.rbt_ChartTitlePositionBottom})
         Me.Label30.AutoSize = True
@@ -409,11 +409,11 @@ Partial Public Class frm_Chart_Settings
         Me.lbl_Axis_Position.Text = "Ｙ軸の位置"
         Me.Panel5.Location = New Point(118, 59)
         Me.Panel5.Size = New Size(130, 26)
-        Me.rbt_AxisY_Pos_Left.AutoSize = True
-        Me.rbt_AxisY_Pos_Left.Location = New Point(0, 3)
+        Me.rbt_AxisY_Pos_Left.Location = New Point(0, 2)
+        Me.rbt_AxisY_Pos_Left.Size = New Size(35, 22)
         Me.rbt_AxisY_Pos_Left.Text = "左"
-        Me.rbt_AxisY_Pos_Right.AutoSize = True
-        Me.rbt_AxisY_Pos_Right.Location = New Point(60, 3)
+        Me.rbt_AxisY_Pos_Right.Location = New Point(60, 2)
+        Me.rbt_AxisY_Pos_Right.Size = New Size(35, 22)
         Me.rbt_AxisY_Pos_Right.Text = "右"
         Me.Panel5.Controls.AddRange(New Control() {Me.rbt_AxisY_Pos_Left, Me.rbt_AxisY_Pos_Right})
         Me.pnl_Std_1_4.Controls.AddRange(New Control() {Me.Label6, Me.txt_AxisXTitle, Me.Label7, Me.txt_AxisYTitle, Me.lbl_Axis_Position, Me.Panel5})
@@ -424,19 +424,19 @@ Partial Public Class frm_Chart_Settings
         Me.Label47.AutoSize = True
         Me.Label47.Location = New Point(6, 8)
         Me.Label47.Text = "凡例"
-        Me.chk_Legend_Display.AutoSize = True
-        Me.chk_Legend_Display.Location = New Point(118, 6)
+        Me.chk_Legend_Display.Location = New Point(118, 5)
+        Me.chk_Legend_Display.Size = New Size(74, 22)
         Me.chk_Legend_Display.Text = "表示する"
         Me.Label48.AutoSize = True
         Me.Label48.Location = New Point(6, 36)
         Me.Label48.Text = "凡例のスタイル"
         Me.pnl_Ledend_Style.Location = New Point(118, 31)
         Me.pnl_Ledend_Style.Size = New Size(130, 26)
-        Me.rbt_LegendStyleColumn.AutoSize = True
-        Me.rbt_LegendStyleColumn.Location = New Point(0, 3)
+        Me.rbt_LegendStyleColumn.Location = New Point(0, 2)
+        Me.rbt_LegendStyleColumn.Size = New Size(35, 22)
         Me.rbt_LegendStyleColumn.Text = "縦"
-        Me.rbt_LegendStyleRow.AutoSize = True
-        Me.rbt_LegendStyleRow.Location = New Point(60, 3)
+        Me.rbt_LegendStyleRow.Location = New Point(60, 2)
+        Me.rbt_LegendStyleRow.Size = New Size(35, 22)
         Me.rbt_LegendStyleRow.Text = "横"
         Me.pnl_Ledend_Style.Controls.AddRange(New Control() {Me.rbt_LegendStyleColumn, Me.rbt_LegendStyleRow})
         Me.Label49.AutoSize = True
@@ -444,11 +444,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label49.Text = "凡例の位置 上下"
         Me.pnl_Legend_Position_TopBottom.Location = New Point(118, 59)
         Me.pnl_Legend_Position_TopBottom.Size = New Size(130, 26)
-        Me.rbt_LegendPositionTop.AutoSize = True
-        Me.rbt_LegendPositionTop.Location = New Point(0, 3)
+        Me.rbt_LegendPositionTop.Location = New Point(0, 2)
+        Me.rbt_LegendPositionTop.Size = New Size(35, 22)
         Me.rbt_LegendPositionTop.Text = "上"
-        Me.rbt_LegendPositionBottom.AutoSize = True
-        Me.rbt_LegendPositionBottom.Location = New Point(60, 3)
+        Me.rbt_LegendPositionBottom.Location = New Point(60, 2)
+        Me.rbt_LegendPositionBottom.Size = New Size(35, 22)
         Me.rbt_LegendPositionBottom.Text = "下"
         Me.pnl_Legend_Position_TopBottom.Controls.AddRange(New Control() {Me.rbt_LegendPositionTop, Me.rbt_LegendPositionBottom})
         Me.Label3.AutoSize = True
@@ -456,11 +456,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label3.Text = "凡例の位置 左右"
         Me.pnl_Legend_Position_LeftRight.Location = New Point(118, 87)
         Me.pnl_Legend_Position_LeftRight.Size = New Size(130, 26)
-        Me.rbt_LegendPositionLeft.AutoSize = True
-        Me.rbt_LegendPositionLeft.Location = New Point(0, 3)
+        Me.rbt_LegendPositionLeft.Location = New Point(0, 2)
+        Me.rbt_LegendPositionLeft.Size = New Size(35, 22)
         Me.rbt_LegendPositionLeft.Text = "左"
-        Me.rbt_LegendPositionRight.AutoSize = True
-        Me.rbt_LegendPositionRight.Location = New Point(60, 3)
+        Me.rbt_LegendPositionRight.Location = New Point(60, 2)
+        Me.rbt_LegendPositionRight.Size = New Size(35, 22)
         Me.rbt_LegendPositionRight.Text = "右"
         Me.pnl_Legend_Position_LeftRight.Controls.AddRange(New Control() {Me.rbt_LegendPositionLeft, Me.rbt_LegendPositionRight})
         Me.pnl_Std_1_5.Controls.AddRange(New Control() {Me.Label47, Me.chk_Legend_Display, Me.Label48, Me.pnl_Ledend_Style, Me.Label49, Me.pnl_Legend_Position_TopBottom, Me.Label3, Me.pnl_Legend_Position_LeftRight})
@@ -534,11 +534,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label32.Text = "軸のマージン"
         Me.Panel15.Location = New Point(118, 103)
         Me.Panel15.Size = New Size(130, 26)
-        Me.rbt_Axis_Margin_Yes.AutoSize = True
-        Me.rbt_Axis_Margin_Yes.Location = New Point(0, 3)
+        Me.rbt_Axis_Margin_Yes.Location = New Point(0, 2)
+        Me.rbt_Axis_Margin_Yes.Size = New Size(48, 22)
         Me.rbt_Axis_Margin_Yes.Text = "する"
-        Me.rbt_Axis_Margin_No.AutoSize = True
-        Me.rbt_Axis_Margin_No.Location = New Point(60, 3)
+        Me.rbt_Axis_Margin_No.Location = New Point(60, 2)
+        Me.rbt_Axis_Margin_No.Size = New Size(61, 22)
         Me.rbt_Axis_Margin_No.Text = "しない"
         Me.Panel15.Controls.AddRange(New Control() {Me.rbt_Axis_Margin_Yes, Me.rbt_Axis_Margin_No})
         Me.GroupBox_All_Series.Controls.AddRange(New Control() {Me.Label8, Me.cmb_All_BorderWidth, Me.Label20, Me.cmb_All_MarkerSize, Me.Label61, Me.btn_All_DataLabelFont, Me.Label32, Me.Panel15})
@@ -557,11 +557,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label43.Text = "表示"
         Me.Panel13.Location = New Point(118, 46)
         Me.Panel13.Size = New Size(130, 26)
-        Me.rbt_Each_Series_Display.AutoSize = True
-        Me.rbt_Each_Series_Display.Location = New Point(0, 3)
+        Me.rbt_Each_Series_Display.Location = New Point(0, 2)
+        Me.rbt_Each_Series_Display.Size = New Size(48, 22)
         Me.rbt_Each_Series_Display.Text = "表示"
-        Me.rbt_Each_Series_Hidden.AutoSize = True
-        Me.rbt_Each_Series_Hidden.Location = New Point(60, 3)
+        Me.rbt_Each_Series_Hidden.Location = New Point(60, 2)
+        Me.rbt_Each_Series_Hidden.Size = New Size(61, 22)
         Me.rbt_Each_Series_Hidden.Text = "非表示"
         Me.Panel13.Controls.AddRange(New Control() {Me.rbt_Each_Series_Display, Me.rbt_Each_Series_Hidden})
         Me.Label40.AutoSize = True
@@ -688,11 +688,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label46.Text = "最小値"
         Me.Panel7.Location = New Point(64, 18)
         Me.Panel7.Size = New Size(186, 26)
-        Me.rbt_Axis_Min_Auto.AutoSize = True
-        Me.rbt_Axis_Min_Auto.Location = New Point(0, 3)
+        Me.rbt_Axis_Min_Auto.Location = New Point(0, 2)
+        Me.rbt_Axis_Min_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Min_Auto.Text = "自動"
-        Me.rbt_Axis_Min_Manual.AutoSize = True
-        Me.rbt_Axis_Min_Manual.Location = New Point(54, 3)
+        Me.rbt_Axis_Min_Manual.Location = New Point(54, 2)
+        Me.rbt_Axis_Min_Manual.Size = New Size(48, 22)
         Me.rbt_Axis_Min_Manual.Text = "指定"
         Me.txt_Axis_Min_Value.Location = New Point(108, 1)
         Me.txt_Axis_Min_Value.Size = New Size(76, 24)
@@ -702,11 +702,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label24.Text = "最大値"
         Me.Panel11.Location = New Point(64, 46)
         Me.Panel11.Size = New Size(186, 26)
-        Me.rbt_Axis_Max_Auto.AutoSize = True
-        Me.rbt_Axis_Max_Auto.Location = New Point(0, 3)
+        Me.rbt_Axis_Max_Auto.Location = New Point(0, 2)
+        Me.rbt_Axis_Max_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Max_Auto.Text = "自動"
-        Me.rbt_Axis_Max_Manual.AutoSize = True
-        Me.rbt_Axis_Max_Manual.Location = New Point(54, 3)
+        Me.rbt_Axis_Max_Manual.Location = New Point(54, 2)
+        Me.rbt_Axis_Max_Manual.Size = New Size(48, 22)
         Me.rbt_Axis_Max_Manual.Text = "指定"
         Me.txt_Axis_Max_Value.Location = New Point(108, 1)
         Me.txt_Axis_Max_Value.Size = New Size(76, 24)
@@ -716,11 +716,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label45.Text = "目盛幅"
         Me.Panel12.Location = New Point(64, 74)
         Me.Panel12.Size = New Size(186, 26)
-        Me.rbt_Axis_Interval_Auto.AutoSize = True
-        Me.rbt_Axis_Interval_Auto.Location = New Point(0, 3)
+        Me.rbt_Axis_Interval_Auto.Location = New Point(0, 2)
+        Me.rbt_Axis_Interval_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Interval_Auto.Text = "自動"
-        Me.rbt_Axis_Interval_Manual.AutoSize = True
-        Me.rbt_Axis_Interval_Manual.Location = New Point(54, 3)
+        Me.rbt_Axis_Interval_Manual.Location = New Point(54, 2)
+        Me.rbt_Axis_Interval_Manual.Size = New Size(48, 22)
         Me.rbt_Axis_Interval_Manual.Text = "指定"
         Me.txt_Axis_Interval_Value.Location = New Point(108, 1)
         Me.txt_Axis_Interval_Value.Size = New Size(76, 24)
@@ -728,8 +728,8 @@ Partial Public Class frm_Chart_Settings
         Me.Label36.AutoSize = True
         Me.Label36.Location = New Point(6, 107)
         Me.Label36.Text = "対数表示"
-        Me.chk_Axis_Logarithmic.AutoSize = True
-        Me.chk_Axis_Logarithmic.Location = New Point(118, 105)
+        Me.chk_Axis_Logarithmic.Location = New Point(118, 104)
+        Me.chk_Axis_Logarithmic.Size = New Size(113, 22)
         Me.chk_Axis_Logarithmic.Text = "対数で表示する"
         Me.Label39.AutoSize = True
         Me.Label39.Location = New Point(6, 135)
@@ -773,11 +773,11 @@ Partial Public Class frm_Chart_Settings
         Me.Label35.Text = "ズーム"
         Me.Panel8.Location = New Point(118, 18)
         Me.Panel8.Size = New Size(130, 26)
-        Me.rbt_Zoom_Yes.AutoSize = True
-        Me.rbt_Zoom_Yes.Location = New Point(0, 3)
+        Me.rbt_Zoom_Yes.Location = New Point(0, 2)
+        Me.rbt_Zoom_Yes.Size = New Size(48, 22)
         Me.rbt_Zoom_Yes.Text = "する"
-        Me.rbt_Zoom_No.AutoSize = True
-        Me.rbt_Zoom_No.Location = New Point(60, 3)
+        Me.rbt_Zoom_No.Location = New Point(60, 2)
+        Me.rbt_Zoom_No.Size = New Size(61, 22)
         Me.rbt_Zoom_No.Text = "しない"
         Me.Panel8.Controls.AddRange(New Control() {Me.rbt_Zoom_Yes, Me.rbt_Zoom_No})
         Me.Label38.AutoSize = True
@@ -785,12 +785,12 @@ Partial Public Class frm_Chart_Settings
         Me.Label38.Text = "ズームする軸"
         Me.Panel14.Location = New Point(118, 46)
         Me.Panel14.Size = New Size(130, 26)
-        Me.rbt_Zoom_Axis_X.AutoSize = True
-        Me.rbt_Zoom_Axis_X.Location = New Point(0, 3)
+        Me.rbt_Zoom_Axis_X.Location = New Point(0, 2)
+        Me.rbt_Zoom_Axis_X.Size = New Size(48, 22)
         Me.rbt_Zoom_Axis_X.Text = "Ｘ軸"
         Me.rbt_Zoom_Axis_X.Enabled = False
-        Me.rbt_Zoom_Axis_Y.AutoSize = True
-        Me.rbt_Zoom_Axis_Y.Location = New Point(60, 3)
+        Me.rbt_Zoom_Axis_Y.Location = New Point(60, 2)
+        Me.rbt_Zoom_Axis_Y.Size = New Size(48, 22)
         Me.rbt_Zoom_Axis_Y.Text = "Ｙ軸"
         Me.rbt_Zoom_Axis_Y.Enabled = False
         Me.Panel14.Controls.AddRange(New Control() {Me.rbt_Zoom_Axis_X, Me.rbt_Zoom_Axis_Y})
@@ -821,19 +821,19 @@ Partial Public Class frm_Chart_Settings
         Me.Label41.AutoSize = True
         Me.Label41.Location = New Point(6, 23)
         Me.Label41.Text = "マウスで変更"
-        Me.chk_Change_PointValue_Yes.AutoSize = True
-        Me.chk_Change_PointValue_Yes.Location = New Point(118, 21)
+        Me.chk_Change_PointValue_Yes.Location = New Point(118, 20)
+        Me.chk_Change_PointValue_Yes.Size = New Size(100, 22)
         Me.chk_Change_PointValue_Yes.Text = "値を変更する"
         Me.Label2.AutoSize = True
         Me.Label2.Location = New Point(6, 51)
         Me.Label2.Text = "ドリルダウン"
         Me.Panel10.Location = New Point(118, 46)
         Me.Panel10.Size = New Size(130, 26)
-        Me.rbt_DrillDown_Yes.AutoSize = True
-        Me.rbt_DrillDown_Yes.Location = New Point(0, 3)
+        Me.rbt_DrillDown_Yes.Location = New Point(0, 2)
+        Me.rbt_DrillDown_Yes.Size = New Size(48, 22)
         Me.rbt_DrillDown_Yes.Text = "する"
-        Me.rbt_DrillDown_No.AutoSize = True
-        Me.rbt_DrillDown_No.Location = New Point(60, 3)
+        Me.rbt_DrillDown_No.Location = New Point(60, 2)
+        Me.rbt_DrillDown_No.Size = New Size(61, 22)
         Me.rbt_DrillDown_No.Text = "しない"
         Me.Panel10.Controls.AddRange(New Control() {Me.rbt_DrillDown_Yes, Me.rbt_DrillDown_No})
         Me.grp_Pro1_ChangeValue.Controls.AddRange(New Control() {Me.Label41, Me.chk_Change_PointValue_Yes, Me.Label2, Me.Panel10})
@@ -880,12 +880,11 @@ Partial Public Class frm_Chart_Settings
         Me.grp_Select_Average_Forecast.Location = New Point(4, 146)
         Me.grp_Select_Average_Forecast.Size = New Size(258, 52)
         Me.grp_Select_Average_Forecast.Text = "予測方法"
-        Me.rbt_MovingAverage.AutoSize = True
-        Me.rbt_MovingAverage.Location = New Point(6, 21)
+        Me.rbt_MovingAverage.Location = New Point(6, 20)
+        Me.rbt_MovingAverage.Size = New Size(74, 22)
         Me.rbt_MovingAverage.Text = "移動平均"
-        Me.rbt_MovingAverage.Checked = True
-        Me.rbt_RegressivePrediction.AutoSize = True
-        Me.rbt_RegressivePrediction.Location = New Point(118, 21)
+        Me.rbt_RegressivePrediction.Location = New Point(118, 20)
+        Me.rbt_RegressivePrediction.Size = New Size(87, 22)
         Me.rbt_RegressivePrediction.Text = "回帰予測法"
         Me.grp_Select_Average_Forecast.Controls.AddRange(New Control() {Me.rbt_MovingAverage, Me.rbt_RegressivePrediction})
         'grp_Moving_Average
@@ -896,11 +895,11 @@ Partial Public Class frm_Chart_Settings
         Me.GroupBox5.Location = New Point(6, 18)
         Me.GroupBox5.Size = New Size(130, 52)
         Me.GroupBox5.Text = "方向"
-        Me.rbt_Yoko.AutoSize = True
-        Me.rbt_Yoko.Location = New Point(6, 21)
+        Me.rbt_Yoko.Location = New Point(6, 20)
+        Me.rbt_Yoko.Size = New Size(35, 22)
         Me.rbt_Yoko.Text = "横"
-        Me.rbt_Tate.AutoSize = True
-        Me.rbt_Tate.Location = New Point(70, 21)
+        Me.rbt_Tate.Location = New Point(70, 20)
+        Me.rbt_Tate.Size = New Size(35, 22)
         Me.rbt_Tate.Text = "縦"
         Me.GroupBox5.Controls.AddRange(New Control() {Me.rbt_Yoko, Me.rbt_Tate})
         Me.Label55.AutoSize = True
@@ -916,24 +915,24 @@ Partial Public Class frm_Chart_Settings
         'pnl_MovingAverage_Method
         Me.pnl_MovingAverage_Method.Location = New Point(70, 72)
         Me.pnl_MovingAverage_Method.Size = New Size(170, 62)
-        Me.chk_MovingAverage_Simple.AutoSize = True
-        Me.chk_MovingAverage_Simple.Location = New Point(6, 6)
+        Me.chk_MovingAverage_Simple.Location = New Point(6, 5)
+        Me.chk_MovingAverage_Simple.Size = New Size(48, 22)
         Me.chk_MovingAverage_Simple.Text = "単純"
-        Me.chk_MovingAverage_Exponential.AutoSize = True
-        Me.chk_MovingAverage_Exponential.Location = New Point(80, 6)
+        Me.chk_MovingAverage_Exponential.Location = New Point(80, 5)
+        Me.chk_MovingAverage_Exponential.Size = New Size(48, 22)
         Me.chk_MovingAverage_Exponential.Text = "指数"
-        Me.chk_MovingAverage_Triangular.AutoSize = True
-        Me.chk_MovingAverage_Triangular.Location = New Point(6, 34)
+        Me.chk_MovingAverage_Triangular.Location = New Point(6, 33)
+        Me.chk_MovingAverage_Triangular.Size = New Size(48, 22)
         Me.chk_MovingAverage_Triangular.Text = "三角"
-        Me.chk_MovingAverage_Weighted.AutoSize = True
-        Me.chk_MovingAverage_Weighted.Location = New Point(80, 34)
+        Me.chk_MovingAverage_Weighted.Location = New Point(80, 33)
+        Me.chk_MovingAverage_Weighted.Size = New Size(48, 22)
         Me.chk_MovingAverage_Weighted.Text = "加重"
         Me.pnl_MovingAverage_Method.Controls.AddRange(New Control() {Me.chk_MovingAverage_Simple, Me.chk_MovingAverage_Exponential, Me.chk_MovingAverage_Triangular, Me.chk_MovingAverage_Weighted})
-        Me.chk_MovingAverage_StartFirst.AutoSize = True
-        Me.chk_MovingAverage_StartFirst.Location = New Point(6, 139)
+        Me.chk_MovingAverage_StartFirst.Location = New Point(6, 138)
+        Me.chk_MovingAverage_StartFirst.Size = New Size(152, 22)
         Me.chk_MovingAverage_StartFirst.Text = "期間調節数を表示する"
-        Me.chk_MovingAverage_HistoricalFilter.AutoSize = True
-        Me.chk_MovingAverage_HistoricalFilter.Location = New Point(6, 167)
+        Me.chk_MovingAverage_HistoricalFilter.Location = New Point(6, 166)
+        Me.chk_MovingAverage_HistoricalFilter.Size = New Size(100, 22)
         Me.chk_MovingAverage_HistoricalFilter.Text = "歴史フィルタ"
         Me.grp_Moving_Average.Controls.AddRange(New Control() {Me.GroupBox5, Me.Label55, Me.cmb_MovingAverage_Period, Me.Label44, Me.pnl_MovingAverage_Method, Me.chk_MovingAverage_StartFirst, Me.chk_MovingAverage_HistoricalFilter})
         'grp_Regressive_Prediction
@@ -955,11 +954,11 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Regressive_Period.Location = New Point(118, 47)
         Me.cmb_Regressive_Period.Size = New Size(80, 24)
         Me.cmb_Regressive_Period.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12"})
-        Me.chk_Regressive_ShowApproximateError.AutoSize = True
-        Me.chk_Regressive_ShowApproximateError.Location = New Point(6, 77)
+        Me.chk_Regressive_ShowApproximateError.Location = New Point(6, 76)
+        Me.chk_Regressive_ShowApproximateError.Size = New Size(139, 22)
         Me.chk_Regressive_ShowApproximateError.Text = "近似誤差を表示する"
-        Me.chk_Regressive_ShowForecastingError.AutoSize = True
-        Me.chk_Regressive_ShowForecastingError.Location = New Point(6, 105)
+        Me.chk_Regressive_ShowForecastingError.Location = New Point(6, 104)
+        Me.chk_Regressive_ShowForecastingError.Size = New Size(139, 22)
         Me.chk_Regressive_ShowForecastingError.Text = "予測誤差を表示する"
         Me.grp_Regressive_Prediction.Controls.AddRange(New Control() {Me.Label54, Me.cmb_Regressive_Type, Me.Label56, Me.cmb_Regressive_Period, Me.chk_Regressive_ShowApproximateError, Me.chk_Regressive_ShowForecastingError})
         Me.btn_Chart_Prediction.Location = New Point(122, 545)
