@@ -259,8 +259,7 @@ Partial Public Class frm_Chart_Settings
             frm_Main.Chart1.Series(SName).BorderWidth = cmb_All_BorderWidth.SelectedItem
         Next
 
-        ' Stores the selected width value, not the combo position.
-        cls_Variables.sv_All_BorderWidthIdx = cmb_All_BorderWidth.SelectedItem
+        cls_Variables.sv_All_BorderWidthIdx = cmb_All_BorderWidth.SelectedIndex
     End Sub
 
     Private Sub cmb_All_MarkerSize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_All_MarkerSize.SelectedIndexChanged
@@ -286,7 +285,7 @@ Partial Public Class frm_Chart_Settings
             End If
         Next
 
-        cls_Variables.sv_All_MarkerSizeIdx = cmb_All_MarkerSize.SelectedItem
+        cls_Variables.sv_All_MarkerSizeIdx = cmb_All_MarkerSize.SelectedIndex
     End Sub
 
     Private Sub btn_All_DataLabelFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_All_DataLabelFont.Click
@@ -421,7 +420,7 @@ Partial Public Class frm_Chart_Settings
         ' The selected item is used as the width itself.
         frm_Main.Chart1.Series(SeriesIndex).BorderWidth = cmb_Each_BorderWidth.SelectedItem
 
-        cls_Variables.sv_Each_BorderWidthIdx = cmb_Each_BorderWidth.SelectedItem
+        cls_Variables.sv_Each_BorderWidthIdx = cmb_Each_BorderWidth.SelectedIndex
     End Sub
 
     Private Sub cmb_Each_BorderStyle_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_Each_BorderStyle.SelectedIndexChanged
@@ -451,7 +450,7 @@ Partial Public Class frm_Chart_Settings
                 frm_Main.Chart1.Series(i).BorderDashStyle = ChartDashStyle.DashDotDot
         End Select
 
-        cls_Variables.sv_Each_BorderStyleIdx = cmb_Each_SeriesName.SelectedIndex
+        cls_Variables.sv_Each_BorderStyleIdx = cmb_Each_BorderStyle.SelectedIndex
     End Sub
 
     Private Sub btn_Each_InnerColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_InnerColor.Click
@@ -517,7 +516,7 @@ Partial Public Class frm_Chart_Settings
         Dim i As Integer = cmb_Each_SeriesName.SelectedIndex
         ' aryMarkerStyle follows the order of the marker style combo.
         frm_Main.Chart1.Series(i).MarkerStyle = aryMarkerStyle(cmb_Each_MarkerStyle.SelectedIndex)
-        cls_Variables.sv_Each_MarkerStyleIdx = cmb_Each_SeriesName.SelectedIndex
+        cls_Variables.sv_Each_MarkerStyleIdx = cmb_Each_MarkerStyle.SelectedIndex
     End Sub
 
     Private Sub cmb_Each_MarkerSize_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb_Each_MarkerSize.SelectedIndexChanged
