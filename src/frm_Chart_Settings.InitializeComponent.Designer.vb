@@ -264,7 +264,6 @@ Partial Public Class frm_Chart_Settings
         Me.GroupBox5.SuspendLayout()
         Me.pnl_MovingAverage_Method.SuspendLayout()
         Me.grp_Regressive_Prediction.SuspendLayout()
-        Me.TabPage_Pro_4x.SuspendLayout()
         Me.Panel1.SuspendLayout()
         Me.SuspendLayout()
         'TabPage_Std_1
@@ -970,7 +969,6 @@ Partial Public Class frm_Chart_Settings
         Me.TabPage_Pro_4x.AutoScroll = True
         Me.TabPage_Pro_4x.Text = "予備"
         Me.TabPage_Pro_4x.UseVisualStyleBackColor = True
-        Me.TabPage_Pro_4x.Controls.AddRange(New Control() {})
         'Tab_Settings
         Me.Tab_Settings.Dock = DockStyle.Fill
         Me.Tab_Settings.Controls.AddRange(New Control() {Me.TabPage_Std_1, Me.TabPage_Std_2, Me.TabPage_Pro_1, Me.TabPage_Pro_2, Me.TabPage_Pro_3, Me.TabPage_Pro_4x})
@@ -1010,7 +1008,6 @@ Partial Public Class frm_Chart_Settings
         CType(Me.pct_Arrow_Left, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.pct_Arrow_Right, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Panel1.ResumeLayout(False)
-        Me.TabPage_Pro_4x.ResumeLayout(False)
         Me.grp_Regressive_Prediction.ResumeLayout(False)
         Me.pnl_MovingAverage_Method.ResumeLayout(False)
         Me.GroupBox5.ResumeLayout(False)
