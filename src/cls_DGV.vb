@@ -66,7 +66,7 @@ Public Class cls_DGV
 
                 'dgv_Chart にデータをコピーした状態で、貼り付けボタンをクリックすると、dgv_Chart がリセットされ、
                 'text_Message.Text = "下にデータの区間を選択し、↓このボタンをクリック" に戻る
-                If cls_Main_Supplement.is_Paste_Button_Clicked = False Then
+                If frm_Main.is_Paste_Button_Clicked = False Then
                     '前のデータを削除
                     For i As Integer = 0 To .Columns.Count - 1
                         ' Index 0 is removed on every pass because the collection shrinks, and the
@@ -464,7 +464,7 @@ Public Class cls_DGV
     Private Sub prc_Check_Blank_RowColumn()
         If RowCnt = 0 OrElse ColCnt = 0 Then
             frm_Main.is_Error_Exist = True
-            If CType(is_Paste_Button_Clicked, Boolean) Then
+            If CType(frm_Main.is_Paste_Button_Clicked, Boolean) Then
                 '配列にデータが入らない場合とセルがすべてブランクの場合は「データがコピーされていません」
                 cls_MsgBox.disp_Err_Msg("データがコピーされていないか、チャートにできるデータではありません。" & vbCr & vbCr &
                             "あらかじめ Excel でチャートデータの範囲を選択し、コピーしてください。 ")
@@ -966,10 +966,10 @@ Public Class cls_DGV
         ex.Visible = True
 
         '後処理
-        Runtime.InteropServices.Marshal.ReleaseComObject(book)
+        If Runtime.InteropServices.Marshal.IsComObject(book) Then Runtime.InteropServices.Marshal.ReleaseComObject(book)
         ' Only this program's references are released. The workbook stays open for the user
         ' because Excel was made visible.
-        Runtime.InteropServices.Marshal.ReleaseComObject(ex)
+        If Runtime.InteropServices.Marshal.IsComObject(ex) Then Runtime.InteropServices.Marshal.ReleaseComObject(ex)
         book = Nothing
         ex = Nothing
     End Sub

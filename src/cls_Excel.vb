@@ -323,7 +323,7 @@ Public Class cls_Excel
                 is_BlankSheet = True  '20200125 Added
                 ' Puts the combo back on the previously shown sheet. is_BlankSheet tells the
                 ' caller no copy was made.
-                frm_Main.cmb_SheetName.SelectedIndex = xlSheetNo_Previous   '20191224 Added
+                frm_Main.cmb_SheetName.SelectedIndex = xlSheetNo_Previous - 1   '20191224 Added
                 frm_Main.cmb_SheetName.Text = xlSheetName_Previouse   '20191224 Added
 
                 frm_Main.is_Error_Exist = True
@@ -358,14 +358,14 @@ Public Class cls_Excel
     Public Sub prc_Release_Excel_Objects()
 
         Try
-            If Not IsNothing(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
-            If Not IsNothing(xlSheets) Then Marshal.ReleaseComObject(xlSheets)
+            If Not IsNothing(xlSheet) AndAlso Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
+            If Not IsNothing(xlSheets) AndAlso Marshal.IsComObject(xlSheets) Then Marshal.ReleaseComObject(xlSheets)
 
             ' False closes without saving and without a prompt, leaving Copied.xlsx unchanged.
             If Not IsNothing(xlBook) Then xlBook.Close(False)
 
-            If Not IsNothing(xlBook) Then Marshal.ReleaseComObject(xlBook)
-            If Not IsNothing(xlBooks) Then Marshal.ReleaseComObject(xlBooks)
+            If Not IsNothing(xlBook) AndAlso Marshal.IsComObject(xlBook) Then Marshal.ReleaseComObject(xlBook)
+            If Not IsNothing(xlBooks) AndAlso Marshal.IsComObject(xlBooks) Then Marshal.ReleaseComObject(xlBooks)
 
             If Not IsNothing(xlApplication) Then
                 xlApplication.Quit()

@@ -227,15 +227,15 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 Dim ary As Array = data
                 For r = 0 To Math.Min(ary.GetLength(0), cells.RowCount()) - 1
                     For c = 0 To Math.Min(ary.GetLength(1), cells.ColumnCount()) - 1
-                        Dim item = ary.GetValue(r + ary.GetLowerBound(0), c + ary.GetLowerBound(1))
+                        Dim text = If(ary.GetValue(r + ary.GetLowerBound(0), c + ary.GetLowerBound(1)), "").ToString()
                         Dim number As Double
                         Dim cell = cells.Cell(r + 1, c + 1)
-                        If item Is Nothing Then
-                            cell.Clear(XLClearOptions.Contents)
-                        ElseIf Double.TryParse(item.ToString(), number) Then
+                        If text = "" Then
+                            cell.Value = Blank.Value
+                        ElseIf Double.TryParse(text, number) Then
                             cell.Value = number
                         Else
-                            cell.Value = item.ToString()
+                            cell.Value = text
                         End If
                     Next
                 Next
