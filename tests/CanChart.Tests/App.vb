@@ -15,11 +15,18 @@ Public Module App
     Private ReadOnly Shown As New List(Of String)
     Private ReadOnly Started As New ManualResetEvent(False)
 
+    ' The program's default instances (My.Forms), as seen from its UI thread.
+    Friend ReadOnly Property Forms As CanChart.My.MyProject.MyForms
+        Get
+            Return CanChart.My.MyProject.Forms
+        End Get
+    End Property
+
     Sub New()
         Registry.CurrentUser.DeleteSubKeyTree(RegKey, False)
         Dim ui As New Thread(
             Sub()
-                Dim closer As New Timer With {.Interval = 100}
+                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler closer.Tick, AddressOf CloseMessageBoxes
                 closer.Start()
                 AddHandler Application.Idle, Sub() Started.Set()
