@@ -51,6 +51,15 @@ Public Module App
         Next
     End Sub
 
+    ' Puts a table on the clipboard as Excel copies it (TAB between cells, CRLF after each row)
+    ' and presses 貼り付け; returns the messages shown.
+    Public Function PasteTable(ParamArray rows() As String) As List(Of String)
+        Return Run(Sub()
+                       Clipboard.SetText(String.Join(vbCrLf, rows).Replace(","c, vbTab) & vbCrLf)
+                       Forms.frm_Main.btn_Paste.PerformClick()
+                   End Sub)
+    End Function
+
     ' Runs the step on the program's UI thread; returns the messages shown meanwhile.
     Public Function Run(stepOnUI As Action) As List(Of String)
         SyncLock Shown
