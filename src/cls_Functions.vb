@@ -147,7 +147,7 @@ Public Class cls_Functions
     '   Boolean
     '********************************************************************************
     Public Shared Function fnc_IsInternetConnected() As Boolean
-        Dim strAdress As String = "http://bravelor.com"
+        Dim strAdress As String = My.Settings.Internet_Check_Url
         Dim request As HttpWebRequest = Nothing
         Dim response As HttpWebResponse = Nothing
 

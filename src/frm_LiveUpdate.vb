@@ -42,7 +42,7 @@ Public Class frm_LiveUpdate
 
         frm_Main.Downloaded_FileName_FullPath = frm_Main.str_Install_Path & "\CC_New.exe"
         Try
-            client.DownloadFile("http://www.example-software.example/software/download/CanChart/CC_New.exe", frm_Main.Downloaded_FileName_FullPath)
+            client.DownloadFile(My.Settings.LiveUpdate_Installer_Url, frm_Main.Downloaded_FileName_FullPath)
         Catch ex As Exception
             cls_Main_Supplement.ExPlace = "［frm_LiveUpdate］prc_Download"
             cls_Main_Supplement.ExMsg = ex.Message

@@ -1751,8 +1751,7 @@ Public Class frm_Main
 
         Try
             client.DownloadFile(
-                        "http://bravelor.example/software/download/CanChart/" &
-                        "CC_Version.txt",
+                        My.Settings.LiveUpdate_Version_Url,
                     Downloaded_FileName_FullPath)
 
         Catch ex As Exception

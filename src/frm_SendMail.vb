@@ -174,10 +174,10 @@ Public Class frm_SendMail
 
         With mySmtp
             'SMTPサーバーを指定
-            .Host = "mail.sample-works.example"
+            .Host = My.Settings.SendMail_Smtp_Host
 
             ' With EnableSsl on port 587, SmtpClient upgrades the connection with STARTTLS.
-            .Port = 587
+            .Port = My.Settings.SendMail_Smtp_Port
             .EnableSsl = True
             .DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
             .UseDefaultCredentials = False

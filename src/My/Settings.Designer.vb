@@ -43,6 +43,51 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://bravelor.example/software/download/CanChart/CC_Version.txt")>  _
+        Public ReadOnly Property LiveUpdate_Version_Url() As String
+            Get
+                Return CType(Me("LiveUpdate_Version_Url"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.example-software.example/software/download/CanChart/CC_New.exe")>  _
+        Public ReadOnly Property LiveUpdate_Installer_Url() As String
+            Get
+                Return CType(Me("LiveUpdate_Installer_Url"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://bravelor.com")>  _
+        Public ReadOnly Property Internet_Check_Url() As String
+            Get
+                Return CType(Me("Internet_Check_Url"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("mail.sample-works.example")>  _
+        Public ReadOnly Property SendMail_Smtp_Host() As String
+            Get
+                Return CType(Me("SendMail_Smtp_Host"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("587")>  _
+        Public ReadOnly Property SendMail_Smtp_Port() As Integer
+            Get
+                Return CType(Me("SendMail_Smtp_Port"),Integer)
+            End Get
+        End Property
     End Class
 End Namespace
 
