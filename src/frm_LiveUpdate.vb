@@ -64,7 +64,7 @@ Public Class frm_LiveUpdate
 
         File.Delete(frm_Main.Downloaded_FileName_FullPath)
         ' AppData の LocalSettings に書き込むと、ダウンロードした新しい Installer がこの version を見て一致してしまう。（ダウンロードした Installer が AppData 内にあり設定されているため）
-        regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoCc", True) ' Read and Write: AppData へ変更しない
+        regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\" & frm_Main.str_Reg_SubKey, True) ' Read and Write: AppData へ変更しない
         regkey.SetValue("Version", frm_Main.str_Server_Version)
         regkey.Close()
 

@@ -1755,6 +1755,8 @@ Public Class frm_Main
                     Downloaded_FileName_FullPath)
 
         Catch ex As Exception
+            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms
+            If Me.InvokeRequired Then Me.BeginInvoke(New MethodInvoker(AddressOf prc_Compare_Version)) : Exit Sub
 
             cls_Main_Supplement.ExPlace = "［frm_Main］" &
                 "prc_Compare_Version"
