@@ -234,6 +234,8 @@ Public Class frm_SendMail
         ' File.Copy without overwrite throws if the target exists, so any copy left by an earlier
         ' send is removed first.
         If System.IO.File.Exists(Attached_FileName) Then System.IO.File.Delete(Attached_FileName)
+        ' Before any error (Ctrl+Backspace on a fresh install) there is no log yet: start it empty, as prc_Write_Exception does.
+        If Not System.IO.File.Exists(cls_Main_Supplement.Exception_FileName) Then System.IO.File.Create(cls_Main_Supplement.Exception_FileName).Close()
         System.IO.File.Copy(cls_Main_Supplement.Exception_FileName, Attached_FileName)
     End Sub
 
