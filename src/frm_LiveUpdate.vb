@@ -42,7 +42,7 @@ Public Class frm_LiveUpdate
 
         frm_Main.Downloaded_FileName_FullPath = frm_Main.str_Install_Path & "\CC_New.exe"
         Try
-            client.DownloadFile("http://www.example-software.example/software/download/CanChart/CC_New.exe", frm_Main.Downloaded_FileName_FullPath)
+            client.DownloadFile(My.Settings.LiveUpdate_Installer_Url, frm_Main.Downloaded_FileName_FullPath)
         Catch ex As Exception
             cls_Main_Supplement.ExPlace = "［frm_LiveUpdate］prc_Download"
             cls_Main_Supplement.ExMsg = ex.Message
@@ -64,7 +64,7 @@ Public Class frm_LiveUpdate
 
         File.Delete(frm_Main.Downloaded_FileName_FullPath)
         ' AppData の LocalSettings に書き込むと、ダウンロードした新しい Installer がこの version を見て一致してしまう。（ダウンロードした Installer が AppData 内にあり設定されているため）
-        regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\JaltazoCc", True) ' Read and Write: AppData へ変更しない
+        regkey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\" & frm_Main.str_Reg_SubKey, True) ' Read and Write: AppData へ変更しない
         regkey.SetValue("Version", frm_Main.str_Server_Version)
         regkey.Close()
 

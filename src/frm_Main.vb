@@ -1751,11 +1751,12 @@ Public Class frm_Main
 
         Try
             client.DownloadFile(
-                        "http://bravelor.example/software/download/CanChart/" &
-                        "CC_Version.txt",
+                        My.Settings.LiveUpdate_Version_Url,
                     Downloaded_FileName_FullPath)
 
         Catch ex As Exception
+            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms
+            If Me.InvokeRequired Then Me.BeginInvoke(New MethodInvoker(AddressOf prc_Compare_Version)) : Exit Sub
 
             cls_Main_Supplement.ExPlace = "［frm_Main］" &
                 "prc_Compare_Version"

@@ -174,10 +174,10 @@ Public Class frm_SendMail
 
         With mySmtp
             'SMTPサーバーを指定
-            .Host = "mail.sample-works.example"
+            .Host = My.Settings.SendMail_Smtp_Host
 
             ' With EnableSsl on port 587, SmtpClient upgrades the connection with STARTTLS.
-            .Port = 587
+            .Port = My.Settings.SendMail_Smtp_Port
             .EnableSsl = True
             .DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
             .UseDefaultCredentials = False
@@ -234,6 +234,8 @@ Public Class frm_SendMail
         ' File.Copy without overwrite throws if the target exists, so any copy left by an earlier
         ' send is removed first.
         If System.IO.File.Exists(Attached_FileName) Then System.IO.File.Delete(Attached_FileName)
+        ' Before any error (Ctrl+Backspace on a fresh install) there is no log yet: start it empty, as prc_Write_Exception does.
+        If Not System.IO.File.Exists(cls_Main_Supplement.Exception_FileName) Then System.IO.File.Create(cls_Main_Supplement.Exception_FileName).Close()
         System.IO.File.Copy(cls_Main_Supplement.Exception_FileName, Attached_FileName)
     End Sub
 
