@@ -635,7 +635,9 @@ Public Class cls_DGV
 
 
             '表の生成 - 貼り付けブロックからのみ起動される
+            frm_Main.dgv_Chart.DataSource = Nothing ' Mono's grid keeps the columns of the table's old schema
             frm_Main.dgv_Chart.DataSource = frm_Main.dTable
+            frm_Main.dgv_Chart.AutoResizeColumns() ' and does not size new columns by AutoSizeColumnsMode
 
         Catch ex As Exception
             cls_Main_Supplement.ExPlace = "［cls_DGV］prc_Set_ColumnName"

@@ -66,7 +66,9 @@ Namespace Global.Microsoft.Office.Interop.Excel
         End Sub
 
         Public Function Open(Filename As String) As Workbook
-            Return Opened(New Workbook(app, New XLWorkbook(Filename), Nothing))
+            Using stream = File.OpenRead(Filename)
+                Return Opened(New Workbook(app, New XLWorkbook(stream), Nothing))
+            End Using
         End Function
 
         Public Function Add() As Workbook

@@ -30,7 +30,7 @@ Namespace Global.System.Data.OleDb
                 Throw New OleDbException("'" & dataSource & "' could not be found.", Nothing)
             End If
             Try
-                Using New ClosedXML.Excel.XLWorkbook(dataSource)
+                Using stream = File.OpenRead(dataSource), book = New ClosedXML.Excel.XLWorkbook(stream)
                 End Using
             Catch ex As Exception
                 Throw New OleDbException("External table is not in the expected format.", ex)
