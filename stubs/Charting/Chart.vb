@@ -13,12 +13,51 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         Inherits Control
         Implements ISupportInitialize
 
-        Public ReadOnly Property ChartAreas As New ChartAreaCollection()
-        Public ReadOnly Property Series As New SeriesCollection()
-        Public ReadOnly Property Legends As New LegendCollection()
-        Public ReadOnly Property Titles As New TitleCollection()
-        Public ReadOnly Property Annotations As New AnnotationCollection()
-        Public Property Palette As ChartColorPalette = ChartColorPalette.BrightPastel
+        Private ReadOnly _areas As New ChartAreaCollection(), _series As New SeriesCollection(), _legends As New LegendCollection(),
+                         _titles As New TitleCollection(), _annotations As New AnnotationCollection()
+        Private _palette As ChartColorPalette = ChartColorPalette.BrightPastel
+
+        ' An element reached through the chart may be changed: the chart repaints, as callers expect.
+        ' The chart's own code uses the fields.
+        Public ReadOnly Property ChartAreas As ChartAreaCollection
+            Get
+                Invalidate()
+                Return _areas
+            End Get
+        End Property
+        Public ReadOnly Property Series As SeriesCollection
+            Get
+                Invalidate()
+                Return _series
+            End Get
+        End Property
+        Public ReadOnly Property Legends As LegendCollection
+            Get
+                Invalidate()
+                Return _legends
+            End Get
+        End Property
+        Public ReadOnly Property Titles As TitleCollection
+            Get
+                Invalidate()
+                Return _titles
+            End Get
+        End Property
+        Public ReadOnly Property Annotations As AnnotationCollection
+            Get
+                Invalidate()
+                Return _annotations
+            End Get
+        End Property
+        Public Property Palette As ChartColorPalette
+            Get
+                Return _palette
+            End Get
+            Set(value As ChartColorPalette)
+                _palette = value
+                Invalidate()
+            End Set
+        End Property
         Public ReadOnly Property Printing As PrintingManager
         Public ReadOnly Property DataManipulator As DataManipulator
 
@@ -45,7 +84,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End Get
             Set(value As Object)
                 _dataSource = value
-                For Each s As Series In Series
+                Invalidate()
+                For Each s As Series In _series
                     s.Bound = False
                 Next
             End Set
@@ -53,7 +93,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Fills every series that names columns (XValueMember, YValueMembers) from DataSource.</summary>
         Public Sub DataBind()
-            For Each s As Series In Series
+            For Each s As Series In _series
                 s.Bound = False
             Next
             BindSeries()
@@ -66,7 +106,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             If TypeOf _dataSource Is DataTable Then view = DirectCast(_dataSource, DataTable).DefaultView
             If TypeOf _dataSource Is DataView Then view = DirectCast(_dataSource, DataView)
             If view Is Nothing Then Exit Sub
-            For Each s As Series In Series
+            For Each s As Series In _series
                 If s.Bound OrElse s.YValueMembers = "" Then Continue For
                 Dim cols As String() = If(view.Table.Columns.Contains(s.YValueMembers), {s.YValueMembers},
                                           s.YValueMembers.Split(","c).Select(Function(c) c.Trim()).ToArray())
@@ -86,13 +126,14 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Gives each series without a colour of its own the palette's next colour.</summary>
         Public Sub ApplyPaletteColors()
-            For i As Integer = 0 To Series.Count - 1
-                If Series(i).Color.IsEmpty Then Series(i).Color = PaletteColor(i)
+            For i As Integer = 0 To _series.Count - 1
+                If _series(i).Color.IsEmpty Then _series(i).Color = PaletteColor(i)
             Next
+            Invalidate()
         End Sub
 
         Friend Function PaletteColor(index As Integer) As Color
-            Dim colors As Color() = PaletteColors(Palette)
+            Dim colors As Color() = PaletteColors(_palette)
             Return colors(index Mod colors.Length)
         End Function
 

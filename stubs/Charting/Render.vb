@@ -37,7 +37,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Function SeriesColor(s As Series) As Color
-            Return If(s.Color.IsEmpty, PaletteColor(Series.IndexOf(s)), s.Color)
+            Return If(s.Color.IsEmpty, PaletteColor(_series.IndexOf(s)), s.Color)
         End Function
 
         Private Function LineColor(s As Series) As Color
@@ -46,8 +46,8 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Function AreaOf(s As Series) As ChartArea
-            Dim a As ChartArea = ChartAreas.FindByName(s.ChartArea)
-            Return If(a, If(ChartAreas.Count > 0, ChartAreas(0), Nothing))
+            Dim a As ChartArea = _areas.FindByName(s.ChartArea)
+            Return If(a, If(_areas.Count > 0, _areas(0), Nothing))
         End Function
 
         Private Shared Function MakePen(c As Color, width As Integer, dash As ChartDashStyle) As Pen
@@ -121,7 +121,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
             ' Titles take their room first and are drawn over the areas, as areas may be placed over them.
             Dim titleBoxes As New List(Of Tuple(Of Title, RectangleF))
-            For Each t As Title In Titles
+            For Each t As Title In _titles
                 If Not t.Visible OrElse String.IsNullOrEmpty(t.Text) Then Continue For
                 Dim sz As SizeF = g.MeasureString(t.Text, t.Font, CInt(Math.Max(1, rest.Width)))
                 titleBoxes.Add(Tuple.Create(t, DockBox(rest, New SizeF(sz.Width + 6, sz.Height + 4), t.Docking, StringAlignment.Center, True)))
@@ -130,23 +130,23 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             ' Legends docked at the chart's sides take their room first; those inside an area wait for its plot.
             Dim placed As New List(Of Tuple(Of Legend, RectangleF, List(Of Series)))
             Dim inside As New List(Of Tuple(Of Legend, SizeF, List(Of Series)))
-            For Each lg As Legend In Legends
+            For Each lg As Legend In _legends
                 If Not lg.Enabled Then Continue For
-                Dim items As List(Of Series) = Series.Where(Function(s) s.Enabled AndAlso s.IsVisibleInLegend AndAlso
-                    (s.Legend = lg.Name OrElse (Legends.IndexOf(s.Legend) < 0 AndAlso lg Is Legends(0)))).ToList()
+                Dim items As List(Of Series) = _series.Where(Function(s) s.Enabled AndAlso s.IsVisibleInLegend AndAlso
+                    (s.Legend = lg.Name OrElse (_legends.IndexOf(s.Legend) < 0 AndAlso lg Is _legends(0)))).ToList()
                 If items.Count = 0 Then Continue For
                 Dim sz As SizeF = LegendSize(g, lg, items, rest.Width * 0.9F)
                 If Not lg.Position.Auto Then
                     placed.Add(Tuple.Create(lg, FromPercent(lg.Position.ToRectangleF(), New RectangleF(0, 0, w, h)), items))
-                ElseIf lg.IsDockedInsideChartArea AndAlso ChartAreas.IndexOf(lg.InsideChartArea) >= 0 Then
+                ElseIf lg.IsDockedInsideChartArea AndAlso _areas.IndexOf(lg.InsideChartArea) >= 0 Then
                     inside.Add(Tuple.Create(lg, sz, items))
                 Else
                     placed.Add(Tuple.Create(lg, DockBox(rest, sz, lg.Docking, lg.Alignment, True), items))
                 End If
             Next
 
-            Dim autoAreas As List(Of ChartArea) = ChartAreas.Where(Function(a) a.Position.Auto).ToList()
-            For Each a As ChartArea In ChartAreas
+            Dim autoAreas As List(Of ChartArea) = _areas.Where(Function(a) a.Position.Auto).ToList()
+            For Each a As ChartArea In _areas
                 Dim r As RectangleF
                 If a.Position.Auto Then
                     Dim k As Integer = autoAreas.IndexOf(a)
@@ -156,7 +156,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                     r = FromPercent(a.Position.ToRectangleF(), New RectangleF(0, 0, w, h))
                 End If
                 Dim plot As RectangleF = DrawArea(g, a, r)
-                If a Is ChartAreas(0) Then _firstPlot = plot
+                If a Is _areas(0) Then _firstPlot = plot
                 For Each lg In inside.Where(Function(x) x.Item1.InsideChartArea = a.Name)
                     Dim pr As RectangleF = RectangleF.Inflate(plot, -4, -4)
                     placed.Add(Tuple.Create(lg.Item1, DockBox(pr, lg.Item2, lg.Item1.Docking, lg.Item1.Alignment, False), lg.Item3))
@@ -284,7 +284,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         ' Draws one chart area in r and returns its plot rectangle.
         Private Function DrawArea(g As Graphics, a As ChartArea, r As RectangleF) As RectangleF
-            Dim ser As List(Of Series) = Series.Where(Function(s) s.Enabled AndAlso AreaOf(s) Is a).ToList()
+            Dim ser As List(Of Series) = _series.Where(Function(s) s.Enabled AndAlso AreaOf(s) Is a).ToList()
             Dim ax As Axis = a.AxisX, ay As Axis = a.AxisY
             Dim n As Integer = ser.Select(Function(s) s.Points.Count).DefaultIfEmpty(0).Max()
             Dim indexed As Boolean = ser.All(Function(s) s.Points.All(Function(p) p.XValue = 0))
@@ -475,6 +475,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                         End If
                         _pointHits.Add(Tuple.Create(rc, s, i))
                         _pointPos(p) = New PointF(cx, y1)
+                        DrawMarker(g, s, p, _pointPos(p), If(p.Color.IsEmpty, SeriesColor(s), p.Color))
                         labels.Add(Tuple.Create(s, p, New PointF(cx, If(IsStacked(s.ChartType), (y0 + y1) / 2 + s.Font.GetHeight(g) / 2, Math.Min(y0, y1)))))
                     Next
                 Else
@@ -548,7 +549,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             ' Value labels, where the series or the point asks for them
             For Each l In labels
                 Dim s As Series = l.Item1, p As DataPoint = l.Item2
-                If Not (s.IsValueShownAsLabel OrElse p.IsValueShownAsLabel) OrElse Not plot.Contains(l.Item3.X, Math.Min(Math.Max(l.Item3.Y, plot.Top), plot.Bottom)) Then Continue For
+                If Not (s.IsValueShownAsLabel OrElse p.IsValueShownAsLabel) OrElse Not RectangleF.Inflate(plot, 1, 1).Contains(l.Item3.X, Math.Min(Math.Max(l.Item3.Y, plot.Top), plot.Bottom)) Then Continue For
                 Dim txt As String = FormatValue(p.YValues(0), If(p.LabelFormat <> "", p.LabelFormat, s.LabelFormat))
                 Dim sz As SizeF = g.MeasureString(txt, s.Font)
                 Using b As New SolidBrush(s.LabelForeColor)
@@ -561,7 +562,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
         ' Each annotation's text in a box beside its anchor point, with a line to the point.
         Private Sub DrawAnnotations(g As Graphics, w As Integer, h As Integer)
             Dim k As Integer = 0
-            For Each an As Annotation In Annotations
+            For Each an As Annotation In _annotations
                 k += 1
                 If Not an.Visible OrElse String.IsNullOrEmpty(an.Text) Then Continue For
                 Dim anchor As PointF
