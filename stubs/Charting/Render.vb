@@ -124,7 +124,14 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             For Each t As Title In _titles
                 If Not t.Visible OrElse String.IsNullOrEmpty(t.Text) Then Continue For
                 Dim sz As SizeF = g.MeasureString(t.Text, t.Font, CInt(Math.Max(1, rest.Width)))
-                titleBoxes.Add(Tuple.Create(t, DockBox(rest, New SizeF(sz.Width + 6, sz.Height + 4), t.Docking, StringAlignment.Center, True)))
+                Dim box As RectangleF = DockBox(rest, New SizeF(sz.Width + 6, sz.Height + 4), t.Docking, StringAlignment.Center, True)
+                ' DockingOffset moves the title from its docked place by per cent of the chart (90 at the top: near the bottom).
+                If t.Docking = Docking.Top OrElse t.Docking = Docking.Bottom Then
+                    box.Y = Math.Max(0, Math.Min(h - box.Height, box.Y + t.DockingOffset * h / 100.0F))
+                Else
+                    box.X = Math.Max(0, Math.Min(w - box.Width, box.X + t.DockingOffset * w / 100.0F))
+                End If
+                titleBoxes.Add(Tuple.Create(t, box))
             Next
 
             ' Legends docked at the chart's sides take their room first; those inside an area wait for its plot.
@@ -455,12 +462,33 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim labels As New List(Of Tuple(Of Series, DataPoint, PointF))
             For Each s As Series In ser
                 Dim bt As Double() = bottoms(s), tp As Double() = tops(s)
+                Dim slot As Integer = slots.IndexOf(If(IsStacked(s.ChartType), StackKey(s), "N|" & s.Name))
+                Dim colX As Func(Of Integer, Single) = Function(i) xPix(xOf(s, i)) - unit * 0.4F + (slot + 0.5F) * slotW
+                ' Empty points, where EmptyPointStyle has a visible colour: at the value between their neighbours.
+                Dim ep As DataPointCustomProperties = s.EmptyPointStyle, prev As Integer = -1
+                For i As Integer = 0 To If(IsStacked(s.ChartType) OrElse ep.Color.A = 0, -1, s.Points.Count - 1)
+                    If Double.IsNaN(tp(i)) Then Continue For
+                    If prev >= 0 AndAlso i - prev > 1 Then
+                        Using pen As Pen = MakePen(ep.Color, ep.BorderWidth, ep.BorderDashStyle), b As New SolidBrush(ep.Color)
+                            If Not IsColumnLike(s.ChartType) Then g.DrawLine(pen, xPix(xOf(s, prev)), yPix(tp(prev)), xPix(xOf(s, i)), yPix(tp(i)))
+                            For k As Integer = prev + 1 To i - 1
+                                Dim v As Double = tp(prev) + (tp(i) - tp(prev)) * (k - prev) / (i - prev)
+                                Dim pk As New PointF(If(IsColumnLike(s.ChartType), colX(k), xPix(xOf(s, k))), yPix(v))
+                                If IsColumnLike(s.ChartType) Then
+                                    Dim y0 As Single = yPix(Math.Min(Math.Max(0, unF(fmin)), unF(fmax)))
+                                    g.FillRectangle(b, pk.X - slotW / 2, Math.Min(y0, pk.Y), slotW, Math.Abs(y0 - pk.Y))
+                                End If
+                                If ep.MarkerStyle <> MarkerStyle.None Then DrawMarker(g, s, ep, pk, ep.Color)
+                            Next
+                        End Using
+                    End If
+                    prev = i
+                Next
                 If IsColumnLike(s.ChartType) Then
-                    Dim slot As Integer = slots.IndexOf(If(IsStacked(s.ChartType), StackKey(s), "N|" & s.Name))
                     For i As Integer = 0 To s.Points.Count - 1
                         If Double.IsNaN(tp(i)) Then Continue For
                         Dim p As DataPoint = s.Points(i)
-                        Dim cx As Single = xPix(xOf(s, i)) - unit * 0.4F + (slot + 0.5F) * slotW
+                        Dim cx As Single = colX(i)
                         Dim y0 As Single = yPix(Math.Max(bt(i), unF(fmin))), y1 As Single = yPix(tp(i))
                         If Not ay.IsLogarithmic Then y0 = yPix(Math.Min(Math.Max(bt(i), unF(fmin)), unF(fmax)))
                         Dim rc As New RectangleF(cx - slotW / 2, Math.Min(y0, y1), slotW, Math.Max(1, Math.Abs(y1 - y0)))
