@@ -144,7 +144,9 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 If items.Count = 0 Then Continue For
                 Dim sz As SizeF = LegendSize(g, lg, items, rest.Width * 0.9F)
                 If Not lg.Position.Auto Then
-                    placed.Add(Tuple.Create(lg, FromPercent(lg.Position.ToRectangleF(), New RectangleF(0, 0, w, h)), items))
+                    Dim r As RectangleF = FromPercent(lg.Position.ToRectangleF(), New RectangleF(0, 0, w, h))
+                    If r.Width <= 0 OrElse r.Height <= 0 Then r.Size = sz
+                    placed.Add(Tuple.Create(lg, r, items))
                 ElseIf lg.IsDockedInsideChartArea AndAlso _areas.IndexOf(lg.InsideChartArea) >= 0 Then
                     inside.Add(Tuple.Create(lg, sz, items))
                 Else
@@ -152,10 +154,12 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
                 End If
             Next
 
-            Dim autoAreas As List(Of ChartArea) = _areas.Where(Function(a) a.Position.Auto).ToList()
+            ' An area placed by hand with no size yet is placed like an automatic one.
+            Dim isAuto As Func(Of ChartArea, Boolean) = Function(a) a.Position.Auto OrElse a.Position.Width <= 0 OrElse a.Position.Height <= 0
+            Dim autoAreas As List(Of ChartArea) = _areas.Where(isAuto).ToList()
             For Each a As ChartArea In _areas
                 Dim r As RectangleF
-                If a.Position.Auto Then
+                If isAuto(a) Then
                     Dim k As Integer = autoAreas.IndexOf(a)
                     r = New RectangleF(rest.X, rest.Y + rest.Height * k / autoAreas.Count, rest.Width, rest.Height / autoAreas.Count)
                     a.Position.SetDrawn(ToPercent(r, w, h))
@@ -423,7 +427,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim xTitleH As Single = If(ax.Title = "", 0, g.MeasureString(ax.Title, ax.TitleFont).Height + 2)
 
             Dim plot As New RectangleF(r.X + left, r.Y + 8, r.Width - left - 12, r.Height - 8 - xLabelH - xTitleH - 8)
-            If Not a.InnerPlotPosition.Auto Then plot = FromPercent(a.InnerPlotPosition.ToRectangleF(), r)
+            If Not a.InnerPlotPosition.Auto AndAlso a.InnerPlotPosition.Width > 0 AndAlso a.InnerPlotPosition.Height > 0 Then plot = FromPercent(a.InnerPlotPosition.ToRectangleF(), r)
             plot.Width = Math.Max(plot.Width, 1) : plot.Height = Math.Max(plot.Height, 1)
             a.InnerPlotPosition.SetDrawn(New RectangleF((plot.X - r.X) * 100 / Math.Max(r.Width, 1), (plot.Y - r.Y) * 100 / Math.Max(r.Height, 1),
                                                         plot.Width * 100 / Math.Max(r.Width, 1), plot.Height * 100 / Math.Max(r.Height, 1)))
