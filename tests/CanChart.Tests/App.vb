@@ -13,7 +13,6 @@ Public Module App
     Public Answer As DialogResult = DialogResult.Yes
     Public MainForm As Form
     Private ReadOnly Shown As New List(Of String)
-    Private ReadOnly Started As New ManualResetEvent(False)
 
     ' The program's default instances (My.Forms), as seen from its UI thread.
     Friend ReadOnly Property Forms As CanChart.My.MyProject.MyForms
@@ -24,19 +23,30 @@ Public Module App
 
     Sub New()
         Registry.CurrentUser.DeleteSubKeyTree(RegKey, False)
+        ' The servers on this machine that .ci/run starts (README).
+        Dim settings = CanChart.My.MySettings.Default
+        settings("LiveUpdate_Version_Url") = "http://127.0.0.1:8000/CC_Version.txt"
+        settings("LiveUpdate_Installer_Url") = "http://127.0.0.1:8000/CC_New.exe"
+        settings("Internet_Check_Url") = "http://127.0.0.1:8000/"
+        settings("SendMail_Smtp_Host") = "127.0.0.1"
+        settings("SendMail_Smtp_Port") = 8587
         Dim ui As New Thread(
             Sub()
                 Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler closer.Tick, AddressOf CloseMessageBoxes
                 closer.Start()
-                AddHandler Application.Idle, Sub() Started.Set()
                 CanChart.Startup_Module.Main()
             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        Started.WaitOne(60000)
-        MainForm = Application.OpenForms(0)
+        ' Ready once frm_Main_Load has ended and the window is shown.
+        Do Until MainForm IsNot Nothing AndAlso MainForm.IsHandleCreated AndAlso
+                 CBool(MainForm.Invoke(New Func(Of Boolean)(Function() Forms.frm_Main.is_Form_Loaded)))
+            Thread.Sleep(200)
+            If Application.OpenForms.Count > 0 Then MainForm = Application.OpenForms(0)
+        Loop
+        MainForm.Invoke(New Action(Sub() Return))
     End Sub
 
     Private Sub CloseMessageBoxes(sender As Object, e As EventArgs)
