@@ -482,7 +482,7 @@ Public Class frm_License_Regist
     Private Sub tbx_Key_3_TextChanged(sender As Object, e As EventArgs) Handles txt_Key_3.TextChanged
 
         If Len(txt_Key_3.Text) = 4 Then
-            txt_Key_3.Text = txt_Key_3.Text.ToUpper
+            If txt_Key_3.Text <> txt_Key_3.Text.ToUpper Then txt_Key_3.Text = txt_Key_3.Text.ToUpper : Exit Sub ' the TextChanged this raises checks the key
 
             prc_Input_Check()
             If is_Input_OK Then
