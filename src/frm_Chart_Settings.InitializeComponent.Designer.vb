@@ -276,7 +276,7 @@ Partial Public Class frm_Chart_Settings
         Me.Panel_Main_Basic.Dock = DockStyle.Fill
         'pnl_Std_1_1
         Me.pnl_Std_1_1.Location = New Point(4, 4)
-        Me.pnl_Std_1_1.Size = New Size(258, 148)
+        Me.pnl_Std_1_1.Size = New Size(258, 136)
         Me.pnl_Std_1_1.BorderStyle = BorderStyle.FixedSingle
         Me.Label42.AutoSize = True
         Me.Label42.Location = New Point(6, 8)
@@ -285,48 +285,48 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_ChartType.Location = New Point(118, 4)
         Me.cmb_ChartType.Size = New Size(130, 24)
         Me.Label18.AutoSize = True
-        Me.Label18.Location = New Point(6, 36)
+        Me.Label18.Location = New Point(6, 34)
         Me.Label18.Text = "描画スタイル"
         Me.cmb_Drawing_Style.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Drawing_Style.Location = New Point(118, 32)
+        Me.cmb_Drawing_Style.Location = New Point(118, 30)
         Me.cmb_Drawing_Style.Size = New Size(130, 24)
         Me.cmb_Drawing_Style.Items.AddRange(New Object() {"標準", "エンボス", "円柱", "くさび形", "明から暗"})
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New Point(6, 64)
+        Me.Label5.Location = New Point(6, 60)
         Me.Label5.Text = "３Ｄ表示"
-        Me.chk_3D_Display.Location = New Point(118, 61)
+        Me.chk_3D_Display.Location = New Point(118, 57)
         Me.chk_3D_Display.Size = New Size(74, 22)
         Me.chk_3D_Display.Text = "表示する"
         Me.Label51.AutoSize = True
-        Me.Label51.Location = New Point(6, 92)
+        Me.Label51.Location = New Point(6, 86)
         Me.Label51.Text = "左右に回転"
-        Me.nud_3DStyle_Rotation.Location = New Point(118, 88)
+        Me.nud_3DStyle_Rotation.Location = New Point(118, 82)
         Me.nud_3DStyle_Rotation.Size = New Size(60, 24)
         Me.nud_3DStyle_Rotation.Minimum = New Decimal(-190)
         Me.nud_3DStyle_Rotation.Maximum = New Decimal(190)
         Me.nud_3DStyle_Rotation.Increment = New Decimal(10)
-        Me.btn_AutoRotate_X.Location = New Point(182, 88)
+        Me.btn_AutoRotate_X.Location = New Point(182, 81)
         Me.btn_AutoRotate_X.Size = New Size(56, 25)
         Me.btn_AutoRotate_X.Text = "自動"
         Me.btn_AutoRotate_X.BackColor = Color.Gainsboro
         Me.btn_AutoRotate_X.Enabled = False
         Me.Label52.AutoSize = True
-        Me.Label52.Location = New Point(6, 121)
+        Me.Label52.Location = New Point(6, 112)
         Me.Label52.Text = "上下に傾ける"
-        Me.nud_3DStyle_Inclination.Location = New Point(118, 117)
+        Me.nud_3DStyle_Inclination.Location = New Point(118, 108)
         Me.nud_3DStyle_Inclination.Size = New Size(60, 24)
         Me.nud_3DStyle_Inclination.Minimum = New Decimal(-100)
         Me.nud_3DStyle_Inclination.Maximum = New Decimal(100)
         Me.nud_3DStyle_Inclination.Increment = New Decimal(10)
-        Me.btn_AutoInclination_Y.Location = New Point(182, 117)
+        Me.btn_AutoInclination_Y.Location = New Point(182, 107)
         Me.btn_AutoInclination_Y.Size = New Size(56, 25)
         Me.btn_AutoInclination_Y.Text = "自動"
         Me.btn_AutoInclination_Y.BackColor = Color.Gainsboro
         Me.btn_AutoInclination_Y.Enabled = False
         Me.pnl_Std_1_1.Controls.AddRange(New Control() {Me.Label42, Me.cmb_ChartType, Me.Label18, Me.cmb_Drawing_Style, Me.Label5, Me.chk_3D_Display, Me.Label51, Me.nud_3DStyle_Rotation, Me.btn_AutoRotate_X, Me.Label52, Me.nud_3DStyle_Inclination, Me.btn_AutoInclination_Y})
         'pnl_Std_1_2
-        Me.pnl_Std_1_2.Location = New Point(4, 156)
-        Me.pnl_Std_1_2.Size = New Size(258, 90)
+        Me.pnl_Std_1_2.Location = New Point(4, 144)
+        Me.pnl_Std_1_2.Size = New Size(258, 84)
         Me.pnl_Std_1_2.BorderStyle = BorderStyle.FixedSingle
         Me.Label19.AutoSize = True
         Me.Label19.Location = New Point(6, 8)
@@ -335,21 +335,21 @@ Partial Public Class frm_Chart_Settings
         Me.chk_DataLabel_Display.Size = New Size(74, 22)
         Me.chk_DataLabel_Display.Text = "表示する"
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New Point(6, 36)
+        Me.Label4.Location = New Point(6, 34)
         Me.Label4.Text = "マーカー"
-        Me.chk_Marker_Display.Location = New Point(118, 33)
+        Me.chk_Marker_Display.Location = New Point(118, 31)
         Me.chk_Marker_Display.Size = New Size(74, 22)
         Me.chk_Marker_Display.Text = "表示する"
         Me.Label50.AutoSize = True
-        Me.Label50.Location = New Point(6, 64)
+        Me.Label50.Location = New Point(6, 60)
         Me.Label50.Text = "空白のデータ"
-        Me.chk_EmptyPoint_Display.Location = New Point(118, 61)
+        Me.chk_EmptyPoint_Display.Location = New Point(118, 57)
         Me.chk_EmptyPoint_Display.Size = New Size(74, 22)
         Me.chk_EmptyPoint_Display.Text = "表示する"
         Me.pnl_Std_1_2.Controls.AddRange(New Control() {Me.Label19, Me.chk_DataLabel_Display, Me.Label4, Me.chk_Marker_Display, Me.Label50, Me.chk_EmptyPoint_Display})
         'pnl_Std_1_3
-        Me.pnl_Std_1_3.Location = New Point(4, 250)
-        Me.pnl_Std_1_3.Size = New Size(258, 148)
+        Me.pnl_Std_1_3.Location = New Point(4, 232)
+        Me.pnl_Std_1_3.Size = New Size(258, 136)
         Me.pnl_Std_1_3.BorderStyle = BorderStyle.FixedSingle
         Me.Label9.AutoSize = True
         Me.Label9.Location = New Point(6, 8)
@@ -358,15 +358,15 @@ Partial Public Class frm_Chart_Settings
         Me.chk_ChartTitle_Display.Size = New Size(74, 22)
         Me.chk_ChartTitle_Display.Text = "表示する"
         Me.Label14.AutoSize = True
-        Me.Label14.Location = New Point(6, 36)
+        Me.Label14.Location = New Point(6, 34)
         Me.Label14.Text = "タイトル"
-        Me.txt_ChartTitle.Location = New Point(118, 32)
+        Me.txt_ChartTitle.Location = New Point(118, 30)
         Me.txt_ChartTitle.Size = New Size(130, 24)
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New Point(6, 64)
+        Me.Label1.Location = New Point(6, 60)
         Me.Label1.Text = "タイトルの位置"
-        Me.Panel_ChartTitle_Position.Location = New Point(118, 59)
-        Me.Panel_ChartTitle_Position.Size = New Size(130, 26)
+        Me.Panel_ChartTitle_Position.Location = New Point(118, 55)
+        Me.Panel_ChartTitle_Position.Size = New Size(130, 24)
         Me.rbt_ChartTitlePositionTop.Location = New Point(0, 2)
         Me.rbt_ChartTitlePositionTop.Size = New Size(35, 22)
         Me.rbt_ChartTitlePositionTop.Text = "上"
@@ -375,23 +375,23 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_ChartTitlePositionBottom.Text = "下"
         Me.Panel_ChartTitle_Position.Controls.AddRange(New Control() {Me.rbt_ChartTitlePositionTop, Me.rbt_ChartTitlePositionBottom})
         Me.Label30.AutoSize = True
-        Me.Label30.Location = New Point(6, 92)
+        Me.Label30.Location = New Point(6, 86)
         Me.Label30.Text = "タイトルの文字"
-        Me.btn_ChartTitle_Font.Location = New Point(118, 88)
+        Me.btn_ChartTitle_Font.Location = New Point(118, 81)
         Me.btn_ChartTitle_Font.Size = New Size(80, 25)
         Me.btn_ChartTitle_Font.Text = "フォント"
         Me.btn_ChartTitle_Font.BackColor = Color.Gainsboro
         Me.Label31.AutoSize = True
-        Me.Label31.Location = New Point(6, 121)
+        Me.Label31.Location = New Point(6, 112)
         Me.Label31.Text = "タイトルの背景"
-        Me.btn_ChartTitle_BackColor.Location = New Point(118, 117)
+        Me.btn_ChartTitle_BackColor.Location = New Point(118, 107)
         Me.btn_ChartTitle_BackColor.Size = New Size(80, 25)
         Me.btn_ChartTitle_BackColor.Text = "背景色"
         Me.btn_ChartTitle_BackColor.BackColor = Color.Gainsboro
         Me.pnl_Std_1_3.Controls.AddRange(New Control() {Me.Label9, Me.chk_ChartTitle_Display, Me.Label14, Me.txt_ChartTitle, Me.Label1, Me.Panel_ChartTitle_Position, Me.Label30, Me.btn_ChartTitle_Font, Me.Label31, Me.btn_ChartTitle_BackColor})
         'pnl_Std_1_4
-        Me.pnl_Std_1_4.Location = New Point(4, 402)
-        Me.pnl_Std_1_4.Size = New Size(258, 90)
+        Me.pnl_Std_1_4.Location = New Point(4, 372)
+        Me.pnl_Std_1_4.Size = New Size(258, 84)
         Me.pnl_Std_1_4.BorderStyle = BorderStyle.FixedSingle
         Me.Label6.AutoSize = True
         Me.Label6.Location = New Point(6, 8)
@@ -399,15 +399,15 @@ Partial Public Class frm_Chart_Settings
         Me.txt_AxisXTitle.Location = New Point(118, 4)
         Me.txt_AxisXTitle.Size = New Size(130, 24)
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New Point(6, 36)
+        Me.Label7.Location = New Point(6, 34)
         Me.Label7.Text = "Ｙ軸のタイトル"
-        Me.txt_AxisYTitle.Location = New Point(118, 32)
+        Me.txt_AxisYTitle.Location = New Point(118, 30)
         Me.txt_AxisYTitle.Size = New Size(130, 24)
         Me.lbl_Axis_Position.AutoSize = True
-        Me.lbl_Axis_Position.Location = New Point(6, 64)
+        Me.lbl_Axis_Position.Location = New Point(6, 60)
         Me.lbl_Axis_Position.Text = "Ｙ軸の位置"
-        Me.Panel5.Location = New Point(118, 59)
-        Me.Panel5.Size = New Size(130, 26)
+        Me.Panel5.Location = New Point(118, 55)
+        Me.Panel5.Size = New Size(130, 24)
         Me.rbt_AxisY_Pos_Left.Location = New Point(0, 2)
         Me.rbt_AxisY_Pos_Left.Size = New Size(35, 22)
         Me.rbt_AxisY_Pos_Left.Text = "左"
@@ -417,8 +417,8 @@ Partial Public Class frm_Chart_Settings
         Me.Panel5.Controls.AddRange(New Control() {Me.rbt_AxisY_Pos_Left, Me.rbt_AxisY_Pos_Right})
         Me.pnl_Std_1_4.Controls.AddRange(New Control() {Me.Label6, Me.txt_AxisXTitle, Me.Label7, Me.txt_AxisYTitle, Me.lbl_Axis_Position, Me.Panel5})
         'pnl_Std_1_5
-        Me.pnl_Std_1_5.Location = New Point(4, 496)
-        Me.pnl_Std_1_5.Size = New Size(258, 118)
+        Me.pnl_Std_1_5.Location = New Point(4, 460)
+        Me.pnl_Std_1_5.Size = New Size(258, 110)
         Me.pnl_Std_1_5.BorderStyle = BorderStyle.FixedSingle
         Me.Label47.AutoSize = True
         Me.Label47.Location = New Point(6, 8)
@@ -427,10 +427,10 @@ Partial Public Class frm_Chart_Settings
         Me.chk_Legend_Display.Size = New Size(74, 22)
         Me.chk_Legend_Display.Text = "表示する"
         Me.Label48.AutoSize = True
-        Me.Label48.Location = New Point(6, 36)
+        Me.Label48.Location = New Point(6, 34)
         Me.Label48.Text = "凡例のスタイル"
-        Me.pnl_Ledend_Style.Location = New Point(118, 31)
-        Me.pnl_Ledend_Style.Size = New Size(130, 26)
+        Me.pnl_Ledend_Style.Location = New Point(118, 29)
+        Me.pnl_Ledend_Style.Size = New Size(130, 24)
         Me.rbt_LegendStyleColumn.Location = New Point(0, 2)
         Me.rbt_LegendStyleColumn.Size = New Size(35, 22)
         Me.rbt_LegendStyleColumn.Text = "縦"
@@ -439,10 +439,10 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_LegendStyleRow.Text = "横"
         Me.pnl_Ledend_Style.Controls.AddRange(New Control() {Me.rbt_LegendStyleColumn, Me.rbt_LegendStyleRow})
         Me.Label49.AutoSize = True
-        Me.Label49.Location = New Point(6, 64)
+        Me.Label49.Location = New Point(6, 60)
         Me.Label49.Text = "凡例の位置 上下"
-        Me.pnl_Legend_Position_TopBottom.Location = New Point(118, 59)
-        Me.pnl_Legend_Position_TopBottom.Size = New Size(130, 26)
+        Me.pnl_Legend_Position_TopBottom.Location = New Point(118, 55)
+        Me.pnl_Legend_Position_TopBottom.Size = New Size(130, 24)
         Me.rbt_LegendPositionTop.Location = New Point(0, 2)
         Me.rbt_LegendPositionTop.Size = New Size(35, 22)
         Me.rbt_LegendPositionTop.Text = "上"
@@ -451,10 +451,10 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_LegendPositionBottom.Text = "下"
         Me.pnl_Legend_Position_TopBottom.Controls.AddRange(New Control() {Me.rbt_LegendPositionTop, Me.rbt_LegendPositionBottom})
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New Point(6, 92)
+        Me.Label3.Location = New Point(6, 86)
         Me.Label3.Text = "凡例の位置 左右"
-        Me.pnl_Legend_Position_LeftRight.Location = New Point(118, 87)
-        Me.pnl_Legend_Position_LeftRight.Size = New Size(130, 26)
+        Me.pnl_Legend_Position_LeftRight.Location = New Point(118, 81)
+        Me.pnl_Legend_Position_LeftRight.Size = New Size(130, 24)
         Me.rbt_LegendPositionLeft.Location = New Point(0, 2)
         Me.rbt_LegendPositionLeft.Size = New Size(35, 22)
         Me.rbt_LegendPositionLeft.Text = "左"
@@ -470,7 +470,7 @@ Partial Public Class frm_Chart_Settings
         Me.TabPage_Std_2.UseVisualStyleBackColor = True
         'pnl_Std_2_1
         Me.pnl_Std_2_1.Location = New Point(4, 4)
-        Me.pnl_Std_2_1.Size = New Size(258, 34)
+        Me.pnl_Std_2_1.Size = New Size(258, 32)
         Me.pnl_Std_2_1.BorderStyle = BorderStyle.FixedSingle
         Me.Label15.AutoSize = True
         Me.Label15.Location = New Point(6, 8)
@@ -481,8 +481,8 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_ColorPalette.Items.AddRange(New Object() {"ブライト", "グレースケール", "エクセル", "ライト", "パステル", "アーストーン", "半透明", "ベリー", "チョコレート", "ファイア", "シーグリーン", "ブライトパステル"})
         Me.pnl_Std_2_1.Controls.AddRange(New Control() {Me.Label15, Me.cmb_ColorPalette})
         'pnl_Std_2_2
-        Me.pnl_Std_2_2.Location = New Point(4, 42)
-        Me.pnl_Std_2_2.Size = New Size(258, 63)
+        Me.pnl_Std_2_2.Location = New Point(4, 40)
+        Me.pnl_Std_2_2.Size = New Size(258, 58)
         Me.pnl_Std_2_2.BorderStyle = BorderStyle.FixedSingle
         Me.Label13.AutoSize = True
         Me.Label13.Location = New Point(6, 8)
@@ -491,9 +491,9 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_SeriesName.Location = New Point(118, 4)
         Me.cmb_SeriesName.Size = New Size(130, 24)
         Me.Label16.AutoSize = True
-        Me.Label16.Location = New Point(6, 36)
+        Me.Label16.Location = New Point(6, 34)
         Me.Label16.Text = "系列の色"
-        Me.btn_SeriesColorDialog.Location = New Point(118, 32)
+        Me.btn_SeriesColorDialog.Location = New Point(118, 29)
         Me.btn_SeriesColorDialog.Size = New Size(80, 25)
         Me.btn_SeriesColorDialog.Text = "色の選択"
         Me.btn_SeriesColorDialog.BackColor = Color.Gainsboro
@@ -505,7 +505,7 @@ Partial Public Class frm_Chart_Settings
         Me.TabPage_Pro_1.UseVisualStyleBackColor = True
         'GroupBox_All_Series
         Me.GroupBox_All_Series.Location = New Point(4, 4)
-        Me.GroupBox_All_Series.Size = New Size(258, 137)
+        Me.GroupBox_All_Series.Size = New Size(258, 128)
         Me.GroupBox_All_Series.Text = "全ての系列"
         Me.Label8.AutoSize = True
         Me.Label8.Location = New Point(6, 23)
@@ -515,24 +515,24 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_All_BorderWidth.Size = New Size(80, 24)
         Me.cmb_All_BorderWidth.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
         Me.Label20.AutoSize = True
-        Me.Label20.Location = New Point(6, 51)
+        Me.Label20.Location = New Point(6, 49)
         Me.Label20.Text = "マーカーサイズ"
         Me.cmb_All_MarkerSize.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_All_MarkerSize.Location = New Point(118, 47)
+        Me.cmb_All_MarkerSize.Location = New Point(118, 45)
         Me.cmb_All_MarkerSize.Size = New Size(80, 24)
         Me.cmb_All_MarkerSize.Items.AddRange(New Object() {"5", "6", "7", "8", "9", "10", "11", "12", "13", "14", "15"})
         Me.Label61.AutoSize = True
-        Me.Label61.Location = New Point(6, 79)
+        Me.Label61.Location = New Point(6, 75)
         Me.Label61.Text = "ラベルの文字"
-        Me.btn_All_DataLabelFont.Location = New Point(118, 75)
+        Me.btn_All_DataLabelFont.Location = New Point(118, 70)
         Me.btn_All_DataLabelFont.Size = New Size(80, 25)
         Me.btn_All_DataLabelFont.Text = "フォント"
         Me.btn_All_DataLabelFont.BackColor = Color.Gainsboro
         Me.Label32.AutoSize = True
-        Me.Label32.Location = New Point(6, 108)
+        Me.Label32.Location = New Point(6, 101)
         Me.Label32.Text = "軸のマージン"
-        Me.Panel15.Location = New Point(118, 103)
-        Me.Panel15.Size = New Size(130, 26)
+        Me.Panel15.Location = New Point(118, 96)
+        Me.Panel15.Size = New Size(130, 24)
         Me.rbt_Axis_Margin_Yes.Location = New Point(0, 2)
         Me.rbt_Axis_Margin_Yes.Size = New Size(48, 22)
         Me.rbt_Axis_Margin_Yes.Text = "する"
@@ -542,8 +542,8 @@ Partial Public Class frm_Chart_Settings
         Me.Panel15.Controls.AddRange(New Control() {Me.rbt_Axis_Margin_Yes, Me.rbt_Axis_Margin_No})
         Me.GroupBox_All_Series.Controls.AddRange(New Control() {Me.Label8, Me.cmb_All_BorderWidth, Me.Label20, Me.cmb_All_MarkerSize, Me.Label61, Me.btn_All_DataLabelFont, Me.Label32, Me.Panel15})
         'GroupBox1
-        Me.GroupBox1.Location = New Point(4, 145)
-        Me.GroupBox1.Size = New Size(258, 423)
+        Me.GroupBox1.Location = New Point(4, 136)
+        Me.GroupBox1.Size = New Size(258, 388)
         Me.GroupBox1.Text = "系列別"
         Me.Label11.AutoSize = True
         Me.Label11.Location = New Point(6, 23)
@@ -552,10 +552,10 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Each_SeriesName.Location = New Point(118, 19)
         Me.cmb_Each_SeriesName.Size = New Size(130, 24)
         Me.Label43.AutoSize = True
-        Me.Label43.Location = New Point(6, 51)
+        Me.Label43.Location = New Point(6, 49)
         Me.Label43.Text = "表示"
-        Me.Panel13.Location = New Point(118, 46)
-        Me.Panel13.Size = New Size(130, 26)
+        Me.Panel13.Location = New Point(118, 44)
+        Me.Panel13.Size = New Size(130, 24)
         Me.rbt_Each_Series_Display.Location = New Point(0, 2)
         Me.rbt_Each_Series_Display.Size = New Size(48, 22)
         Me.rbt_Each_Series_Display.Text = "表示"
@@ -564,111 +564,111 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Each_Series_Hidden.Text = "非表示"
         Me.Panel13.Controls.AddRange(New Control() {Me.rbt_Each_Series_Display, Me.rbt_Each_Series_Hidden})
         Me.Label40.AutoSize = True
-        Me.Label40.Location = New Point(6, 79)
+        Me.Label40.Location = New Point(6, 75)
         Me.Label40.Text = "チャートの種類"
         Me.cmb_Each_ChartType.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Each_ChartType.Location = New Point(118, 75)
+        Me.cmb_Each_ChartType.Location = New Point(118, 71)
         Me.cmb_Each_ChartType.Size = New Size(130, 24)
         Me.Label12.AutoSize = True
-        Me.Label12.Location = New Point(6, 107)
+        Me.Label12.Location = New Point(6, 101)
         Me.Label12.Text = "枠線の太さ"
         Me.cmb_Each_BorderWidth.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Each_BorderWidth.Location = New Point(118, 103)
+        Me.cmb_Each_BorderWidth.Location = New Point(118, 97)
         Me.cmb_Each_BorderWidth.Size = New Size(80, 24)
         Me.cmb_Each_BorderWidth.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
         Me.Label22.AutoSize = True
-        Me.Label22.Location = New Point(6, 135)
+        Me.Label22.Location = New Point(6, 127)
         Me.Label22.Text = "枠線スタイル"
         Me.cmb_Each_BorderStyle.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Each_BorderStyle.Location = New Point(118, 131)
+        Me.cmb_Each_BorderStyle.Location = New Point(118, 123)
         Me.cmb_Each_BorderStyle.Size = New Size(130, 24)
         Me.cmb_Each_BorderStyle.Items.AddRange(New Object() {"実線", "点線", "破線", "一点鎖線", "二点鎖線"})
         Me.Label25.AutoSize = True
-        Me.Label25.Location = New Point(6, 163)
+        Me.Label25.Location = New Point(6, 153)
         Me.Label25.Text = "枠線の色"
-        Me.btn_Each_BorderColor.Location = New Point(118, 159)
+        Me.btn_Each_BorderColor.Location = New Point(118, 148)
         Me.btn_Each_BorderColor.Size = New Size(80, 25)
         Me.btn_Each_BorderColor.Text = "色の選択"
         Me.btn_Each_BorderColor.BackColor = Color.Gainsboro
         Me.Label58.AutoSize = True
-        Me.Label58.Location = New Point(6, 192)
+        Me.Label58.Location = New Point(6, 179)
         Me.Label58.Text = "内部の色"
-        Me.btn_Each_InnerColor.Location = New Point(118, 188)
+        Me.btn_Each_InnerColor.Location = New Point(118, 174)
         Me.btn_Each_InnerColor.Size = New Size(80, 25)
         Me.btn_Each_InnerColor.Text = "色の選択"
         Me.btn_Each_InnerColor.BackColor = Color.Gainsboro
         Me.Label57.AutoSize = True
-        Me.Label57.Location = New Point(6, 221)
+        Me.Label57.Location = New Point(6, 205)
         Me.Label57.Text = "内部の色の透明度"
         Me.TrackBar_InnerColor.AutoSize = False
-        Me.TrackBar_InnerColor.Location = New Point(112, 216)
-        Me.TrackBar_InnerColor.Size = New Size(130, 28)
+        Me.TrackBar_InnerColor.Location = New Point(112, 200)
+        Me.TrackBar_InnerColor.Size = New Size(130, 26)
         Me.TrackBar_InnerColor.Minimum = 1
         Me.TrackBar_InnerColor.Maximum = 100
         Me.TrackBar_InnerColor.Value = 1
         Me.TrackBar_InnerColor.TickStyle = TickStyle.None
         Me.Label59.AutoSize = True
-        Me.Label59.Location = New Point(112, 251)
+        Me.Label59.Location = New Point(112, 231)
         Me.Label59.Text = "← 不透明　透明 →"
         Me.Label21.AutoSize = True
-        Me.Label21.Location = New Point(6, 279)
+        Me.Label21.Location = New Point(6, 257)
         Me.Label21.Text = "マーカースタイル"
         Me.cmb_Each_MarkerStyle.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Each_MarkerStyle.Location = New Point(118, 275)
+        Me.cmb_Each_MarkerStyle.Location = New Point(118, 253)
         Me.cmb_Each_MarkerStyle.Size = New Size(130, 24)
         Me.cmb_Each_MarkerStyle.Items.AddRange(New Object() {"なし", "円", "十字", "ひし形", "四角", "三角", "星（4）", "星（5）", "星（6）", "星（10）"})
         Me.Label17.AutoSize = True
-        Me.Label17.Location = New Point(6, 307)
+        Me.Label17.Location = New Point(6, 283)
         Me.Label17.Text = "マーカーサイズ"
         Me.cmb_Each_MarkerSize.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Each_MarkerSize.Location = New Point(118, 303)
+        Me.cmb_Each_MarkerSize.Location = New Point(118, 279)
         Me.cmb_Each_MarkerSize.Size = New Size(80, 24)
         Me.cmb_Each_MarkerSize.Items.AddRange(New Object() {"5", "6", "7", "8", "9", "10", "11", "12", "13", "14", "15"})
         Me.Label26.AutoSize = True
-        Me.Label26.Location = New Point(6, 335)
+        Me.Label26.Location = New Point(6, 309)
         Me.Label26.Text = "マーカーの色"
-        Me.btn_Each_MarkerColor.Location = New Point(118, 331)
+        Me.btn_Each_MarkerColor.Location = New Point(118, 304)
         Me.btn_Each_MarkerColor.Size = New Size(80, 25)
         Me.btn_Each_MarkerColor.Text = "色の選択"
         Me.btn_Each_MarkerColor.BackColor = Color.Gainsboro
         Me.Label23.AutoSize = True
-        Me.Label23.Location = New Point(6, 364)
+        Me.Label23.Location = New Point(6, 335)
         Me.Label23.Text = "マーカー枠線色"
-        Me.btn_Each_MarkerBorderColor.Location = New Point(118, 360)
+        Me.btn_Each_MarkerBorderColor.Location = New Point(118, 330)
         Me.btn_Each_MarkerBorderColor.Size = New Size(80, 25)
         Me.btn_Each_MarkerBorderColor.Text = "色の選択"
         Me.btn_Each_MarkerBorderColor.BackColor = Color.Gainsboro
         Me.Label62.AutoSize = True
-        Me.Label62.Location = New Point(6, 393)
+        Me.Label62.Location = New Point(6, 361)
         Me.Label62.Text = "ラベルの文字"
-        Me.btn_Each_DataLabelFont.Location = New Point(118, 389)
+        Me.btn_Each_DataLabelFont.Location = New Point(118, 356)
         Me.btn_Each_DataLabelFont.Size = New Size(80, 25)
         Me.btn_Each_DataLabelFont.Text = "フォント"
         Me.btn_Each_DataLabelFont.BackColor = Color.Gainsboro
         Me.GroupBox1.Controls.AddRange(New Control() {Me.Label11, Me.cmb_Each_SeriesName, Me.Label43, Me.Panel13, Me.Label40, Me.cmb_Each_ChartType, Me.Label12, Me.cmb_Each_BorderWidth, Me.Label22, Me.cmb_Each_BorderStyle, Me.Label25, Me.btn_Each_BorderColor, Me.Label58, Me.btn_Each_InnerColor, Me.Label57, Me.TrackBar_InnerColor, Me.Label59, Me.Label21, Me.cmb_Each_MarkerStyle, Me.Label17, Me.cmb_Each_MarkerSize, Me.Label26, Me.btn_Each_MarkerColor, Me.Label23, Me.btn_Each_MarkerBorderColor, Me.Label62, Me.btn_Each_DataLabelFont})
         'GroupBox_Chart
-        Me.GroupBox_Chart.Location = New Point(4, 572)
-        Me.GroupBox_Chart.Size = New Size(258, 82)
+        Me.GroupBox_Chart.Location = New Point(4, 528)
+        Me.GroupBox_Chart.Size = New Size(258, 76)
         Me.GroupBox_Chart.Text = "チャートの背景"
         Me.Label27.AutoSize = True
         Me.Label27.Location = New Point(6, 23)
         Me.Label27.Text = "背景色"
-        Me.btn_Chart_BackColor.Location = New Point(80, 19)
+        Me.btn_Chart_BackColor.Location = New Point(80, 18)
         Me.btn_Chart_BackColor.Size = New Size(84, 25)
         Me.btn_Chart_BackColor.Text = "色の選択"
         Me.btn_Chart_BackColor.BackColor = Color.Gainsboro
-        Me.btn_Chart_BackColor_None.Location = New Point(168, 19)
+        Me.btn_Chart_BackColor_None.Location = New Point(168, 18)
         Me.btn_Chart_BackColor_None.Size = New Size(56, 25)
         Me.btn_Chart_BackColor_None.Text = "なし"
         Me.btn_Chart_BackColor_None.BackColor = Color.Gainsboro
         Me.Label28.AutoSize = True
-        Me.Label28.Location = New Point(6, 52)
+        Me.Label28.Location = New Point(6, 49)
         Me.Label28.Text = "背景画像"
-        Me.btn_Chart_BackImage.Location = New Point(80, 48)
+        Me.btn_Chart_BackImage.Location = New Point(80, 44)
         Me.btn_Chart_BackImage.Size = New Size(84, 25)
         Me.btn_Chart_BackImage.Text = "画像の選択"
         Me.btn_Chart_BackImage.BackColor = Color.Gainsboro
-        Me.btn_Chart_BackImage_None.Location = New Point(168, 48)
+        Me.btn_Chart_BackImage_None.Location = New Point(168, 44)
         Me.btn_Chart_BackImage_None.Size = New Size(56, 25)
         Me.btn_Chart_BackImage_None.Text = "なし"
         Me.btn_Chart_BackImage_None.BackColor = Color.Gainsboro
@@ -680,13 +680,13 @@ Partial Public Class frm_Chart_Settings
         Me.TabPage_Pro_2.UseVisualStyleBackColor = True
         'grp_Pro1_Y_Option1
         Me.grp_Pro1_Y_Option1.Location = New Point(4, 4)
-        Me.grp_Pro1_Y_Option1.Size = New Size(258, 164)
+        Me.grp_Pro1_Y_Option1.Size = New Size(258, 154)
         Me.grp_Pro1_Y_Option1.Text = "Ｙ軸目盛の表示範囲"
         Me.Label46.AutoSize = True
         Me.Label46.Location = New Point(6, 23)
         Me.Label46.Text = "最小値"
         Me.Panel7.Location = New Point(64, 18)
-        Me.Panel7.Size = New Size(186, 26)
+        Me.Panel7.Size = New Size(186, 24)
         Me.rbt_Axis_Min_Auto.Location = New Point(0, 2)
         Me.rbt_Axis_Min_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Min_Auto.Text = "自動"
@@ -697,10 +697,10 @@ Partial Public Class frm_Chart_Settings
         Me.txt_Axis_Min_Value.Size = New Size(76, 24)
         Me.Panel7.Controls.AddRange(New Control() {Me.rbt_Axis_Min_Auto, Me.rbt_Axis_Min_Manual, Me.txt_Axis_Min_Value})
         Me.Label24.AutoSize = True
-        Me.Label24.Location = New Point(6, 51)
+        Me.Label24.Location = New Point(6, 49)
         Me.Label24.Text = "最大値"
-        Me.Panel11.Location = New Point(64, 46)
-        Me.Panel11.Size = New Size(186, 26)
+        Me.Panel11.Location = New Point(64, 44)
+        Me.Panel11.Size = New Size(186, 24)
         Me.rbt_Axis_Max_Auto.Location = New Point(0, 2)
         Me.rbt_Axis_Max_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Max_Auto.Text = "自動"
@@ -711,10 +711,10 @@ Partial Public Class frm_Chart_Settings
         Me.txt_Axis_Max_Value.Size = New Size(76, 24)
         Me.Panel11.Controls.AddRange(New Control() {Me.rbt_Axis_Max_Auto, Me.rbt_Axis_Max_Manual, Me.txt_Axis_Max_Value})
         Me.Label45.AutoSize = True
-        Me.Label45.Location = New Point(6, 79)
+        Me.Label45.Location = New Point(6, 75)
         Me.Label45.Text = "目盛幅"
-        Me.Panel12.Location = New Point(64, 74)
-        Me.Panel12.Size = New Size(186, 26)
+        Me.Panel12.Location = New Point(64, 70)
+        Me.Panel12.Size = New Size(186, 24)
         Me.rbt_Axis_Interval_Auto.Location = New Point(0, 2)
         Me.rbt_Axis_Interval_Auto.Size = New Size(48, 22)
         Me.rbt_Axis_Interval_Auto.Text = "自動"
@@ -725,22 +725,22 @@ Partial Public Class frm_Chart_Settings
         Me.txt_Axis_Interval_Value.Size = New Size(76, 24)
         Me.Panel12.Controls.AddRange(New Control() {Me.rbt_Axis_Interval_Auto, Me.rbt_Axis_Interval_Manual, Me.txt_Axis_Interval_Value})
         Me.Label36.AutoSize = True
-        Me.Label36.Location = New Point(6, 107)
+        Me.Label36.Location = New Point(6, 101)
         Me.Label36.Text = "対数表示"
-        Me.chk_Axis_Logarithmic.Location = New Point(118, 104)
+        Me.chk_Axis_Logarithmic.Location = New Point(118, 98)
         Me.chk_Axis_Logarithmic.Size = New Size(113, 22)
         Me.chk_Axis_Logarithmic.Text = "対数で表示する"
         Me.Label39.AutoSize = True
-        Me.Label39.Location = New Point(6, 135)
+        Me.Label39.Location = New Point(6, 127)
         Me.Label39.Text = "対数の基数"
         Me.cmb_Axis_Logarithmic_Base.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Axis_Logarithmic_Base.Location = New Point(118, 131)
+        Me.cmb_Axis_Logarithmic_Base.Location = New Point(118, 123)
         Me.cmb_Axis_Logarithmic_Base.Size = New Size(80, 24)
         Me.cmb_Axis_Logarithmic_Base.Items.AddRange(New Object() {10, 5, 3, 2})
         Me.grp_Pro1_Y_Option1.Controls.AddRange(New Control() {Me.Label46, Me.Panel7, Me.Label24, Me.Panel11, Me.Label45, Me.Panel12, Me.Label36, Me.chk_Axis_Logarithmic, Me.Label39, Me.cmb_Axis_Logarithmic_Base})
         'grp_Pro1_Y_Option2
-        Me.grp_Pro1_Y_Option2.Location = New Point(4, 172)
-        Me.grp_Pro1_Y_Option2.Size = New Size(258, 109)
+        Me.grp_Pro1_Y_Option2.Location = New Point(4, 162)
+        Me.grp_Pro1_Y_Option2.Size = New Size(258, 102)
         Me.grp_Pro1_Y_Option2.Text = "複数のＹ軸"
         Me.Label60.AutoSize = True
         Me.Label60.Location = New Point(6, 23)
@@ -748,30 +748,30 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Axis_Y_SeriesName.DropDownStyle = ComboBoxStyle.DropDownList
         Me.cmb_Axis_Y_SeriesName.Location = New Point(118, 19)
         Me.cmb_Axis_Y_SeriesName.Size = New Size(130, 24)
-        Me.btn_Axis_Add_Y.Location = New Point(6, 47)
+        Me.btn_Axis_Add_Y.Location = New Point(6, 44)
         Me.btn_Axis_Add_Y.Size = New Size(110, 25)
         Me.btn_Axis_Add_Y.Text = "Ｙ軸を追加"
         Me.btn_Axis_Add_Y.BackColor = Color.Gainsboro
-        Me.btn_Axis_Delete_Y.Location = New Point(118, 47)
+        Me.btn_Axis_Delete_Y.Location = New Point(118, 44)
         Me.btn_Axis_Delete_Y.Size = New Size(110, 25)
         Me.btn_Axis_Delete_Y.Text = "Ｙ軸を削除"
         Me.btn_Axis_Delete_Y.BackColor = Color.Gainsboro
         Me.Label29.AutoSize = True
-        Me.Label29.Location = New Point(6, 80)
+        Me.Label29.Location = New Point(6, 75)
         Me.Label29.Text = "Ｙ軸の数"
         Me.lbl_Axis_Y_Count.AutoSize = True
-        Me.lbl_Axis_Y_Count.Location = New Point(118, 80)
+        Me.lbl_Axis_Y_Count.Location = New Point(118, 75)
         Me.lbl_Axis_Y_Count.Text = "0"
         Me.grp_Pro1_Y_Option2.Controls.AddRange(New Control() {Me.Label60, Me.cmb_Axis_Y_SeriesName, Me.btn_Axis_Add_Y, Me.btn_Axis_Delete_Y, Me.Label29, Me.lbl_Axis_Y_Count})
         'grp_Pro1_Zoom
-        Me.grp_Pro1_Zoom.Location = New Point(4, 285)
-        Me.grp_Pro1_Zoom.Size = New Size(258, 164)
+        Me.grp_Pro1_Zoom.Location = New Point(4, 268)
+        Me.grp_Pro1_Zoom.Size = New Size(258, 154)
         Me.grp_Pro1_Zoom.Text = "ズーム"
         Me.Label35.AutoSize = True
         Me.Label35.Location = New Point(6, 23)
         Me.Label35.Text = "ズーム"
         Me.Panel8.Location = New Point(118, 18)
-        Me.Panel8.Size = New Size(130, 26)
+        Me.Panel8.Size = New Size(130, 24)
         Me.rbt_Zoom_Yes.Location = New Point(0, 2)
         Me.rbt_Zoom_Yes.Size = New Size(48, 22)
         Me.rbt_Zoom_Yes.Text = "する"
@@ -780,10 +780,10 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Zoom_No.Text = "しない"
         Me.Panel8.Controls.AddRange(New Control() {Me.rbt_Zoom_Yes, Me.rbt_Zoom_No})
         Me.Label38.AutoSize = True
-        Me.Label38.Location = New Point(6, 51)
+        Me.Label38.Location = New Point(6, 49)
         Me.Label38.Text = "ズームする軸"
-        Me.Panel14.Location = New Point(118, 46)
-        Me.Panel14.Size = New Size(130, 26)
+        Me.Panel14.Location = New Point(118, 44)
+        Me.Panel14.Size = New Size(130, 24)
         Me.rbt_Zoom_Axis_X.Location = New Point(0, 2)
         Me.rbt_Zoom_Axis_X.Size = New Size(48, 22)
         Me.rbt_Zoom_Axis_X.Text = "Ｘ軸"
@@ -794,28 +794,28 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Zoom_Axis_Y.Enabled = False
         Me.Panel14.Controls.AddRange(New Control() {Me.rbt_Zoom_Axis_X, Me.rbt_Zoom_Axis_Y})
         Me.Label33.AutoSize = True
-        Me.Label33.Location = New Point(6, 79)
+        Me.Label33.Location = New Point(6, 75)
         Me.Label33.Text = "開始値"
-        Me.txt_Zoom_From.Location = New Point(118, 75)
+        Me.txt_Zoom_From.Location = New Point(118, 71)
         Me.txt_Zoom_From.Size = New Size(80, 24)
         Me.txt_Zoom_From.Enabled = False
         Me.Label34.AutoSize = True
-        Me.Label34.Location = New Point(6, 107)
+        Me.Label34.Location = New Point(6, 101)
         Me.Label34.Text = "終了値"
-        Me.txt_Zoom_To.Location = New Point(118, 103)
+        Me.txt_Zoom_To.Location = New Point(118, 97)
         Me.txt_Zoom_To.Size = New Size(80, 24)
         Me.txt_Zoom_To.Enabled = False
         Me.Label37.AutoSize = True
-        Me.Label37.Location = New Point(6, 135)
+        Me.Label37.Location = New Point(6, 127)
         Me.Label37.Text = "スクロールバー"
         Me.cmb_ScrollBar_Size.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_ScrollBar_Size.Location = New Point(118, 131)
+        Me.cmb_ScrollBar_Size.Location = New Point(118, 123)
         Me.cmb_ScrollBar_Size.Size = New Size(80, 24)
         Me.cmb_ScrollBar_Size.Items.AddRange(New Object() {"6", "8", "10", "12", "14", "16", "18", "20", "22", "24"})
         Me.grp_Pro1_Zoom.Controls.AddRange(New Control() {Me.Label35, Me.Panel8, Me.Label38, Me.Panel14, Me.Label33, Me.txt_Zoom_From, Me.Label34, Me.txt_Zoom_To, Me.Label37, Me.cmb_ScrollBar_Size})
         'grp_Pro1_ChangeValue
-        Me.grp_Pro1_ChangeValue.Location = New Point(4, 453)
-        Me.grp_Pro1_ChangeValue.Size = New Size(258, 80)
+        Me.grp_Pro1_ChangeValue.Location = New Point(4, 426)
+        Me.grp_Pro1_ChangeValue.Size = New Size(258, 76)
         Me.grp_Pro1_ChangeValue.Text = "値の変更"
         Me.Label41.AutoSize = True
         Me.Label41.Location = New Point(6, 23)
@@ -824,10 +824,10 @@ Partial Public Class frm_Chart_Settings
         Me.chk_Change_PointValue_Yes.Size = New Size(100, 22)
         Me.chk_Change_PointValue_Yes.Text = "値を変更する"
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New Point(6, 51)
+        Me.Label2.Location = New Point(6, 49)
         Me.Label2.Text = "ドリルダウン"
-        Me.Panel10.Location = New Point(118, 46)
-        Me.Panel10.Size = New Size(130, 26)
+        Me.Panel10.Location = New Point(118, 44)
+        Me.Panel10.Size = New Size(130, 24)
         Me.rbt_DrillDown_Yes.Location = New Point(0, 2)
         Me.rbt_DrillDown_Yes.Size = New Size(48, 22)
         Me.rbt_DrillDown_Yes.Text = "する"
@@ -843,7 +843,7 @@ Partial Public Class frm_Chart_Settings
         Me.TabPage_Pro_3.UseVisualStyleBackColor = True
         'GroupBox3
         Me.GroupBox3.Location = New Point(4, 4)
-        Me.GroupBox3.Size = New Size(258, 138)
+        Me.GroupBox3.Size = New Size(258, 128)
         Me.GroupBox3.Text = "注釈"
         Me.Label53.AutoSize = True
         Me.Label53.Location = New Point(6, 23)
@@ -851,33 +851,33 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Annotation.DropDownStyle = ComboBoxStyle.DropDownList
         Me.cmb_Annotation.Location = New Point(118, 19)
         Me.cmb_Annotation.Size = New Size(130, 24)
-        Me.btn_Add_Annotation.Location = New Point(6, 47)
+        Me.btn_Add_Annotation.Location = New Point(6, 44)
         Me.btn_Add_Annotation.Size = New Size(110, 25)
         Me.btn_Add_Annotation.Text = "注釈を追加"
         Me.btn_Add_Annotation.BackColor = Color.Gainsboro
-        Me.btn_Delete_Annotation.Location = New Point(118, 47)
+        Me.btn_Delete_Annotation.Location = New Point(118, 44)
         Me.btn_Delete_Annotation.Size = New Size(110, 25)
         Me.btn_Delete_Annotation.Text = "注釈を削除"
         Me.btn_Delete_Annotation.BackColor = Color.Gainsboro
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New Point(6, 80)
+        Me.Label10.Location = New Point(6, 75)
         Me.Label10.Text = "注釈スタイル"
         Me.cmb_AnnotationStyle.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_AnnotationStyle.Location = New Point(118, 76)
+        Me.cmb_AnnotationStyle.Location = New Point(118, 71)
         Me.cmb_AnnotationStyle.Size = New Size(130, 24)
         Me.cmb_AnnotationStyle.Items.AddRange(New Object() {"線", "雲", "楕円", "遠近", "四角", "角丸四角", "単純な線"})
-        Me.btn_Annotation_Font.Location = New Point(6, 104)
+        Me.btn_Annotation_Font.Location = New Point(6, 96)
         Me.btn_Annotation_Font.Size = New Size(110, 25)
         Me.btn_Annotation_Font.Text = "注釈のフォント"
         Me.btn_Annotation_Font.BackColor = Color.Gainsboro
-        Me.btn_Annotation_BackColor.Location = New Point(118, 104)
+        Me.btn_Annotation_BackColor.Location = New Point(118, 96)
         Me.btn_Annotation_BackColor.Size = New Size(110, 25)
         Me.btn_Annotation_BackColor.Text = "注釈の背景色"
         Me.btn_Annotation_BackColor.BackColor = Color.Gainsboro
         Me.GroupBox3.Controls.AddRange(New Control() {Me.Label53, Me.cmb_Annotation, Me.btn_Add_Annotation, Me.btn_Delete_Annotation, Me.Label10, Me.cmb_AnnotationStyle, Me.btn_Annotation_Font, Me.btn_Annotation_BackColor})
         'grp_Select_Average_Forecast
-        Me.grp_Select_Average_Forecast.Location = New Point(4, 146)
-        Me.grp_Select_Average_Forecast.Size = New Size(258, 52)
+        Me.grp_Select_Average_Forecast.Location = New Point(4, 136)
+        Me.grp_Select_Average_Forecast.Size = New Size(258, 50)
         Me.grp_Select_Average_Forecast.Text = "予測方法"
         Me.rbt_MovingAverage.Location = New Point(6, 20)
         Me.rbt_MovingAverage.Size = New Size(74, 22)
@@ -887,12 +887,12 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_RegressivePrediction.Text = "回帰予測法"
         Me.grp_Select_Average_Forecast.Controls.AddRange(New Control() {Me.rbt_MovingAverage, Me.rbt_RegressivePrediction})
         'grp_Moving_Average
-        Me.grp_Moving_Average.Location = New Point(4, 202)
-        Me.grp_Moving_Average.Size = New Size(258, 198)
+        Me.grp_Moving_Average.Location = New Point(4, 190)
+        Me.grp_Moving_Average.Size = New Size(258, 188)
         Me.grp_Moving_Average.Text = "移動平均"
         'GroupBox5
         Me.GroupBox5.Location = New Point(6, 18)
-        Me.GroupBox5.Size = New Size(130, 52)
+        Me.GroupBox5.Size = New Size(130, 50)
         Me.GroupBox5.Text = "方向"
         Me.rbt_Yoko.Location = New Point(6, 20)
         Me.rbt_Yoko.Size = New Size(35, 22)
@@ -909,34 +909,34 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_MovingAverage_Period.Size = New Size(60, 24)
         Me.cmb_MovingAverage_Period.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12"})
         Me.Label44.AutoSize = True
-        Me.Label44.Location = New Point(6, 77)
+        Me.Label44.Location = New Point(6, 75)
         Me.Label44.Text = "計算方法"
         'pnl_MovingAverage_Method
-        Me.pnl_MovingAverage_Method.Location = New Point(70, 72)
-        Me.pnl_MovingAverage_Method.Size = New Size(170, 62)
+        Me.pnl_MovingAverage_Method.Location = New Point(70, 70)
+        Me.pnl_MovingAverage_Method.Size = New Size(170, 58)
         Me.chk_MovingAverage_Simple.Location = New Point(6, 5)
         Me.chk_MovingAverage_Simple.Size = New Size(48, 22)
         Me.chk_MovingAverage_Simple.Text = "単純"
         Me.chk_MovingAverage_Exponential.Location = New Point(80, 5)
         Me.chk_MovingAverage_Exponential.Size = New Size(48, 22)
         Me.chk_MovingAverage_Exponential.Text = "指数"
-        Me.chk_MovingAverage_Triangular.Location = New Point(6, 33)
+        Me.chk_MovingAverage_Triangular.Location = New Point(6, 31)
         Me.chk_MovingAverage_Triangular.Size = New Size(48, 22)
         Me.chk_MovingAverage_Triangular.Text = "三角"
-        Me.chk_MovingAverage_Weighted.Location = New Point(80, 33)
+        Me.chk_MovingAverage_Weighted.Location = New Point(80, 31)
         Me.chk_MovingAverage_Weighted.Size = New Size(48, 22)
         Me.chk_MovingAverage_Weighted.Text = "加重"
         Me.pnl_MovingAverage_Method.Controls.AddRange(New Control() {Me.chk_MovingAverage_Simple, Me.chk_MovingAverage_Exponential, Me.chk_MovingAverage_Triangular, Me.chk_MovingAverage_Weighted})
-        Me.chk_MovingAverage_StartFirst.Location = New Point(6, 138)
+        Me.chk_MovingAverage_StartFirst.Location = New Point(6, 132)
         Me.chk_MovingAverage_StartFirst.Size = New Size(152, 22)
         Me.chk_MovingAverage_StartFirst.Text = "期間調節数を表示する"
-        Me.chk_MovingAverage_HistoricalFilter.Location = New Point(6, 166)
+        Me.chk_MovingAverage_HistoricalFilter.Location = New Point(6, 158)
         Me.chk_MovingAverage_HistoricalFilter.Size = New Size(100, 22)
         Me.chk_MovingAverage_HistoricalFilter.Text = "歴史フィルタ"
         Me.grp_Moving_Average.Controls.AddRange(New Control() {Me.GroupBox5, Me.Label55, Me.cmb_MovingAverage_Period, Me.Label44, Me.pnl_MovingAverage_Method, Me.chk_MovingAverage_StartFirst, Me.chk_MovingAverage_HistoricalFilter})
         'grp_Regressive_Prediction
-        Me.grp_Regressive_Prediction.Location = New Point(4, 404)
-        Me.grp_Regressive_Prediction.Size = New Size(258, 136)
+        Me.grp_Regressive_Prediction.Location = New Point(4, 382)
+        Me.grp_Regressive_Prediction.Size = New Size(258, 128)
         Me.grp_Regressive_Prediction.Text = "回帰予測法"
         Me.grp_Regressive_Prediction.Enabled = False
         Me.Label54.AutoSize = True
@@ -947,20 +947,20 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Regressive_Type.Size = New Size(130, 24)
         Me.cmb_Regressive_Type.Items.AddRange(New Object() {"線形", "指数", "対数"})
         Me.Label56.AutoSize = True
-        Me.Label56.Location = New Point(6, 51)
+        Me.Label56.Location = New Point(6, 49)
         Me.Label56.Text = "回帰期間"
         Me.cmb_Regressive_Period.DropDownStyle = ComboBoxStyle.DropDownList
-        Me.cmb_Regressive_Period.Location = New Point(118, 47)
+        Me.cmb_Regressive_Period.Location = New Point(118, 45)
         Me.cmb_Regressive_Period.Size = New Size(80, 24)
         Me.cmb_Regressive_Period.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12"})
-        Me.chk_Regressive_ShowApproximateError.Location = New Point(6, 76)
+        Me.chk_Regressive_ShowApproximateError.Location = New Point(6, 72)
         Me.chk_Regressive_ShowApproximateError.Size = New Size(139, 22)
         Me.chk_Regressive_ShowApproximateError.Text = "近似誤差を表示する"
-        Me.chk_Regressive_ShowForecastingError.Location = New Point(6, 104)
+        Me.chk_Regressive_ShowForecastingError.Location = New Point(6, 98)
         Me.chk_Regressive_ShowForecastingError.Size = New Size(139, 22)
         Me.chk_Regressive_ShowForecastingError.Text = "予測誤差を表示する"
         Me.grp_Regressive_Prediction.Controls.AddRange(New Control() {Me.Label54, Me.cmb_Regressive_Type, Me.Label56, Me.cmb_Regressive_Period, Me.chk_Regressive_ShowApproximateError, Me.chk_Regressive_ShowForecastingError})
-        Me.btn_Chart_Prediction.Location = New Point(122, 545)
+        Me.btn_Chart_Prediction.Location = New Point(122, 514)
         Me.btn_Chart_Prediction.Size = New Size(130, 25)
         Me.btn_Chart_Prediction.Text = "トレンド表示"
         Me.btn_Chart_Prediction.BackColor = Color.GreenYellow
