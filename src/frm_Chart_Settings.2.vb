@@ -31,7 +31,7 @@ Partial Public Class frm_Chart_Settings
     ''' <summary>
     ''' Stays Bright until another palette is saved.
     ''' </summary>
-    Dim ColorPalette_Saved As DataVisualization.Charting.ChartColorPalette = ChartColorPalette.Bright
+    Shared ColorPalette_Saved As DataVisualization.Charting.ChartColorPalette = ChartColorPalette.Bright
 
     ''' <summary>
     ''' Each row holds the series type name, "V" or "H", and the display label. Row i must match

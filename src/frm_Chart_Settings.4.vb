@@ -457,6 +457,7 @@ Partial Public Class frm_Chart_Settings
                     frm_Main.Chart1.Palette = DataVisualization.Charting.ChartColorPalette.BrightPastel
                     ColorPalette_Saved = DataVisualization.Charting.ChartColorPalette.BrightPastel
             End Select
+            cls_Variables.sv_SeriesColorPalleteIdx = cmb_ColorPalette.SelectedIndex
 
             ' Redraws the main form so the new palette shows at once.
             frm_Main.Refresh()
