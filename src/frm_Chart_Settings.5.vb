@@ -181,7 +181,7 @@ Partial Public Class frm_Chart_Settings
             Case "Bar", "StackedBar", "StackedBar100"
                 frm_Main.Chart1.ChartAreas(0).AxisY.Title = txt_AxisXTitle.Text
                 '現在の印刷設定を保持
-                cls_Variables.sv_AxisYTitle = txt_AxisXTitle.Text
+                cls_Variables.sv_AxisXTitle = txt_AxisXTitle.Text
             Case Else
                 frm_Main.Chart1.ChartAreas(0).AxisX.Title = txt_AxisXTitle.Text
                 '現在の印刷設定を保持
@@ -201,7 +201,7 @@ Partial Public Class frm_Chart_Settings
             Case "Bar", "StackedBar", "StackedBar100"
                 frm_Main.Chart1.ChartAreas(0).AxisX.Title = txt_AxisYTitle.Text
                 '現在の印刷設定を保持
-                cls_Variables.sv_AxisXTitle = txt_AxisYTitle.Text
+                cls_Variables.sv_AxisYTitle = txt_AxisYTitle.Text
             Case Else
                 frm_Main.Chart1.ChartAreas(0).AxisY.Title = txt_AxisYTitle.Text
                 '現在の印刷設定を保持
