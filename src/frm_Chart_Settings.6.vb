@@ -15,6 +15,7 @@ Partial Public Class frm_Chart_Settings
 
         ' With no annotations on the chart, the style is neither applied nor saved.
         If frm_Main.Chart1.Annotations.Count > 0 Then
+            aryCA(cmb_Annotation.SelectedIndex) = frm_Main.Chart1.Annotations(cmb_Annotation.SelectedIndex)
             ' Combo positions 0 to 6 follow the order of the CalloutStyle values set below. Any
             ' other index falls back to Borderline.
             Select Case cmb_AnnotationStyle.SelectedIndex
