@@ -142,7 +142,7 @@ Public Class cls_Variables
         My.Forms.frm_Chart_Settings.chk_Legend_Display.Checked = True
         My.Forms.frm_Chart_Settings.rbt_LegendStyleColumn.Checked = True
         My.Forms.frm_Chart_Settings.rbt_LegendPositionBottom.Checked = True
-        My.Forms.frm_Chart_Settings.rbt_LegendPositionLeft.Checked = True
+        My.Forms.frm_Chart_Settings.rbt_LegendPositionRight.Checked = True
 
         ' Cleared first so that no annotation is selected while its style and buttons are disabled
         ' below.
@@ -273,6 +273,8 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.rbt_AxisY_Pos_Right.Checked = True
         End If
 
+        My.Forms.frm_Chart_Settings.chk_Legend_Display.Checked = sv_Legend_Display '凡例の表示
+
         ' Only one radio button of each pair is set to True. WinForms clears the other button of
         ' the pair when both share a container and AutoCheck is on, so no branch sets False
         ' explicitly.
@@ -307,6 +309,8 @@ Public Class cls_Variables
         Else
             My.Forms.frm_Chart_Settings.chk_3D_Display.Checked = False
         End If
+        My.Forms.frm_Chart_Settings.nud_3DStyle_Rotation.Value = sv_3DStyle_Rotation
+        My.Forms.frm_Chart_Settings.nud_3DStyle_Inclination.Value = sv_3DStyle_Inclination
 
 
         If sv_All_AxisMargin_YesNo = True Then '軸にマージンを設定する、しないindex
