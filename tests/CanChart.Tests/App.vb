@@ -40,13 +40,12 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        ' Ready once frm_Main_Load has ended and the window is shown.
-        Do Until MainForm IsNot Nothing AndAlso MainForm.IsHandleCreated AndAlso
-                 CBool(MainForm.Invoke(New Func(Of Boolean)(Function() Forms.frm_Main.is_Form_Loaded)))
+        ' Ready once frm_Main_Load has ended (Mono's InvokeRequired turns True only after it); the first Run waits
+        ' for the rest of the start. No Invoke here: the closer on the UI thread waits for this initializer to end.
+        Do Until MainForm IsNot Nothing AndAlso MainForm.InvokeRequired AndAlso DirectCast(MainForm, CanChart.frm_Main).is_Form_Loaded
             Thread.Sleep(200)
             If Application.OpenForms.Count > 0 Then MainForm = Application.OpenForms(0)
         Loop
-        MainForm.Invoke(New Action(Sub() Return))
     End Sub
 
     Private Sub CloseMessageBoxes(sender As Object, e As EventArgs)
