@@ -107,6 +107,7 @@ Public Class cls_Chart
         frm_Main.Chart1.Legends.Clear()
         frm_Main.Chart1.Titles.Clear()
         frm_Main.Chart1.Annotations.Clear()
+        cls_Variables.sv_AnnotationIdx = -1
         frm_Main.Chart1.ChartAreas.Clear()
 
     End Sub
