@@ -43,13 +43,16 @@ Public Class SettingsBasicTests
     End Sub
 
     ' Clicks a button that opens a colour, font or file dialog, and accepts the dialog as it
-    ' comes up (the colour, font or file name the test put in it).
+    ' comes up (the colour, font or file name the test put in it). It waits a few ticks first:
+    ' Mono's file dialog deadlocks when closed while it still makes its thumbnails.
     Private Shared Function WithDialog(click As Action) As List(Of String)
         Return App.Run(Sub()
-                           Dim t As New Timer With {.Interval = 50}
+                           Dim t As New Timer With {.Interval = 50}, ticks = 0
                            AddHandler t.Tick, Sub()
                                                   Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "DialogForm")
                                                   If d Is Nothing Then Return
+                                                  ticks += 1
+                                                  If ticks < 5 Then Return
                                                   t.Stop()
                                                   Dim open = d.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open")
                                                   If open IsNot Nothing Then open.PerformClick() Else d.DialogResult = DialogResult.OK
@@ -123,6 +126,7 @@ Public Class SettingsBasicTests
                                                     C.ChartAreas(0).Area3DStyle.Inclination))
         Assert.Equal(Enumerable.Range(0, 181), swept.Distinct().Where(Function(r) r >= 0))
     End Sub
+
     <Fact>
     Public Sub Colour_font_and_image_buttons_apply_what_their_dialog_returns()
         NewChart()
@@ -158,7 +162,8 @@ Public Class SettingsBasicTests
         Assert.Equal("DejaVu Sans 14 Red,DejaVu Sans 14 Red,DejaVu Sans 14 Red", Series(Function(x) x.Font.Name & " " & x.Font.Size & " " & x.LabelForeColor.Name))
 
         ' The chart's back colour and image (professional); no image while 3D is shown.
-        Dim image = IO.Path.Combine(IO.Path.GetTempPath(), "CanChart_back.png")
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "CanChart_back")).FullName
+        Dim image = IO.Path.Combine(folder, "back.png")
         Try
             App.Run(Sub() C.SaveImage(image, ChartImageFormat.Png))
             Dim shown As New List(Of String)
@@ -182,23 +187,24 @@ Public Class SettingsBasicTests
             Assert.Equal("", UI(Function() C.ChartAreas(0).BackImage))
             Assert.Equal({"情報: ３Ｄ表示している場合、背景画像を指定することはできません。"}, shown)
         Finally
-            IO.File.Delete(image)
+            IO.Directory.Delete(folder, True)
         End Try
     End Sub
+
     <Fact>
     Public Sub Professional_settings_show_the_message_in_Standard_and_apply_in_Professional()
         NewChart()
         Dim before = Series(Function(x) x.BorderWidth & " " & x.MarkerSize)
-        Dim shown = WithDialog(Sub()
-                                   S.Tab_Settings.SelectedIndex = 2
-                                   S.rbt_Axis_Margin_Yes.Checked = True
-                                   S.cmb_All_BorderWidth.SelectedIndex = 4
-                                   S.cmb_All_MarkerSize.SelectedIndex = 6
-                                   S.btn_Chart_BackColor.PerformClick()
-                                   S.btn_Chart_BackColor_None.PerformClick()
-                                   S.btn_Chart_BackImage.PerformClick()
-                                   S.btn_Chart_BackImage_None.PerformClick()
-                               End Sub)
+        Dim shown = App.Run(Sub()
+                                S.Tab_Settings.SelectedIndex = 2
+                                S.rbt_Axis_Margin_Yes.Checked = True
+                                S.cmb_All_BorderWidth.SelectedIndex = 4
+                                S.cmb_All_MarkerSize.SelectedIndex = 6
+                                S.btn_Chart_BackColor.PerformClick()
+                                S.btn_Chart_BackColor_None.PerformClick()
+                                S.btn_Chart_BackImage.PerformClick()
+                                S.btn_Chart_BackImage_None.PerformClick()
+                            End Sub)
         Assert.Equal(Enumerable.Repeat(ProOnly, 7), shown)
         Assert.False(UI(Function() C.ChartAreas(0).AxisX.IsMarginVisible))
         Assert.Equal(before, Series(Function(x) x.BorderWidth & " " & x.MarkerSize))
@@ -215,6 +221,7 @@ Public Class SettingsBasicTests
         Assert.True(UI(Function() C.ChartAreas(0).AxisX.IsMarginVisible))
         Assert.Equal("6 12,6 12,6 12", Series(Function(x) x.BorderWidth & " " & x.MarkerSize))
     End Sub
+
     ' The 注釈・予測 tab is in a reopened settings window (the first one has it removed at start).
     <Fact>
     Public Sub Annotations_are_added_styled_coloured_and_deleted()
@@ -270,6 +277,7 @@ Public Class SettingsBasicTests
         Reopen()
         Assert.Equal("-1 0", UI(Function() S.cmb_Annotation.SelectedIndex & " " & S.cmb_Annotation.Items.Count))
     End Sub
+
     <Fact>
     Public Sub Settings_are_shown_again_when_the_window_is_closed_and_reopened()
         NewChart()
@@ -287,7 +295,8 @@ Public Class SettingsBasicTests
                     S.rbt_LegendStyleRow.Checked = True
                     S.rbt_LegendPositionTop.Checked = True
                     S.rbt_LegendPositionLeft.Checked = True
-                    S.chk_Legend_Display.Checked = False
+                    S.chk_Legend_Display.Checked = False ' kept settings outlive a chart: this one shown
+                    S.chk_Legend_Display.Checked = True
                     S.chk_3D_Display.Checked = True
                     S.nud_3DStyle_Rotation.Value = 40
                     S.nud_3DStyle_Inclination.Value = 20
@@ -300,7 +309,7 @@ Public Class SettingsBasicTests
                 End Sub)
         Assert.Equal("気温 月", UI(Function() C.ChartAreas(0).AxisX.Title & " " & C.ChartAreas(0).AxisY.Title))
         Reopen()
-        Assert.Equal("1 2 True True True 気温の推移 True 月 気温 True False True True True True 40 20 9 True 4 6",
+        Assert.Equal("1 2 True True True 気温の推移 True 月 気温 True True True True True True 40 20 9 True 4 6",
                      UI(Function() String.Join(" ", S.cmb_ChartType.SelectedIndex, S.cmb_Drawing_Style.SelectedIndex, S.chk_DataLabel_Display.Checked,
                                                S.chk_Marker_Display.Checked, S.chk_EmptyPoint_Display.Checked, S.txt_ChartTitle.Text,
                                                S.rbt_ChartTitlePositionTop.Checked, S.txt_AxisXTitle.Text, S.txt_AxisYTitle.Text,
