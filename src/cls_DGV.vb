@@ -487,6 +487,7 @@ Public Class cls_DGV
     Private Sub prc_Initialize_dTable()
         Try
             Dim cnt1 As Integer
+            frm_Main.dgv_Chart.DataSource = Nothing ' Mono's grid, left bound, keeps and paints the columns of the table's old schema
 
             '前のデータを削除
             If frm_Main.dTable.Rows.Count > 0 Then
@@ -635,7 +636,6 @@ Public Class cls_DGV
 
 
             '表の生成 - 貼り付けブロックからのみ起動される
-            frm_Main.dgv_Chart.DataSource = Nothing ' Mono's grid keeps the columns of the table's old schema
             frm_Main.dgv_Chart.DataSource = frm_Main.dTable
             frm_Main.dgv_Chart.AutoResizeColumns() ' and does not size new columns by AutoSizeColumnsMode
 
