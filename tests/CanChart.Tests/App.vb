@@ -69,6 +69,30 @@ Public Module App
                    End Sub)
     End Function
 
+    ' Clicks while a timer on the UI thread waits for the modal dialog, runs inDialog in it and closes it;
+    ' returns the messages shown.
+    Public Function ClickWithDialog(click As Action, dialog As Func(Of Form), inDialog As Action) As List(Of String)
+        Dim failed As Exception = Nothing
+        Dim shown = App.Run(Sub()
+                                Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler t.Tick, Sub()
+                                                       If Not dialog().Visible Then Return
+                                                       t.Stop()
+                                                       Try
+                                                           inDialog()
+                                                       Catch ex As Exception
+                                                           failed = ex
+                                                       End Try
+                                                       If dialog().Visible Then dialog().Close()
+                                                   End Sub
+                                t.Start()
+                                click()
+                                t.Dispose()
+                            End Sub)
+        If failed IsNot Nothing Then Throw failed
+        Return shown
+    End Function
+
     ' Mono's message loop can miss a message posted while the thread is busy: each wait posts another.
     Private Sub OnUI(stepOnUI As Action)
         Dim done = MainForm.BeginInvoke(stepOnUI)

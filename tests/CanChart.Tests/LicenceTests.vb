@@ -3,28 +3,6 @@
 Public Class LicenceTests
 
     ' Clicks an item that shows a dialog modally; once the dialog is up, runs inDialog in it, then closes it.
-    Private Shared Function ClickWithDialog(click As Action, dialog As Func(Of Form), inDialog As Action) As List(Of String)
-        Dim failed As Exception = Nothing
-        Dim shown = App.Run(Sub()
-                                Dim t As New Timer With {.Interval = 50}
-                                AddHandler t.Tick, Sub()
-                                                       If Not dialog().Visible Then Return
-                                                       t.Stop()
-                                                       Try
-                                                           inDialog()
-                                                       Catch ex As Exception
-                                                           failed = ex
-                                                       End Try
-                                                       If dialog().Visible Then dialog().Close()
-                                                   End Sub
-                                t.Start()
-                                click()
-                                t.Dispose()
-                            End Sub)
-        If failed IsNot Nothing Then Throw failed
-        Return shown
-    End Function
-
     Private Shared Sub SetLicenceStatus(status As String)
         Using key = Registry.CurrentUser.OpenSubKey(App.RegKey, True)
             key.SetValue("LicenseStatus", status)

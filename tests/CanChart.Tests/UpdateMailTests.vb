@@ -45,28 +45,6 @@ Public Class UpdateMailTests
     End Function
 
     ' Does click, which shows dialog modally; once it is up, runs inDialog, then closes it if still shown.
-    Private Shared Function ClickWithDialog(click As Action, dialog As Func(Of Form), inDialog As Action) As List(Of String)
-        Dim failed As Exception = Nothing
-        Dim shown = App.Run(Sub()
-                                Dim t As New Timer With {.Interval = 50}
-                                AddHandler t.Tick, Sub()
-                                                       If Not dialog().Visible Then Return
-                                                       t.Stop()
-                                                       Try
-                                                           inDialog()
-                                                       Catch ex As Exception
-                                                           failed = ex
-                                                       End Try
-                                                       If dialog().Visible Then dialog().Close()
-                                                   End Sub
-                                t.Start()
-                                click()
-                                t.Dispose()
-                            End Sub)
-        If failed IsNot Nothing Then Throw failed
-        Return shown
-    End Function
-
     ' The start's check (frm_Main_Shown: prc_Compare_Version on the BackgroundWorker), Shown raised again.
     Private Shared Sub RaiseShown()
         GetType(Form).GetMethod("OnShown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Forms.frm_Main, {EventArgs.Empty})
