@@ -127,7 +127,11 @@ Public Class LoadTests
         Try
             Dim counts = "", msg = ""
             Open(Sub() Forms.frm_Main.MenuItem_File_Open.PerformClick(), first)
-            App.PasteTable("品,数", "x,1") ' something else shown between the two files
+            App.PasteTable("品,数", "x,1") ' a narrower table pasted between the two files
+            App.Run(Sub()
+                        counts = Grid()
+                    End Sub)
+            Assert.Equal("行数:1  列数:2", counts)
             Open(Sub() Forms.frm_Main.ToolStripButton_File_Open.PerformClick(), second)
             App.Run(Sub()
                         counts = Grid() : msg = Forms.frm_Main.txt_InputFileName.Text
