@@ -146,7 +146,7 @@ Public Class cls_Chart
 
                 ' Type indices of 10 and above give every series the same StackedGroupName, so
                 ' they all stack into one group.
-                If myChartTypeIdx >= 10 Then
+                If frm_Main.myChartTypeIdx >= 10 Then
                     frm_Main.Chart1.Series(frm_Main.colName)("StackedGroupName") = "Group1"
                 End If
             Next
