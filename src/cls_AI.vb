@@ -13,13 +13,13 @@ Public Class cls_AI
         Dim intFirstBlankRowNum As Long = frm_Main.dgv_Chart.RowCount - 1       'AIの推定開始行
         Dim intFirstBlankColNum As Long = frm_Main.dgv_Chart.ColumnCount - 1    'AIの推定開始列
         For Row = 0 To frm_Main.dgv_Chart.RowCount - 1
-            If frm_Main.dgv_Chart.Item(0, Row).Value = "" OrElse IsDBNull(frm_Main.dgv_Chart.Item(0, Row).Value) Then
+            If IsDBNull(frm_Main.dgv_Chart.Item(0, Row).Value) OrElse frm_Main.dgv_Chart.Item(0, Row).Value = "" Then
                 intFirstBlankRowNum = Row
                 Exit For
             End If
         Next
         For Row As Integer = intFirstBlankRowNum + 1 To frm_Main.dgv_Chart.RowCount - 1
-            If frm_Main.dgv_Chart.Item(0, Row).Value <> "" AndAlso Not IsDBNull(frm_Main.dgv_Chart.Item(0, Row).Value) Then
+            If Not IsDBNull(frm_Main.dgv_Chart.Item(0, Row).Value) AndAlso frm_Main.dgv_Chart.Item(0, Row).Value <> "" Then
                 cls_MsgBox.disp_Info_Msg("［AI］１列目にデータの無いセルがあります。" & vbCr &
                                          "チャートが作れないかも知れません。" & vbCr &
                                          "１列目の内容をご確認下さい。")
@@ -35,7 +35,7 @@ Public Class cls_AI
             End If
         Next
         For Col As Integer = intFirstBlankColNum + 1 To frm_Main.dgv_Chart.ColumnCount - 1
-            If frm_Main.dgv_Chart.Item(Col, 0).Value <> "" AndAlso Not IsDBNull(frm_Main.dgv_Chart.Item(Col, 0).Value) Then
+            If Not IsDBNull(frm_Main.dgv_Chart.Item(Col, 0).Value) AndAlso frm_Main.dgv_Chart.Item(Col, 0).Value <> "" Then
                 cls_MsgBox.disp_Info_Msg("［AI］１行目にデータの無いセルがあります。" & vbCr &
                                          "チャートが作れないかも知れません。" & vbCr &
                                          "１行目の内容をご確認下さい。")
