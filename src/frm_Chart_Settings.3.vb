@@ -9,6 +9,9 @@ Partial Public Class frm_Chart_Settings
         ' DrawItem is raised only in an owner-draw mode, so without this the handler below never
         ' runs and the tabs keep their default look.
         Me.Tab_Settings.DrawMode = TabDrawMode.OwnerDrawFixed
+        ' The last two tabs go here, not once in frm_Main_Load: a window reopened after closing is a new one
+        Me.Tab_Settings.TabPages.RemoveAt(4)
+        Me.Tab_Settings.TabPages.RemoveAt(4)
     End Sub
 
     ''' <summary>

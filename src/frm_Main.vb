@@ -115,9 +115,6 @@ Public Class frm_Main
         ' サイズ調整
         cls_Main_Supplement.prc_Adjust_FormSize()
 
-        ' dgv_Chart データ
-        frm_Chart_Settings.Tab_Settings.TabPages.RemoveAt(4)
-        frm_Chart_Settings.Tab_Settings.TabPages.RemoveAt(4)
 
 
     End Sub
