@@ -131,9 +131,10 @@ Public Class ChartTests
         Dim tabs As New List(Of String)
         App.Run(Sub()
                     Dim settings = Forms.frm_Chart_Settings
-                    For Each p In GetType(CanChart.frm_Chart_Settings).GetProperties(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
-                        If GetType(Control).IsAssignableFrom(p.PropertyType) Then Assert.True(p.GetValue(settings) IsNot Nothing, p.Name)
-                    Next
+                    Dim declared = GetType(CanChart.frm_Chart_Settings).GetProperties(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).
+                        Where(Function(p) GetType(Control).IsAssignableFrom(p.PropertyType)).ToList()
+                    Assert.True(declared.Count > 200)
+                    Assert.All(declared, Sub(p) Assert.True(p.GetValue(settings) IsNot Nothing, p.Name))
                     For i = 0 To settings.Tab_Settings.TabCount - 1
                         settings.Tab_Settings.SelectedIndex = i
                         Assert.NotEmpty(settings.Tab_Settings.SelectedTab.Controls)
