@@ -40,7 +40,11 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        ' Ready once frm_Main_Load has ended and the window is shown.
+    End Sub
+
+    ' Ready once frm_Main_Load has ended and the window is shown. Waited for outside Sub New: while
+    ' Sub New runs, the UI thread's closer blocks on the module's fields (a message box at start).
+    Private Sub WaitForStart()
         Do Until MainForm IsNot Nothing AndAlso MainForm.IsHandleCreated AndAlso
                  CBool(MainForm.Invoke(New Func(Of Boolean)(Function() Forms.frm_Main.is_Form_Loaded)))
             Thread.Sleep(200)
@@ -72,6 +76,7 @@ Public Module App
 
     ' Runs the step on the program's UI thread; returns the messages shown meanwhile.
     Public Function Run(stepOnUI As Action) As List(Of String)
+        If MainForm Is Nothing Then WaitForStart()
         SyncLock Shown
             Shown.Clear()
         End SyncLock
