@@ -202,8 +202,35 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             Dim formats As ImageFormat() = {ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Bmp, ImageFormat.Tiff, ImageFormat.Gif, ImageFormat.Emf}
             Dim f As ImageFormat = formats(format)
             Using bmp As Bitmap = DrawToBitmapAtSize()
-                bmp.Save(imageFileName, f)
+                If format = ChartImageFormat.Emf Then WriteEmf(bmp, imageFileName) Else bmp.Save(imageFileName, f)
             End Using
+        End Sub
+
+        ' libgdiplus records no metafiles (and Bitmap.Save has no EMF encoder): an EMF of three
+        ' records, the header, the picture as one 32-bit DIB (EMR_STRETCHDIBITS) and EMR_EOF, at 96 dpi.
+        Private Shared Sub WriteEmf(bmp As Bitmap, fileName As String)
+            Dim w As Integer = bmp.Width, h As Integer = bmp.Height, bits As Integer = w * h * 4
+            Using o As New BinaryWriter(File.Create(fileName))
+                ' EMR_HEADER: bounds (pixels), frame (0.01 mm; both inclusive), " EMF", version, bytes, records, handles,
+                ' no description or palette, reference device 1920×1080 px = 508×286 mm (micrometres at the end).
+                Ints(o, 1, 108, 0, 0, w - 1, h - 1, 0, 0, (w - 1) * 2540 \ 96, (h - 1) * 2540 \ 96, &H464D4520, &H10000, 108 + 120 + bits + 20, 3, 1, 0, 0, 0,
+                     1920, 1080, 508, 286, 0, 0, 0, 508000, 285750)
+                ' EMR_STRETCHDIBITS: bounds, destination, source, the BITMAPINFOHEADER at 80, bits at 120, SRCCOPY.
+                Ints(o, 81, 120 + bits, 0, 0, w - 1, h - 1, 0, 0, 0, 0, w, h, 80, 40, 120, bits, 0, &HCC0020, w, h,
+                     40, w, h, &H200001, 0, bits, 0, 0, 0, 0)
+                Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppRgb)
+                Dim row(w * 4 - 1) As Byte
+                For y As Integer = h - 1 To 0 Step -1 ' bottom-up rows
+                    Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, row, 0, row.Length)
+                    o.Write(row)
+                Next
+                bmp.UnlockBits(data)
+                Ints(o, 14, 20, 0, 16, 20) ' EMR_EOF
+            End Using
+        End Sub
+
+        Private Shared Sub Ints(o As BinaryWriter, ParamArray v As Integer())
+            Array.ForEach(v, Sub(x) o.Write(x))
         End Sub
 
         ''' <summary>What lies at (x, y) in the last drawing: a data point, a legend item or the legend.</summary>
