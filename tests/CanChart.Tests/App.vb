@@ -61,9 +61,10 @@ Public Module App
     End Sub
 
     ' Puts a table on the clipboard as Excel copies it (TAB between cells, CRLF after each row)
-    ' and presses 貼り付け; returns the messages shown.
+    ' and presses 貼り付け on the data tab; returns the messages shown.
     Public Function PasteTable(ParamArray rows() As String) As List(Of String)
         Return Run(Sub()
+                       Forms.frm_Main.Tab_Main.SelectedIndex = 0   ' the data tab, where 貼り付け is
                        Clipboard.SetText(String.Join(vbCrLf, rows).Replace(","c, vbTab) & vbCrLf)
                        Forms.frm_Main.btn_Paste.PerformClick()
                    End Sub)
