@@ -30,11 +30,10 @@ Public Module App
         settings("Internet_Check_Url") = "http://127.0.0.1:8000/"
         settings("SendMail_Smtp_Host") = "127.0.0.1"
         settings("SendMail_Smtp_Port") = 8587
+        Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler closer.Tick, AddressOf CloseMessageBoxes
         Dim ui As New Thread(
             Sub()
-                Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}
-                AddHandler closer.Tick, AddressOf CloseMessageBoxes
-                closer.Start()
                 CanChart.Startup_Module.Main()
             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
@@ -46,7 +45,8 @@ Public Module App
             Thread.Sleep(200)
             If Application.OpenForms.Count > 0 Then MainForm = Application.OpenForms(0)
         Loop
-        MainForm.Invoke(New Action(Sub() Return))
+        ' The closer starts only now: a tick reaches App, whose start (this constructor) must be over.
+        MainForm.Invoke(New Action(AddressOf closer.Start))
     End Sub
 
     Private Sub CloseMessageBoxes(sender As Object, e As EventArgs)
