@@ -332,7 +332,7 @@ Public Class cls_Variables
         My.Forms.frm_Chart_Settings.cmb_Each_BorderStyle.SelectedIndex = sv_Each_BorderStyleIdx '枠線スタイルindex
         My.Forms.frm_Chart_Settings.cmb_Each_MarkerStyle.SelectedIndex = sv_Each_MarkerStyleIdx 'マーカースタイルindex
 
-        sv_Each_MarkerSizeIdx = My.Forms.frm_Chart_Settings.cmb_Each_MarkerSize.SelectedIndex
+        My.Forms.frm_Chart_Settings.cmb_Each_MarkerSize.SelectedIndex = sv_Each_MarkerSizeIdx
 
         If sv_Axis_Min_Auto = True Then '軸の最小値index
             My.Forms.frm_Chart_Settings.rbt_Axis_Min_Auto.Checked = True

@@ -533,7 +533,7 @@ Partial Public Class frm_Chart_Settings
         Dim i As Integer = cmb_Each_SeriesName.SelectedIndex
         frm_Main.Chart1.Series(i).MarkerSize = cmb_Each_MarkerSize.SelectedItem
 
-        cls_Variables.sv_Each_MarkerSizeIdx = cmb_Each_MarkerSize.SelectedItem
+        cls_Variables.sv_Each_MarkerSizeIdx = cmb_Each_MarkerSize.SelectedIndex
     End Sub
 
     Private Sub btn_Each_MarkerColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_MarkerBorderColor.Click
