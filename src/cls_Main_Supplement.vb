@@ -198,7 +198,7 @@ Public Class cls_Main_Supplement
     End Sub
     Public Sub prc_Check_Chart_Direction()
         frm_Main.is_Error_Exist = False
-        cls_Chart.Each_ChartType_Name = frm_Chart_Settings.aryChartType(frm_Chart_Settings.cmb_Each_SeriesName.SelectedIndex, 0)
+        cls_Chart.Each_ChartType_Name = frm_Chart_Settings.aryChartType(frm_Chart_Settings.cmb_Each_ChartType.SelectedIndex, 0)
         cls_Chart.Each_ChartType_Direction = frm_Chart_Settings.aryChartType(frm_Chart_Settings.cmb_Each_ChartType.SelectedIndex, 1)
         '　基本のチャート方向と一致するか確認
         If cls_Chart.All_ChartType_Direction <> cls_Chart.Each_ChartType_Direction Then
