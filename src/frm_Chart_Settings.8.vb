@@ -82,8 +82,8 @@ Partial Public Class frm_Chart_Settings
 
     End Sub
     ''' <summary>
-    ''' Moves zoom, cursor selection and scrollbar to the newly checked axis, records the axis, then
-    ''' refills the range boxes.
+    ''' Refills the range boxes for the newly checked axis, then moves zoom, cursor selection and
+    ''' scrollbar to it (with those bounds) and records the axis.
     ''' </summary>
     Private Sub rbt_Zoom_Axis_X_CheckedChanged(sender As Object, e As EventArgs) Handles rbt_Zoom_Axis_X.CheckedChanged
 
@@ -92,6 +92,8 @@ Partial Public Class frm_Chart_Settings
             cls_MsgBox.disp_Info_Msg("この機能は「プロフェッショナル版」専用です。" & vbCr & "「スタンダード版」ではご利用頂けません。")
             Exit Sub
         End If
+
+        prc_AutoSet_ZoomRange()
 
         If rbt_Zoom_Axis_X.Checked = True Then      'ズーム軸が「X軸」ならば
             prc_Enable_Zoom_X()
@@ -103,8 +105,6 @@ Partial Public Class frm_Chart_Settings
             prc_Reset_Zoom_X()
             cls_Variables.sv_Zoom_Axis = "Y"
         End If
-
-        prc_AutoSet_ZoomRange()
 
         ' If neither box received a value, zoom is switched off on both axes rather than left
         ' without bounds.
