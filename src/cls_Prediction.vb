@@ -19,10 +19,10 @@ Public Class cls_Prediction : Inherits frm_Chart_Settings
     With frm_Main
       If frm_Chart_Settings.chk_MovingAverage_Simple.Checked Then
         ' Only the simple average writes output. The period comes from cls_Variables, and the
-        ' formula reads the Y2 values of the input series and writes the averages into the Y
+        ' formula reads the Y values of the first series and writes the averages into the Y
         ' values of Series2.
         .Chart1.DataManipulator.FinancialFormula(DataVisualization.Charting.FinancialFormula.MovingAverage, cls_Variables.sv_cmb_MovingAverage_Period,
-                                                 "Series(0):Y2", "Series2:Y")
+                                                 .Chart1.Series(0).Name, "Series2:Y")
       End If
       If frm_Chart_Settings.chk_MovingAverage_Exponential.Checked Then
       End If
