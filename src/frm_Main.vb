@@ -1500,6 +1500,10 @@ Public Class frm_Main
                     Me.MouseDown_Element = "Legends"
                     prc_MouseDown_Get_Info()
 
+                Case ChartElementType.DataPoint
+
+                    ' 数値書き換え：ドラッグする点を選び、値ラベルを「表示」に（MouseMove・MouseUp が使う）
+                    If is_License_Professional AndAlso frm_Chart_Settings.chk_Change_PointValue_Yes.Checked Then selectedDataPoint = htr.Object : selectedDataPoint.IsValueShownAsLabel = True
 
             End Select
 
