@@ -61,12 +61,37 @@ Public Module App
     End Sub
 
     ' Puts a table on the clipboard as Excel copies it (TAB between cells, CRLF after each row)
-    ' and presses 貼り付け; returns the messages shown.
+    ' and presses 貼り付け on the data tab; returns the messages shown.
     Public Function PasteTable(ParamArray rows() As String) As List(Of String)
         Return Run(Sub()
+                       Forms.frm_Main.Tab_Main.SelectedIndex = 0   ' the data tab, where 貼り付け is
                        Clipboard.SetText(String.Join(vbCrLf, rows).Replace(","c, vbTab) & vbCrLf)
                        Forms.frm_Main.btn_Paste.PerformClick()
                    End Sub)
+    End Function
+
+    ' Clicks while a timer on the UI thread waits for the modal dialog, runs inDialog in it and closes it;
+    ' returns the messages shown.
+    Public Function ClickWithDialog(click As Action, dialog As Func(Of Form), inDialog As Action) As List(Of String)
+        Dim failed As Exception = Nothing
+        Dim shown = App.Run(Sub()
+                                Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+                                AddHandler t.Tick, Sub()
+                                                       If Not dialog().Visible Then Return
+                                                       t.Stop()
+                                                       Try
+                                                           inDialog()
+                                                       Catch ex As Exception
+                                                           failed = ex
+                                                       End Try
+                                                       If dialog().Visible Then dialog().Close()
+                                                   End Sub
+                                t.Start()
+                                click()
+                                t.Dispose()
+                            End Sub)
+        If failed IsNot Nothing Then Throw failed
+        Return shown
     End Function
 
     ' Mono's message loop can miss a message posted while the thread is busy: each wait posts another.
