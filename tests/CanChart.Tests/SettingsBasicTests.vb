@@ -222,24 +222,27 @@ Public Class SettingsBasicTests
         Assert.Equal("6 12,6 12,6 12", Series(Function(x) x.BorderWidth & " " & x.MarkerSize))
     End Sub
 
-    ' The 注釈・予測 tab is in a reopened settings window (the first one has it removed at start).
+    ' The program removes the 注釈・予測 tab from the window, so its buttons are clicked by raising
+    ' their Click event.
+    Private Shared Sub Click(b As Button)
+        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(b, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub Annotations_are_added_styled_coloured_and_deleted()
         NewChart()
-        Reopen()
         Dim names = Function() UI(Function() String.Join(",", C.Annotations.Select(Function(a) a.Name & " " & DirectCast(a, CalloutAnnotation).CalloutStyle.ToString())))
-        Dim shown = WithDialog(Sub()
-                                   S.Tab_Settings.SelectedIndex = 4
-                                   S.cmb_AnnotationStyle.SelectedIndex = 1
-                                   S.btn_Annotation_Font.PerformClick()
-                                   S.btn_Annotation_BackColor.PerformClick()
-                                   S.btn_Delete_Annotation.PerformClick()
-                               End Sub)
+        Dim shown = App.Run(Sub()
+                                S.cmb_AnnotationStyle.SelectedIndex = 1
+                                Click(S.btn_Annotation_Font)
+                                Click(S.btn_Annotation_BackColor)
+                                Click(S.btn_Delete_Annotation)
+                            End Sub)
         Assert.Equal(Enumerable.Repeat(NoAnnotation, 4), shown)
 
         App.Run(Sub()
                     For i = 1 To 3
-                        S.btn_Add_Annotation.PerformClick()
+                        Click(S.btn_Add_Annotation)
                     Next
                 End Sub)
         Assert.Equal("注釈-1 Rectangle,注釈-2 Rectangle,注釈-3 Rectangle", names())
@@ -249,7 +252,7 @@ Public Class SettingsBasicTests
         ' Deleting the second one; the style then goes to the one now second in the list.
         shown = App.Run(Sub()
                             S.cmb_Annotation.SelectedIndex = 1
-                            S.btn_Delete_Annotation.PerformClick()
+                            Click(S.btn_Delete_Annotation)
                             S.cmb_Annotation.SelectedIndex = 1
                             S.cmb_AnnotationStyle.SelectedIndex = 2
                             S.ColorDialog1.Color = Color.Pink
@@ -258,15 +261,23 @@ Public Class SettingsBasicTests
                         End Sub)
         Assert.Equal({"確認: 「注釈-2」を削除しますか？"}, shown)
         Assert.Equal("注釈-1 Rectangle,注釈-3 Ellipse", names())
-        WithDialog(Sub() S.btn_Annotation_BackColor.PerformClick())
-        WithDialog(Sub() S.btn_Annotation_Font.PerformClick())
+        WithDialog(Sub() Click(S.btn_Annotation_BackColor))
+        WithDialog(Sub() Click(S.btn_Annotation_Font))
         Assert.Equal("Pink DejaVu Sans 12 Purple", UI(Function() C.Annotations(1).BackColor.Name & " " & C.Annotations(1).Font.Name & " " &
                                                                 C.Annotations(1).Font.Size & " " & C.Annotations(1).ForeColor.Name))
+
+        ' In a reopened window (a new one, with no annotation array of its own yet) the style still goes to the chart.
+        Reopen()
+        App.Run(Sub()
+                    S.cmb_Annotation.SelectedIndex = 0
+                    S.cmb_AnnotationStyle.SelectedIndex = 1
+                End Sub)
+        Assert.Equal("注釈-1 Cloud,注釈-3 Ellipse", names())
 
         ' At most 100.
         shown = App.Run(Sub()
                             For i = 1 To 99
-                                S.btn_Add_Annotation.PerformClick()
+                                Click(S.btn_Add_Annotation)
                             Next
                         End Sub)
         Assert.Equal({"エラー: 追加できる注釈は 100個までです。" & vbCr & "これ以上、追加することはできません。"}, shown)
