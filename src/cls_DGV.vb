@@ -187,6 +187,7 @@ Public Class cls_DGV
                     .dgv_Chart.Columns(cnt).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 End If
             Next
+            .dgv_Chart.AutoResizeColumns() ' Mono sizes a new table's columns by their headers only
         End With
     End Sub
 
@@ -873,7 +874,7 @@ Public Class cls_DGV
             ' example. It is dropped from the grid right after binding.
             frm_Main.dgv_Chart.DataSource = frm_Main.dTable
             '最後に項目行（１行目）を削除
-            frm_Main.dgv_Chart.Rows.RemoveAt(0)
+            frm_Main.dTable.Rows.RemoveAt(0) ' from the bound table: Mono's grid drops its own last row instead
 
             '列名用の配列を初期化
             ReDim frm_Main.aryColName(frm_Main.dTable.Columns.Count - 1)

@@ -245,6 +245,8 @@ Public Class cls_Summary : Inherits frm_Main
     ' ➍dTable のセットアップ
     ' ・列名をセットする
     ' ・行キーをセットする
+    ' With one key the sums table is already one row per key: it becomes dTable as it is.
+    If Not frm_Main.chk_IsSecondKey.Checked Then frm_Main.dTable = dTable_Sum : prc_Conv_Step_4() : Exit Sub
     prc_Conv_Step_1()
 
     ' Step 1 sets is_Error_Exist, so its failure stops every later step.

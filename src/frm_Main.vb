@@ -968,7 +968,7 @@ Public Class frm_Main
         Dim total As Boolean = False
         Dim i As Integer
         For i = 1 To dgv_Chart.ColumnCount - 1
-            If IsDBNull(dgv_Chart.Item(1, i).Value) Then
+            If IsDBNull(dgv_Chart.Item(i, 0).Value) Then ' column i of the first row
             Else
                 total = True
                 Exit For
