@@ -103,6 +103,12 @@ Public Class frm_DGV_Editor
         Me.ResumeLayout()
     End Sub
 
+    ' Mono's grid raises no RowHeaderMouseClick; a click on a row header is passed on from here.
+    Private Sub dgv_Edit_MouseClick(sender As Object, e As MouseEventArgs) Handles dgv_Edit.MouseClick
+        Dim hit = dgv_Edit.HitTest(e.X, e.Y)
+        If hit.Type = DataGridViewHitTestType.RowHeader AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then dgv_Edit_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
+    End Sub
+
     Private Sub dgv_Edit_ColumnHeaderMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles dgv_Edit.ColumnHeaderMouseClick
         Me.SuspendLayout()
 
@@ -242,6 +248,7 @@ Public Class frm_DGV_Editor
                 prc_Exclude_Duplicated_ColumnName()                 ' 重複する場合、列名を変更する
 
                 dTable_Copy.Columns(myCol).ColumnName = cellData    ' DataTableに列見出し名を埋め込む
+                dgv_Edit.Columns(myCol).HeaderText = cellData       ' Mono's grid keeps the old header text
 
             Next
         End If
@@ -282,9 +289,8 @@ Public Class frm_DGV_Editor
         End If
         dTable_Copy.AcceptChanges()                             ' DataTable のデータを確定
 
-        ' Only the current name of the column at the same index is compared. If it matches, "col_"
-        ' is put in front.
-        If cellData = dTable_Copy.Columns(myCol).ColumnName Then    ' 列名がすでにシート上にある場合
+        ' A name any column already has gets "col_" in front.
+        If dTable_Copy.Columns.Contains(cellData) Then    ' 列名がすでにシート上にある場合
             cellData = "col_" & cls_Functions.fnc_ColumnNameR(myCol + 1)
         End If
         dTable_Copy.AcceptChanges()                                 ' DataTable のデータを確定
@@ -309,6 +315,7 @@ Public Class frm_DGV_Editor
             NewColumnName = "#" & NewColumnName
         End If
 
+        If dTable_Copy.Columns.Contains(NewColumnName) Then cls_MsgBox.disp_Err_Msg("重複する列名があります。") : Exit Sub
         dgv_Edit.Columns(Column_Selected).HeaderText = NewColumnName
         ' Header text and DataTable column name are both set so the grid and the saved table
         ' agree.
@@ -344,6 +351,8 @@ Public Class frm_DGV_Editor
             ' DataSource is cleared first so the grid regenerates its columns for the new table.
             frm_Main.dgv_Chart.DataSource = Nothing
             frm_Main.dgv_Chart.DataSource = frm_Main.dTable
+            frm_Main.dgv_Chart.AutoResizeColumns() ' Mono sizes new columns by their headers only
+            frm_Main.lbl_RowCol_Cnt.Text = "行数:" & Format(frm_Main.dTable.Rows.Count, "#,##0") & "  列数:" & Format(frm_Main.dTable.Columns.Count, "#,##0")
             frm_Main.btn_Create_Chart.Enabled = True
             frm_Main.btn_Export_Excel.Enabled = True
 
