@@ -196,6 +196,8 @@ Public Class frm_DGV_Editor
                     ' reordered.
                     If cls_MsgBox.disp_YesNo_Msg("「" & dgv_Edit.Columns(Column_Selected).Name & "」の列を削除しますか？", False) = True Then
                         dTable_Copy.Columns.RemoveAt(Column_Selected)                                           ' その列を削除
+                        dgv_Edit.DataSource = Nothing : dgv_Edit.DataSource = dTable_Copy : dgv_Edit.AutoResizeColumns()   ' Mono's grid keeps the removed column until it is bound again
+                        frm_DGV_Editor_Shown(sender, e)                                     ' the new columns are made unsortable again
                         prc_Display_RowNumber()
                         btn_Delete.Enabled = False                                                              ' 行／列の削除ボタンの使用禁止
                     End If

@@ -93,10 +93,12 @@ Public Class EditTests
         Assert.False(enabled)
     End Sub
 
-    ' Raises a grid's protected mouse event as a click on a header would.
-    Private Shared Sub ClickHeader(grid As DataGridView, eventName As String, col As Integer, row As Integer)
-        GetType(DataGridView).GetMethod("On" & eventName, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
-            grid, {New DataGridViewCellMouseEventArgs(col, row, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+    ' Clicks a row header (col -1) or a column header (row -1) as the mouse does, through the grid's MouseClick.
+    Private Shared Sub ClickHeader(grid As DataGridView, col As Integer, row As Integer)
+        Dim x = If(col < 0, grid.RowHeadersWidth \ 2, grid.GetColumnDisplayRectangle(col, True).X + 5)
+        Dim y = If(row < 0, grid.ColumnHeadersHeight \ 2, grid.GetRowDisplayRectangle(row, True).Y + 5)
+        GetType(DataGridView).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
+            grid, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
     End Sub
 
     ' Clicks the button, answering the InputBox it shows with text.
@@ -112,6 +114,55 @@ Public Class EditTests
         t.Start()
         button.PerformClick()
         t.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Editor_deletes_moves_headers_renames_adds_and_saves()
+        App.PasteTable("月,東京,大阪,名古屋", "1月,10,10,30", "2月,12,22,32", "3月,15,18,38")
+        Dim failed As Exception = Nothing, steps As New List(Of String), deleteEnabled = True
+        Dim shown = App.Run(
+            Sub()
+                Dim t As New Timer With {.Interval = 50}
+                AddHandler t.Tick,
+                    Sub()
+                        Dim ed = Forms.frm_DGV_Editor
+                        If Not ed.Visible Then Return
+                        t.Stop()
+                        Try
+                            deleteEnabled = ed.btn_Delete.Enabled
+                            ed.btn_Modify_ColumnHeader.PerformClick()             ' nothing chosen
+                            ClickHeader(ed.dgv_Edit, -1, 1) : ed.btn_Delete.PerformClick()
+                            ClickHeader(ed.dgv_Edit, 3, -1) : ed.btn_Delete.PerformClick()
+                            steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
+                            ed.btn_Change_Data_to_Header.PerformClick()            ' 1月,10,10: the second 10 is renamed
+                            steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
+                            ed.btn_Change_Header_to_Data.PerformClick()
+                            ClickHeader(ed.dgv_Edit, 2, -1)
+                            ClickAnswering(ed.btn_Modify_ColumnHeader, "1月")      ' a repeated header
+                            ClickAnswering(ed.btn_Modify_ColumnHeader, "大阪")
+                            ed.btn_Add_Row.PerformClick()
+                            steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
+                            ed.btn_Save.PerformClick()
+                        Catch ex As Exception
+                            failed = ex
+                        End Try
+                        If ed.Visible Then ed.Close()
+                    End Sub
+                t.Start()
+                Forms.frm_Main.btn_DGV_Editor.PerformClick()
+                t.Dispose()
+                steps.Add(String.Join(",", Cells(Forms.frm_Main.dgv_Chart)))
+                steps.Add(Forms.frm_Main.lbl_RowCol_Cnt.Text)
+            End Sub)
+        If failed IsNot Nothing Then Throw failed
+        Assert.False(deleteEnabled)
+        Assert.Equal({"月|東京|大阪,1月|10|10,3月|15|18",
+                      "1月|10|col_C,3月|15|18",
+                      "1月|10|大阪,1月|10|col_C,3月|15|18,||",
+                      "1月|10|大阪,1月|10|col_C,3月|15|18",
+                      "行数:2  列数:3"}, steps)
+        Assert.Equal({"情報: 列名を編集するには、「列見出し」を選択してください。", "エラー: 重複する列名があります。"},
+                     shown.Where(Function(m) Not m.StartsWith("確認: ") AndAlso Not m.StartsWith("情報: １行目を列見出しにしました")))
     End Sub
 
     <Fact>
