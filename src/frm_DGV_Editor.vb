@@ -250,7 +250,7 @@ Public Class frm_DGV_Editor
                 prc_Exclude_Duplicated_ColumnName()                 ' 重複する場合、列名を変更する
 
                 dTable_Copy.Columns(myCol).ColumnName = cellData    ' DataTableに列見出し名を埋め込む
-                dgv_Edit.Columns(myCol).HeaderText = cellData       ' Mono's grid keeps the old header text
+                dgv_Edit.Columns(myCol).HeaderText = cellData : dgv_Edit.Columns(myCol).Name = cellData     ' Mono's grid keeps the old header text and name
 
             Next
         End If
@@ -319,6 +319,7 @@ Public Class frm_DGV_Editor
 
         If dTable_Copy.Columns.Contains(NewColumnName) Then cls_MsgBox.disp_Err_Msg("重複する列名があります。") : Exit Sub
         dgv_Edit.Columns(Column_Selected).HeaderText = NewColumnName
+        dgv_Edit.Columns(Column_Selected).Name = NewColumnName      ' the messages name the column by it; Mono's grid keeps the old one
         ' Header text and DataTable column name are both set so the grid and the saved table
         ' agree.
         dTable_Copy.Columns(Column_Selected).ColumnName = NewColumnName

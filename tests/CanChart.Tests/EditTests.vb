@@ -137,7 +137,7 @@ Public Class EditTests
                             ed.btn_Change_Data_to_Header.PerformClick()            ' 1月,10,10: the second 10 is renamed
                             steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
                             ed.btn_Change_Header_to_Data.PerformClick()
-                            ClickHeader(ed.dgv_Edit, 2, -1)
+                            ClickHeader(ed.dgv_Edit, 2, -1) : steps.Add(ed.lbl_Msg.Text)
                             ClickAnswering(ed.btn_Modify_ColumnHeader, "1月")      ' a repeated header
                             ClickAnswering(ed.btn_Modify_ColumnHeader, "大阪")
                             ed.btn_Add_Row.PerformClick()
@@ -158,6 +158,7 @@ Public Class EditTests
         Assert.False(deleteEnabled)
         Assert.Equal({"月|東京|大阪,1月|10|10,3月|15|18",
                       "1月|10|col_C,3月|15|18",
+                      "「col_C」の列を削除するなら［行／列の削除］ボタンをクリックします。",
                       "1月|10|大阪,1月|10|col_C,3月|15|18,||",
                       "1月|10|大阪,1月|10|col_C,3月|15|18",
                       "行数:2  列数:3"}, steps)
