@@ -103,7 +103,7 @@ Public Class frm_DGV_Editor
         Me.ResumeLayout()
     End Sub
 
-    ' Mono's grid raises no RowHeaderMouseClick; a click on a row header is passed on from here.
+    ' Mono の DGV は RowHeaderMouseClick を起こさないので、行見出しのクリックをここから渡す
     Private Sub dgv_Edit_MouseClick(sender As Object, e As MouseEventArgs) Handles dgv_Edit.MouseClick
         Dim hit = dgv_Edit.HitTest(e.X, e.Y)
         If hit.Type = DataGridViewHitTestType.RowHeader AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then dgv_Edit_RowHeaderMouseClick(sender, New DataGridViewCellMouseEventArgs(-1, hit.RowIndex, e.X, e.Y, e))
@@ -196,9 +196,8 @@ Public Class frm_DGV_Editor
                     ' reordered.
                     If cls_MsgBox.disp_YesNo_Msg("「" & dgv_Edit.Columns(Column_Selected).Name & "」の列を削除しますか？", False) = True Then
                         dTable_Copy.Columns.RemoveAt(Column_Selected)                                           ' その列を削除
-                        dgv_Edit.DataSource = Nothing : dgv_Edit.DataSource = dTable_Copy : dgv_Edit.AutoResizeColumns()   ' Mono's grid keeps the removed column until it is bound again
-                        frm_DGV_Editor_Shown(sender, e)                                     ' the new columns are made unsortable again
-                        prc_Display_RowNumber()
+                        dgv_Edit.DataSource = Nothing : dgv_Edit.DataSource = dTable_Copy : dgv_Edit.AutoResizeColumns()   ' Mono の DGV は削除した列を残すので、バインドし直す
+                        frm_DGV_Editor_Shown(sender, e)                                                         ' 行数を表示、作り直された列のソートの禁止
                         btn_Delete.Enabled = False                                                              ' 行／列の削除ボタンの使用禁止
                     End If
                 End If
@@ -250,7 +249,7 @@ Public Class frm_DGV_Editor
                 prc_Exclude_Duplicated_ColumnName()                 ' 重複する場合、列名を変更する
 
                 dTable_Copy.Columns(myCol).ColumnName = cellData    ' DataTableに列見出し名を埋め込む
-                dgv_Edit.Columns(myCol).HeaderText = cellData : dgv_Edit.Columns(myCol).Name = cellData     ' Mono's grid keeps the old header text and name
+                dgv_Edit.Columns(myCol).HeaderText = cellData : dgv_Edit.Columns(myCol).Name = cellData     ' Mono の DGV は元の列見出し・列名のまま
 
             Next
         End If
@@ -319,7 +318,7 @@ Public Class frm_DGV_Editor
 
         If dTable_Copy.Columns.Contains(NewColumnName) Then cls_MsgBox.disp_Err_Msg("重複する列名があります。") : Exit Sub
         dgv_Edit.Columns(Column_Selected).HeaderText = NewColumnName
-        dgv_Edit.Columns(Column_Selected).Name = NewColumnName      ' the messages name the column by it; Mono's grid keeps the old one
+        dgv_Edit.Columns(Column_Selected).Name = NewColumnName      ' メッセージは Name で列を示す（Mono の DGV は元の列名のまま）
         ' Header text and DataTable column name are both set so the grid and the saved table
         ' agree.
         dTable_Copy.Columns(Column_Selected).ColumnName = NewColumnName
