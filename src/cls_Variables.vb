@@ -225,7 +225,7 @@ Public Class cls_Variables
         My.Forms.frm_Chart_Settings.cmb_Drawing_Style.SelectedIndex = sv_DrawingStyleIdx '描画スタイルindex
         My.Forms.frm_Chart_Settings.cmb_ColorPalette.SelectedIndex = sv_SeriesColorPalleteIdx '配色パターンindex
 
-        My.Forms.frm_Chart_Settings.cmb_Each_SeriesName.SelectedIndex = sv_Each_SeriesNameIdx
+        My.Forms.frm_Chart_Settings.cmb_SeriesName.SelectedIndex = sv_Each_SeriesNameIdx
 
         If sv_DataLabel_Display = True Then
             My.Forms.frm_Chart_Settings.chk_DataLabel_Display.Checked = True

@@ -695,6 +695,7 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Axis_Min_Manual.Text = "指定"
         Me.txt_Axis_Min_Value.Location = New Point(108, 1)
         Me.txt_Axis_Min_Value.Size = New Size(76, 24)
+        Me.txt_Axis_Min_Value.Enabled = False
         Me.Panel7.Controls.AddRange(New Control() {Me.rbt_Axis_Min_Auto, Me.rbt_Axis_Min_Manual, Me.txt_Axis_Min_Value})
         Me.Label24.AutoSize = True
         Me.Label24.Location = New Point(6, 49)
@@ -709,6 +710,7 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Axis_Max_Manual.Text = "指定"
         Me.txt_Axis_Max_Value.Location = New Point(108, 1)
         Me.txt_Axis_Max_Value.Size = New Size(76, 24)
+        Me.txt_Axis_Max_Value.Enabled = False
         Me.Panel11.Controls.AddRange(New Control() {Me.rbt_Axis_Max_Auto, Me.rbt_Axis_Max_Manual, Me.txt_Axis_Max_Value})
         Me.Label45.AutoSize = True
         Me.Label45.Location = New Point(6, 75)
@@ -723,6 +725,7 @@ Partial Public Class frm_Chart_Settings
         Me.rbt_Axis_Interval_Manual.Text = "指定"
         Me.txt_Axis_Interval_Value.Location = New Point(108, 1)
         Me.txt_Axis_Interval_Value.Size = New Size(76, 24)
+        Me.txt_Axis_Interval_Value.Enabled = False
         Me.Panel12.Controls.AddRange(New Control() {Me.rbt_Axis_Interval_Auto, Me.rbt_Axis_Interval_Manual, Me.txt_Axis_Interval_Value})
         Me.Label36.AutoSize = True
         Me.Label36.Location = New Point(6, 101)
@@ -736,6 +739,7 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Axis_Logarithmic_Base.DropDownStyle = ComboBoxStyle.DropDownList
         Me.cmb_Axis_Logarithmic_Base.Location = New Point(118, 123)
         Me.cmb_Axis_Logarithmic_Base.Size = New Size(80, 24)
+        Me.cmb_Axis_Logarithmic_Base.Enabled = False
         Me.cmb_Axis_Logarithmic_Base.Items.AddRange(New Object() {10, 5, 3, 2})
         Me.grp_Pro1_Y_Option1.Controls.AddRange(New Control() {Me.Label46, Me.Panel7, Me.Label24, Me.Panel11, Me.Label45, Me.Panel12, Me.Label36, Me.chk_Axis_Logarithmic, Me.Label39, Me.cmb_Axis_Logarithmic_Base})
         'grp_Pro1_Y_Option2
@@ -851,12 +855,14 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_Annotation.DropDownStyle = ComboBoxStyle.DropDownList
         Me.cmb_Annotation.Location = New Point(118, 19)
         Me.cmb_Annotation.Size = New Size(130, 24)
+        Me.cmb_Annotation.Enabled = False
         Me.btn_Add_Annotation.Location = New Point(6, 44)
         Me.btn_Add_Annotation.Size = New Size(110, 25)
         Me.btn_Add_Annotation.Text = "注釈を追加"
         Me.btn_Add_Annotation.BackColor = Color.Gainsboro
         Me.btn_Delete_Annotation.Location = New Point(118, 44)
         Me.btn_Delete_Annotation.Size = New Size(110, 25)
+        Me.btn_Delete_Annotation.Enabled = False
         Me.btn_Delete_Annotation.Text = "注釈を削除"
         Me.btn_Delete_Annotation.BackColor = Color.Gainsboro
         Me.Label10.AutoSize = True
@@ -865,13 +871,16 @@ Partial Public Class frm_Chart_Settings
         Me.cmb_AnnotationStyle.DropDownStyle = ComboBoxStyle.DropDownList
         Me.cmb_AnnotationStyle.Location = New Point(118, 71)
         Me.cmb_AnnotationStyle.Size = New Size(130, 24)
+        Me.cmb_AnnotationStyle.Enabled = False
         Me.cmb_AnnotationStyle.Items.AddRange(New Object() {"線", "雲", "楕円", "遠近", "四角", "角丸四角", "単純な線"})
         Me.btn_Annotation_Font.Location = New Point(6, 96)
         Me.btn_Annotation_Font.Size = New Size(110, 25)
+        Me.btn_Annotation_Font.Enabled = False
         Me.btn_Annotation_Font.Text = "注釈のフォント"
         Me.btn_Annotation_Font.BackColor = Color.Gainsboro
         Me.btn_Annotation_BackColor.Location = New Point(118, 96)
         Me.btn_Annotation_BackColor.Size = New Size(110, 25)
+        Me.btn_Annotation_BackColor.Enabled = False
         Me.btn_Annotation_BackColor.Text = "注釈の背景色"
         Me.btn_Annotation_BackColor.BackColor = Color.Gainsboro
         Me.GroupBox3.Controls.AddRange(New Control() {Me.Label53, Me.cmb_Annotation, Me.btn_Add_Annotation, Me.btn_Delete_Annotation, Me.Label10, Me.cmb_AnnotationStyle, Me.btn_Annotation_Font, Me.btn_Annotation_BackColor})

@@ -333,4 +333,19 @@ Public Class SettingsBasicTests
         App.Run(Sub() S.cmb_ChartType.SelectedIndex = 3)
         Assert.Equal(ChartColorPalette.Fire, UI(Function() C.Palette))
     End Sub
+
+    <Fact>
+    Public Sub Reopened_window_colours_the_first_series_and_keeps_the_axis_range_behind_the_licence_check()
+        NewChart()
+        Reopen()
+        Assert.Equal("0 False False False False", UI(Function() String.Join(" ", S.cmb_SeriesName.SelectedIndex, S.txt_Axis_Min_Value.Enabled,
+                                                                          S.txt_Axis_Max_Value.Enabled, S.txt_Axis_Interval_Value.Enabled,
+                                                                          S.cmb_Axis_Logarithmic_Base.Enabled)))
+        App.Run(Sub()
+                    S.Tab_Settings.SelectedIndex = 1
+                    S.ColorDialog1.Color = Color.Red
+                End Sub)
+        WithDialog(Sub() S.btn_SeriesColorDialog.PerformClick())
+        Assert.Equal(Color.Red, UI(Function() C.Series(0).Color))
+    End Sub
 End Class
