@@ -342,6 +342,7 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.rbt_Axis_Min_Auto.Checked = True
         Else
             My.Forms.frm_Chart_Settings.rbt_Axis_Min_Manual.Checked = True
+            My.Forms.frm_Chart_Settings.txt_Axis_Min_Value.Enabled = True   '指定の時は入力可（イベント無視中のため）
         End If
 
         ' The manual value is written even when Auto is selected, so it is still in the text box
@@ -353,6 +354,7 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.rbt_Axis_Max_Auto.Checked = True
         Else
             My.Forms.frm_Chart_Settings.rbt_Axis_Max_Manual.Checked = True
+            My.Forms.frm_Chart_Settings.txt_Axis_Max_Value.Enabled = True   '指定の時は入力可（イベント無視中のため）
         End If
         My.Forms.frm_Chart_Settings.txt_Axis_Max_Value.Text = sv_Axis_Max_Value '軸の最大値テキスト
 
@@ -360,6 +362,7 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.rbt_Axis_Interval_Auto.Checked = True
         Else
             My.Forms.frm_Chart_Settings.rbt_Axis_Interval_Manual.Checked = True
+            My.Forms.frm_Chart_Settings.txt_Axis_Interval_Value.Enabled = True   '指定の時は入力可（イベント無視中のため）
         End If
 
         ' Like the min and max values, this is written regardless of the Auto choice.
@@ -367,6 +370,7 @@ Public Class cls_Variables
 
         If sv_Axis_Logarithmic_YesNo = True Then '軸の対数を表示する。しないindex
             My.Forms.frm_Chart_Settings.chk_Axis_Logarithmic.Checked = True
+            My.Forms.frm_Chart_Settings.cmb_Axis_Logarithmic_Base.Enabled = True   '対数表示の時は基数を選択可
         Else
             My.Forms.frm_Chart_Settings.chk_Axis_Logarithmic.Checked = False
         End If

@@ -233,13 +233,14 @@ Public Class SettingsSeriesAxisTests
                     kept = String.Join(" ", .Visible, .cmb_Each_ChartType.SelectedIndex, .cmb_Each_BorderWidth.SelectedIndex, .cmb_Each_BorderStyle.SelectedIndex,
                                        .cmb_Each_MarkerStyle.SelectedIndex, .cmb_Each_MarkerSize.SelectedIndex, .rbt_Each_Series_Hidden.Checked,
                                        .rbt_Axis_Min_Manual.Checked, .txt_Axis_Min_Value.Text, .rbt_Axis_Interval_Manual.Checked, .txt_Axis_Interval_Value.Text,
-                                       .chk_Axis_Logarithmic.Checked, .cmb_Axis_Logarithmic_Base.Text, .rbt_Zoom_Yes.Checked, .rbt_Zoom_Axis_X.Checked,
+                                       .chk_Axis_Logarithmic.Checked, .cmb_Axis_Logarithmic_Base.Text,
+                                       .txt_Axis_Min_Value.Enabled, .txt_Axis_Max_Value.Enabled, .txt_Axis_Interval_Value.Enabled, .cmb_Axis_Logarithmic_Base.Enabled, .rbt_Zoom_Yes.Checked, .rbt_Zoom_Axis_X.Checked,
                                        .cmb_ScrollBar_Size.Text, .chk_Change_PointValue_Yes.Checked)
                 End With
             End Sub)
         Assert.True(buttonAfterClose)
         Assert.False(sameWindow)
-        Assert.Equal("True 3 2 2 3 5 True True 10 True 5 True 10 True True 24 True", kept)
+        Assert.Equal("True 3 2 2 3 5 True True 10 True 5 True 10 True False True True True True 24 True", kept)
     End Sub
 
     <Fact>
