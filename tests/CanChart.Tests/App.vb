@@ -77,7 +77,8 @@ Public Module App
         Dim shown = App.Run(Sub()
                                 Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
                                 AddHandler t.Tick, Sub()
-                                                       If Not dialog().Visible Then Return
+                                                       ' Not while a message box is up: a form's Load can show one before the form's own loop runs.
+                                                       If Not dialog().Visible OrElse Application.OpenForms.Cast(Of Form).Any(Function(f) f.GetType().Name = "MessageBoxForm") Then Return
                                                        t.Stop()
                                                        Try
                                                            inDialog()
