@@ -70,9 +70,9 @@ Partial Public Class frm_Chart_Settings
 
         If rbt_Zoom_Axis_X.Checked = True Then       'ズーム軸が「X軸」ならば    開始を「1」、終了を「データ数」とする
             txt_Zoom_From.Text = 1
-            ' The X range runs from 1 to the number of series in Chart1. With 3 series the boxes
-            ' read 1 and 3.
-            txt_Zoom_To.Text = frm_Main.Chart1.Series.Count
+            ' The X range runs from 1 to the number of data points of the first series. With 8
+            ' points the boxes read 1 and 8.
+            txt_Zoom_To.Text = frm_Main.Chart1.Series(0).Points.Count
         Else                                        'ズーム軸が「Y軸」ならば    表の「最小値」と「最大値」を適用する
             txt_Zoom_From.Text = cls_DGV.minValue
             txt_Zoom_To.Text = cls_DGV.maxValue
@@ -130,6 +130,10 @@ Partial Public Class frm_Chart_Settings
             cls_MsgBox.disp_Err_Msg("開始値が未入力です。" & vbCr &
                                     "入力して下さい。")
 
+        ElseIf Len(txt_Zoom_To.Text) = 0 Then
+            cls_MsgBox.disp_Err_Msg("終了値が未入力です。" & vbCr &
+                                    "入力して下さい。")
+
         ElseIf CLng(txt_Zoom_From.Text) >= CLng(txt_Zoom_To.Text) Then
             cls_MsgBox.disp_Err_Msg("開始値が終了値よりも大きいか等しくなっています。" & vbCr &
                                     "訂正して下さい。")
@@ -159,6 +163,10 @@ Partial Public Class frm_Chart_Settings
 
         If Len(txt_Zoom_To.Text) = 0 Then
             cls_MsgBox.disp_Err_Msg("終了値が未入力です。" & vbCr &
+                                    "入力して下さい。")
+
+        ElseIf Len(txt_Zoom_From.Text) = 0 Then
+            cls_MsgBox.disp_Err_Msg("開始値が未入力です。" & vbCr &
                                     "入力して下さい。")
 
         ElseIf CLng(txt_Zoom_From.Text) >= CLng(txt_Zoom_To.Text) Then

@@ -177,12 +177,14 @@ Public Class SettingsSeriesAxisTests
             F.rbt_Zoom_Yes.Checked = True ' on the Y axis, over the table's range
             Chart.Refresh()
             yRange = Chart.ChartAreas(0).AxisY.Minimum & ".." & Chart.ChartAreas(0).AxisY.Maximum
-            F.rbt_Zoom_Axis_X.Checked = True ' from 1 to the number of series
+            F.rbt_Zoom_Axis_X.Checked = True ' from 1 to the number of points
             Chart.Refresh()
             boxes = F.txt_Zoom_From.Text & ".." & F.txt_Zoom_To.Text & " " & Chart.ChartAreas(0).AxisX.Minimum & ".." & Chart.ChartAreas(0).AxisX.Maximum
-            F.txt_Zoom_From.Text = "3" : Enter(F.txt_Zoom_From)
-            F.txt_Zoom_To.Text = "2" : Enter(F.txt_Zoom_To)
+            F.txt_Zoom_From.Text = "8" : Enter(F.txt_Zoom_From)
+            F.txt_Zoom_From.Text = "3" : F.txt_Zoom_To.Text = "2" : Enter(F.txt_Zoom_To)
+            F.txt_Zoom_To.Text = "" : Enter(F.txt_Zoom_From)
             F.txt_Zoom_To.Text = "4" : Enter(F.txt_Zoom_To)
+            F.txt_Zoom_From.Text = "" : Enter(F.txt_Zoom_To)
             F.txt_Zoom_From.Text = "2" : Enter(F.txt_Zoom_From)
             Chart.Refresh()
             xRange = Chart.ChartAreas(0).AxisX.Minimum & ".." & Chart.ChartAreas(0).AxisX.Maximum
@@ -193,9 +195,10 @@ Public Class SettingsSeriesAxisTests
             off = Chart.ChartAreas(0).AxisX.ScaleView.Zoomable & " " & Chart.ChartAreas(0).AxisX.Maximum
         End Sub)
         Assert.Equal({"エラー: 開始値が終了値よりも大きいか等しくなっています。" & vbCr & "訂正して下さい。",
-                      "エラー: 終了値が開始値よりも小さいか等しくなっています。" & vbCr & "訂正して下さい。"}, shown)
+                      "エラー: 終了値が開始値よりも小さいか等しくなっています。" & vbCr & "訂正して下さい。",
+                      "エラー: 終了値が未入力です。" & vbCr & "入力して下さい。", "エラー: 開始値が未入力です。" & vbCr & "入力して下さい。"}, shown)
         Assert.Equal("5..31", yRange)
-        Assert.Equal("1..3 0.5..3.5", boxes) ' columns 1 to 3, with half a column's margin
+        Assert.Equal("1..8 0.5..8.5", boxes) ' points 1 to 8, with half a point's margin
         Assert.Equal("1.5..4.5", xRange)
         Assert.Equal("True False 24", cursors)
         Assert.Equal("False 8.5", off)
