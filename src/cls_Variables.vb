@@ -416,7 +416,7 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.rbt_RegressivePrediction.Checked = True
         End If
 
-        My.Forms.frm_Chart_Settings.cmb_MovingAverage_Period.SelectedText = sv_cmb_MovingAverage_Period '移動平均期間index
+        My.Forms.frm_Chart_Settings.cmb_MovingAverage_Period.SelectedItem = CStr(sv_cmb_MovingAverage_Period) '移動平均期間index
         If sv_chk_MovingAverage_Simple = True Then
             My.Forms.frm_Chart_Settings.chk_MovingAverage_Simple.Checked = True
         Else
@@ -456,8 +456,8 @@ Public Class cls_Variables
             My.Forms.frm_Chart_Settings.chk_MovingAverage_HistoricalFilter.Checked = False
         End If
 
-        My.Forms.frm_Chart_Settings.cmb_Regressive_Type.SelectedText = sv_cmb_Regressive_Type '回帰型index
-        My.Forms.frm_Chart_Settings.cmb_Regressive_Period.SelectedText = sv_cmb_Regressive_Period '回帰期間index
+        My.Forms.frm_Chart_Settings.cmb_Regressive_Type.SelectedIndex = sv_cmb_Regressive_Type '回帰型index
+        My.Forms.frm_Chart_Settings.cmb_Regressive_Period.SelectedIndex = sv_cmb_Regressive_Period '回帰期間index
 
 
         If sv_chk_Regressive_ShowApproximateError = True Then '近似誤差を表示する。しないチェック

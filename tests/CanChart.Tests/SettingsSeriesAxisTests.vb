@@ -227,6 +227,9 @@ Public Class SettingsSeriesAxisTests
                 F.rbt_Zoom_Axis_X.Checked = True
                 F.cmb_ScrollBar_Size.SelectedIndex = 9
                 F.chk_Change_PointValue_Yes.Checked = True
+                F.cmb_MovingAverage_Period.SelectedIndex = 4
+                F.cmb_Regressive_Type.SelectedIndex = 2
+                F.cmb_Regressive_Period.SelectedIndex = 6
                 Dim closed = F
                 closed.Close()
                 buttonAfterClose = Forms.frm_Main.btn_Show_ChartSettings.Enabled
@@ -238,12 +241,12 @@ Public Class SettingsSeriesAxisTests
                                        .rbt_Axis_Min_Manual.Checked, .txt_Axis_Min_Value.Text, .rbt_Axis_Interval_Manual.Checked, .txt_Axis_Interval_Value.Text,
                                        .chk_Axis_Logarithmic.Checked, .cmb_Axis_Logarithmic_Base.Text,
                                        .txt_Axis_Min_Value.Enabled, .txt_Axis_Max_Value.Enabled, .txt_Axis_Interval_Value.Enabled, .cmb_Axis_Logarithmic_Base.Enabled, .rbt_Zoom_Yes.Checked, .rbt_Zoom_Axis_X.Checked,
-                                       .cmb_ScrollBar_Size.Text, .chk_Change_PointValue_Yes.Checked)
+                                       .cmb_ScrollBar_Size.Text, .chk_Change_PointValue_Yes.Checked, .cmb_MovingAverage_Period.Text, .cmb_Regressive_Type.Text, .cmb_Regressive_Period.Text)
                 End With
             End Sub)
         Assert.True(buttonAfterClose)
         Assert.False(sameWindow)
-        Assert.Equal("True 3 2 2 3 5 True True 10 True 5 True 10 True False True True True True 24 True", kept)
+        Assert.Equal("True 3 2 2 3 5 True True 10 True 5 True 10 True False True True True True 24 True 5 対数 7", kept)
     End Sub
 
     <Fact>
