@@ -508,13 +508,13 @@ Partial Public Class frm_Chart_Settings
                 ' Remove from the chart before removing the combo item. Removing the selected item
                 ' changes SelectedIndex, so the index would no longer name the chosen annotation.
                 frm_Main.Chart1.Annotations.RemoveAt(cmb_Annotation.SelectedIndex)
-                'Form上のコンボボックスの削除
-                cmb_Annotation.Items.RemoveAt(cmb_Annotation.SelectedIndex)
-                cmb_Annotation.SelectedIndex = -1
                 'Form上コンボボックス以外の
                 'Delete後の Indexが繰り上がる前に、実施の必要有り
                 'frm_Chart_Settingsの注釈配列の Indexの振り直し
                 Call prc_Delete_Array_Element()
+                'Form上のコンボボックスの削除
+                cmb_Annotation.Items.RemoveAt(cmb_Annotation.SelectedIndex)
+                cmb_Annotation.SelectedIndex = -1
             End If
             'Add/Delete後の数が 0になった場合
             If frm_Main.Chart1.Annotations.Count = 0 Then
@@ -562,15 +562,15 @@ Partial Public Class frm_Chart_Settings
         Try
             For ii = 0 To frm_Main.Chart1.Annotations.Count - 1
                 '選択された注釈を飛ばして設定
-                If (ii = cmb_Annotation.SelectedIndex) Then
+                If (ii >= cmb_Annotation.SelectedIndex) Then
                     tempAryCA(ii) = aryCA(ii + 1)
-                    nameLlength = Len(frm_Main.Chart1.Annotations(ii + 1).Name)
-                    tempAryAnnotation_NoText(ii, 0) = CInt(frm_Main.Chart1.Annotations(ii + 1).Name.Substring(3, nameLlength - 3)) + 1
+                    nameLlength = Len(frm_Main.Chart1.Annotations(ii).Name)
+                    tempAryAnnotation_NoText(ii, 0) = CInt(frm_Main.Chart1.Annotations(ii).Name.Substring(3, nameLlength - 3))
                     tempAryAnnotation_NoText(ii, 1) = ""
                 Else
                     tempAryCA(ii) = aryCA(ii)
                     nameLlength = Len(frm_Main.Chart1.Annotations(ii).Name)
-                    tempAryAnnotation_NoText(ii, 0) = CInt(frm_Main.Chart1.Annotations(ii).Name.Substring(3, nameLlength - 3)) + 1
+                    tempAryAnnotation_NoText(ii, 0) = CInt(frm_Main.Chart1.Annotations(ii).Name.Substring(3, nameLlength - 3))
                     tempAryAnnotation_NoText(ii, 1) = ""
                 End If
             Next

@@ -249,10 +249,14 @@ Public Class SettingsBasicTests
         Assert.Equal("注釈-1,注釈-2,注釈-3 2", UI(Function() String.Join(",", S.cmb_Annotation.Items.Cast(Of String)) & " " & S.cmb_Annotation.SelectedIndex))
         Assert.Same(UI(Function() C.Series(0).Points(0)), UI(Function() C.Annotations(2).AnchorDataPoint))
 
-        ' Deleting the second one; the style then goes to the one now second in the list.
+        ' Deleting the second one (the window's own annotation array closes up too); the style then
+        ' goes to the one now second in the list.
+        Dim kept = ""
         shown = App.Run(Sub()
                             S.cmb_Annotation.SelectedIndex = 1
                             Click(S.btn_Delete_Annotation)
+                            kept = String.Join(",", DirectCast(GetType(frm_Chart_Settings).GetField("aryCA", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(S),
+                                                               CalloutAnnotation()).Take(3).Select(Function(a) a?.Name))
                             S.cmb_Annotation.SelectedIndex = 1
                             S.cmb_AnnotationStyle.SelectedIndex = 2
                             S.ColorDialog1.Color = Color.Pink
@@ -260,6 +264,7 @@ Public Class SettingsBasicTests
                             S.FontDialog1.Color = Color.Purple
                         End Sub)
         Assert.Equal({"確認: 「注釈-2」を削除しますか？"}, shown)
+        Assert.Equal("注釈-1,注釈-3,", kept)
         Assert.Equal("注釈-1 Rectangle,注釈-3 Ellipse", names())
         WithDialog(Sub() Click(S.btn_Annotation_BackColor))
         WithDialog(Sub() Click(S.btn_Annotation_Font))
