@@ -48,6 +48,7 @@ Partial Public Class frm_Chart_Settings
         ' Drawing into e.Bounds with centred alignment puts the text in the middle of the tab;
         ' text too long for the tab wraps and is clipped to it.
         e.Graphics.DrawString(tabText, e.Font, foreBrush, e.Bounds, sf)
+        sf.Dispose()
 
     End Sub
 
