@@ -110,6 +110,7 @@ Public Class cls_DGV
 
             minValue = 4611686018427387904
             maxValue = Long.MinValue
+            is_Parse_Long = False
 
             ' dgv_Chart を参照する場合は、列名と行名の指定に１足す →このサブは、テーブル(dTable)を参照するのではなく dgv_Chart を参照する
             Dim testLong As Long
@@ -142,17 +143,15 @@ Public Class cls_DGV
                             maxValue = sData
                         End If
 
-                    Else
-                        ' Any cell that fails the numeric test sets the pair back to 1 and 2, and
-                        ' numeric cells after it keep comparing against those values.
-                        ' is_Parse_Long therefore reflects only the last cell examined.
-                        is_Parse_Long = False
-                        '初期化されたまま処理されないように minValue にセットする
-                        minValue = 1
-                        maxValue = 2
                     End If
                 Next
             Next
+            ' Cells that fail the numeric test are skipped; is_Parse_Long is set once any cell is numeric.
+            If Not is_Parse_Long Then
+                '初期化されたまま処理されないように minValue にセットする
+                minValue = 1
+                maxValue = 2
+            End If
 
         Catch ex As Exception
             cls_Main_Supplement.ExPlace = "［cls_DGV］prc_Get_MinMaxValue"

@@ -66,6 +66,14 @@ Public Class ChartTests
                     End With
                 End Sub)
         AssertBesideMain()
+        ' A blank cell in the middle or at the end: the Y range is still that of the numbers.
+        Dim range = Function(rows As String()) As String
+                        CreateChart(rows)
+                        Dim r = ""
+                        App.Run(Sub() r = Forms.frm_Chart_Settings.txt_Axis_Min_Value.Text & "-" & Forms.frm_Chart_Settings.txt_Axis_Max_Value.Text)
+                        Return r
+                    End Function
+        Assert.Equal({"10-20", "10-20"}, {range({"月,東京,大阪", "1月,10,20", "2月,,12", "3月,15,18"}), range({"月,東京,大阪", "1月,10,20", "2月,15,"})})
     End Sub
 
     <Fact>
