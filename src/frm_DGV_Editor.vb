@@ -223,14 +223,15 @@ Public Class frm_DGV_Editor
     End Sub
 
     Private Sub btn_Change_Header_to_Data_Click(sender As Object, e As EventArgs) Handles btn_Change_Header_to_Data.Click
-        ' ImportRow appends a copy of the first row at the end. The first row is then overwritten
-        ' with the column names, which are left unchanged.
-        Dim dRow As DataRow = dTable_Copy.Rows(0)
-        dTable_Copy.ImportRow(dRow)
+        ' A new row is put in above the first row and filled with the column names, which are
+        ' left unchanged.
+        Dim dRow As DataRow = dTable_Copy.NewRow
+        dTable_Copy.Rows.InsertAt(dRow, 0)
 
         For myCol = 0 To dTable_Copy.Columns.Count - 1
             dTable_Copy.Rows(0).Item(myCol) = CType(dTable_Copy.Columns.Item(myCol).ColumnName, String)
         Next
+        prc_Display_RowNumber()                         ' 行数を表示
     End Sub
 
     Private Sub prc_Delete_Row()

@@ -118,7 +118,7 @@ Public Class EditTests
 
     <Fact>
     Public Sub Editor_deletes_moves_headers_renames_adds_and_saves()
-        App.PasteTable("月,東京,大阪,名古屋", "1月,10,10,30", "2月,12,22,32", "3月,15,18,38")
+        App.PasteTable("月,東京,大阪,名古屋", "1月,10,10,30", "2月,12,22,32", "3月,15,18,38", "4月,17,25,40")
         Dim failed As Exception = Nothing, steps As New List(Of String), deleteEnabled = True
         Dim shown = App.Run(
             Sub()
@@ -136,7 +136,8 @@ Public Class EditTests
                             steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
                             ed.btn_Change_Data_to_Header.PerformClick()            ' 1月,10,10: the second 10 is renamed
                             steps.Add(String.Join(",", Cells(ed.dgv_Edit)))
-                            ed.btn_Change_Header_to_Data.PerformClick()
+                            ed.btn_Change_Header_to_Data.PerformClick()            ' the header goes on top, the rows renumbered
+                            steps.Add(String.Join(",", ed.dgv_Edit.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.HeaderCell.Value)))
                             ClickHeader(ed.dgv_Edit, 2, -1) : steps.Add(ed.lbl_Msg.Text)
                             ClickAnswering(ed.btn_Modify_ColumnHeader, "1月")      ' a repeated header
                             ClickAnswering(ed.btn_Modify_ColumnHeader, "大阪")
@@ -156,12 +157,13 @@ Public Class EditTests
             End Sub)
         If failed IsNot Nothing Then Throw failed
         Assert.False(deleteEnabled)
-        Assert.Equal({"月|東京|大阪,1月|10|10,3月|15|18",
-                      "1月|10|col_C,3月|15|18",
+        Assert.Equal({"月|東京|大阪,1月|10|10,3月|15|18,4月|17|25",
+                      "1月|10|col_C,3月|15|18,4月|17|25",
+                      "1,2,3",
                       "「col_C」の列を削除するなら［行／列の削除］ボタンをクリックします。",
-                      "1月|10|大阪,1月|10|col_C,3月|15|18,||",
-                      "1月|10|大阪,1月|10|col_C,3月|15|18",
-                      "行数:2  列数:3"}, steps)
+                      "1月|10|大阪,1月|10|col_C,3月|15|18,4月|17|25,||",
+                      "1月|10|大阪,1月|10|col_C,3月|15|18,4月|17|25",
+                      "行数:3  列数:3"}, steps)
         Assert.Equal({"情報: 列名を編集するには、「列見出し」を選択してください。", "エラー: 重複する列名があります。"},
                      shown.Where(Function(m) Not m.StartsWith("確認: ") AndAlso Not m.StartsWith("情報: １行目を列見出しにしました")))
     End Sub
