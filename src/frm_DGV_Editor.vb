@@ -154,10 +154,10 @@ Public Class frm_DGV_Editor
         ' Leaves myRow and myCol past their last index. With no rows, the column headers keep
         ' their color.
         For myRow = 0 To dgv_Edit.RowCount - 1
-            dgv_Edit.Rows(myRow).HeaderCell.Style.BackColor = Color.White           ' クリックされた行のセルの色を元に戻す
+            dgv_Edit.Rows(myRow).HeaderCell.Style.BackColor = cls_DGV.DGV_Header_BackColor        ' クリックされた行のセルの色を元に戻す
             For myCol = 0 To dgv_Edit.ColumnCount - 1
                 dgv_Edit(myCol, myRow).Style.BackColor = Color.White                ' クリックされた列のセルの色を元に戻す
-                dgv_Edit.Columns(myCol).HeaderCell.Style.BackColor = Color.White    ' クリックされた列のセルの色を元に戻す
+                dgv_Edit.Columns(myCol).HeaderCell.Style.BackColor = cls_DGV.DGV_Header_BackColor    ' クリックされた列のセルの色を元に戻す
             Next
         Next
 
