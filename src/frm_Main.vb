@@ -932,7 +932,7 @@ Public Class frm_Main
 
         ' Table 変換 - 「行と列を入れ替える」
         cls_Summary.prc_Convert_Table()
-        If is_Error_Exist Then Exit Sub
+        If is_Error_Exist Then btn_Open_File.Enabled = True : btn_Create_Chart.Enabled = True : Exit Sub
 
 
         ' Datasource を dTable にして表示
@@ -941,7 +941,7 @@ Public Class frm_Main
 
         ' DataGridView の内容を修正
         cls_DGV.prc_Check_Before_Convert_XY()
-        If is_Error_Exist Then Exit Sub
+        If is_Error_Exist Then btn_Open_File.Enabled = True : btn_Create_Chart.Enabled = True : Exit Sub
         ' DataGridView を整形
         cls_DGV.prc_Styling_dgv_Chart()
 
@@ -973,6 +973,7 @@ Public Class frm_Main
         Next
         If Not total Then
             lbl_Message.Text = "この集計結果ではチャートを作れません。"
+            btn_Open_File.Enabled = True                ' ファイル選択 | 利用可
             cls_MsgBox.disp_Info_Msg(
                 "正しい集計ではありません。" & vbCr &
                 "「２列目を集計サブキーにする」必要がないか確認して下さい。")

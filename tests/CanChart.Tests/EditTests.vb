@@ -66,15 +66,17 @@ Public Class EditTests
         shown = App.PasteTable("店,商品,金額", "東京,りんご,1", "東京,みかん,2") : read()
         Assert.Equal({True, True, True}, {summary, secondKey, secondKeyOn})
         Assert.Contains(shown, Function(m) m.StartsWith("情報: データを集計する必要はありませんか？"))
-        ' One key over a text second column sums nothing, and says so.
+        ' One key over a text second column sums nothing, and says so; a file can still be opened, no chart made.
+        Dim openCreate As Boolean() = Nothing
         shown = App.Run(Sub()
                             Forms.frm_Main.chk_IsSecondKey.Checked = False
                             Forms.frm_Main.btn_Summary.PerformClick()
                             Forms.frm_Main.is_Summary_On = False
-                            Forms.frm_Main.btn_Open_File.Enabled = True
+                            openCreate = {Forms.frm_Main.btn_Open_File.Enabled, Forms.frm_Main.btn_Create_Chart.Enabled}
                             Forms.frm_Main.btn_Create_Chart.Enabled = True
                         End Sub)
         Assert.Equal({"情報: 正しい集計ではありません。" & vbCr & "「２列目を集計サブキーにする」必要がないか確認して下さい。"}, shown)
+        Assert.Equal({True, False}, openCreate)
     End Sub
 
     <Fact>
