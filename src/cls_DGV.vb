@@ -218,9 +218,8 @@ Public Class cls_DGV
                     If Not IsDBNull(frm_Main.dgv_Chart.Item(colNo, rowNo).Value) AndAlso Len(frm_Main.dgv_Chart.Item(colNo, rowNo).Value) > 0 Then
                         workData = frm_Main.dgv_Chart.Item(colNo, rowNo).Value.ToString
                         If Long.TryParse(workData, longData) Then
-                            ' Example: 1234567 becomes "1,234,567". With this pattern a zero
-                            ' becomes an empty string.
-                            frm_Main.dgv_Chart.Item(colNo, rowNo).Value = Format(CLng(workData), "#,###")
+                            ' Example: 1234567 becomes "1,234,567", and a zero stays "0".
+                            frm_Main.dgv_Chart.Item(colNo, rowNo).Value = Format(CLng(workData), "#,##0")
                         ElseIf Double.TryParse(workData, doubleData) Then
                             outputStr = Double.Parse(frm_Main.dgv_Chart.Item(colNo, rowNo).Value)   'Doubleを文字列に変換
 
@@ -231,6 +230,7 @@ Public Class cls_DGV
                             ' forces no leading digit.
                             seisukabuCnt = outputStr.Length
                             shousuuten = outputStr.IndexOf(".")
+                            If shousuuten < 0 Then shousuuten = seisukabuCnt - 1   ' "1,234" は小数点なし
                             shousuutenStr = ""
                             For cnt = 1 To (seisukabuCnt - shousuuten - 1)
                                 shousuutenStr &= "0"

@@ -75,6 +75,14 @@ Public Class LoadTests
         Assert.Equal("（表示されているデータは Copy & Paste されたものです）", file)
         Assert.Contains("情報: データを集計する必要はありませんか？" & vbCr & vbCr & "［DGV エディター］でデータを編集できます。", shown)
         Assert.Equal("クリップボードにデータが無い、あるいは貼り付けできるデータではありません。", emptyMsg)
+        ' Thousand separators put into the table: a zero stays 0, a pasted "1,234" gets no decimals.
+        App.PasteTable("月,東京", "1月,0", "2月,1234", "3月,1.5")
+        App.Run(Sub()
+                    Forms.frm_Main.dTable.Rows(1)(1) = "1,234"
+                    Forms.cls_DGV.prc_ThousandSeparetor_dgv_Chart()
+                    msg = String.Join("|", Forms.frm_Main.dTable.Rows.Cast(Of DataRow).Select(Function(r) r(1)))
+                End Sub)
+        Assert.Equal("0|1,234|1.5", msg)
     End Sub
 
     <Fact>
