@@ -83,9 +83,9 @@ Public Class cls_Summary : Inherits frm_Main
       prc_Add_Sum()
       prc_Save_Break_Key()
     Next
-    ' The last group has no following key change, so it is flushed here. This also runs when
-    ' workTable is empty.
-    prc_Add_Row_dTable_Sum()        ' テーブルに最終レコードを追加
+    ' The last group has no following key change, so it is flushed here. An empty workTable has
+    ' no group to flush.
+    If frm_Main.workTable.Rows.Count > 0 Then prc_Add_Row_dTable_Sum()        ' テーブルに最終レコードを追加
 
   End Sub
 

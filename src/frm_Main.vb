@@ -965,7 +965,7 @@ Public Class frm_Main
         Dim total As Boolean = False
         Dim i As Integer
         For i = 1 To dgv_Chart.ColumnCount - 1
-            If IsDBNull(dgv_Chart.Item(i, 0).Value) Then ' column i of the first row
+            If dgv_Chart.RowCount = 0 OrElse IsDBNull(dgv_Chart.Item(i, 0).Value) Then ' column i of the first row
             Else
                 total = True
                 Exit For
