@@ -431,6 +431,7 @@ Public Class cls_DGV
 
             '配列の要素数が、選択したデータの行数と一致する。
             RowCnt = vArray.Length - 1
+            If RowCnt = 0 Then Exit Sub         ' 改行が無ければ行が無い。prc_Check_Blank_RowColumn が知らせる
             ReDim aryRows(RowCnt - 1)
 
             '範囲を選択し配列を作成する
@@ -569,10 +570,10 @@ Public Class cls_DGV
             '１行目（０行目）の取得
             For idx1 = 0 To frm_Main.dTable.Columns.Count - 2
                 '1列目（０列目）が空白なら行数をセットする
-                If IsDBNull(frm_Main.dTable.Rows(idx1).Item(0)) OrElse frm_Main.dTable.Rows(idx1).Item(0) = "" Then
+                If idx1 < frm_Main.dTable.Rows.Count AndAlso (IsDBNull(frm_Main.dTable.Rows(idx1).Item(0)) OrElse frm_Main.dTable.Rows(idx1).Item(0) = "") Then
                     ' A blank first-column cell is filled with its row index, for rows 0 to
-                    ' Columns.Count - 2. Row 0's blank therefore becomes 0 before the header
-                    ' comparison.
+                    ' Columns.Count - 2 that exist. Row 0's blank therefore becomes 0 before the
+                    ' header comparison.
                     frm_Main.dTable.Rows(idx1).Item(0) = idx1
                 End If
                 For idx2 = idx1 + 1 To frm_Main.dTable.Columns.Count - 1
@@ -588,9 +589,9 @@ Public Class cls_DGV
                 Next
             Next
         Catch ex As Exception
-            ' This catch only shows a message. Unlike the other steps it does not set
-            ' is_Error_Exist, so prc_Paste_to_dTable carries on.
+            ' This catch shows the message directly, and sets is_Error_Exist as the other steps do.
             MessageBox.Show("［cls_DGV］prc_Check_1st_Line：" & vbCr & ex.Message & vbCr & "idx1=" & idx1.ToString & ",  idx2=" & idx2.ToString)
+            frm_Main.is_Error_Exist = True
         End Try
     End Sub
 

@@ -439,6 +439,7 @@ Public Class frm_Main
         Catch ex As Exception
 
             MessageBox.Show("[frm_Main] prc_after_Paste_Process：" & vbCr & ex.Message)
+            is_Error_Exist = True
 
         End Try
 
