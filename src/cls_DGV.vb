@@ -110,6 +110,7 @@ Public Class cls_DGV
 
             minValue = 4611686018427387904
             maxValue = Long.MinValue
+            is_Parse_Long = False
 
             ' dgv_Chart を参照する場合は、列名と行名の指定に１足す →このサブは、テーブル(dTable)を参照するのではなく dgv_Chart を参照する
             Dim testLong As Long
@@ -142,17 +143,15 @@ Public Class cls_DGV
                             maxValue = sData
                         End If
 
-                    Else
-                        ' Any cell that fails the numeric test sets the pair back to 1 and 2, and
-                        ' numeric cells after it keep comparing against those values.
-                        ' is_Parse_Long therefore reflects only the last cell examined.
-                        is_Parse_Long = False
-                        '初期化されたまま処理されないように minValue にセットする
-                        minValue = 1
-                        maxValue = 2
                     End If
                 Next
             Next
+            ' Cells that fail the numeric test are skipped; is_Parse_Long is set once any cell is numeric.
+            If Not is_Parse_Long Then
+                '初期化されたまま処理されないように minValue にセットする
+                minValue = 1
+                maxValue = 2
+            End If
 
         Catch ex As Exception
             cls_Main_Supplement.ExPlace = "［cls_DGV］prc_Get_MinMaxValue"
@@ -219,9 +218,8 @@ Public Class cls_DGV
                     If Not IsDBNull(frm_Main.dgv_Chart.Item(colNo, rowNo).Value) AndAlso Len(frm_Main.dgv_Chart.Item(colNo, rowNo).Value) > 0 Then
                         workData = frm_Main.dgv_Chart.Item(colNo, rowNo).Value.ToString
                         If Long.TryParse(workData, longData) Then
-                            ' Example: 1234567 becomes "1,234,567". With this pattern a zero
-                            ' becomes an empty string.
-                            frm_Main.dgv_Chart.Item(colNo, rowNo).Value = Format(CLng(workData), "#,###")
+                            ' Example: 1234567 becomes "1,234,567", and a zero stays "0".
+                            frm_Main.dgv_Chart.Item(colNo, rowNo).Value = Format(CLng(workData), "#,##0")
                         ElseIf Double.TryParse(workData, doubleData) Then
                             outputStr = Double.Parse(frm_Main.dgv_Chart.Item(colNo, rowNo).Value)   'Doubleを文字列に変換
 
@@ -232,6 +230,7 @@ Public Class cls_DGV
                             ' forces no leading digit.
                             seisukabuCnt = outputStr.Length
                             shousuuten = outputStr.IndexOf(".")
+                            If shousuuten < 0 Then shousuuten = seisukabuCnt - 1   ' "1,234" は小数点なし
                             shousuutenStr = ""
                             For cnt = 1 To (seisukabuCnt - shousuuten - 1)
                                 shousuutenStr &= "0"
@@ -432,6 +431,7 @@ Public Class cls_DGV
 
             '配列の要素数が、選択したデータの行数と一致する。
             RowCnt = vArray.Length - 1
+            If RowCnt = 0 Then Exit Sub         ' 改行が無ければ行が無い。prc_Check_Blank_RowColumn が知らせる
             ReDim aryRows(RowCnt - 1)
 
             '範囲を選択し配列を作成する
@@ -570,10 +570,10 @@ Public Class cls_DGV
             '１行目（０行目）の取得
             For idx1 = 0 To frm_Main.dTable.Columns.Count - 2
                 '1列目（０列目）が空白なら行数をセットする
-                If IsDBNull(frm_Main.dTable.Rows(idx1).Item(0)) OrElse frm_Main.dTable.Rows(idx1).Item(0) = "" Then
+                If idx1 < frm_Main.dTable.Rows.Count AndAlso (IsDBNull(frm_Main.dTable.Rows(idx1).Item(0)) OrElse frm_Main.dTable.Rows(idx1).Item(0) = "") Then
                     ' A blank first-column cell is filled with its row index, for rows 0 to
-                    ' Columns.Count - 2. Row 0's blank therefore becomes 0 before the header
-                    ' comparison.
+                    ' Columns.Count - 2 that exist. Row 0's blank therefore becomes 0 before the
+                    ' header comparison.
                     frm_Main.dTable.Rows(idx1).Item(0) = idx1
                 End If
                 For idx2 = idx1 + 1 To frm_Main.dTable.Columns.Count - 1
@@ -589,9 +589,9 @@ Public Class cls_DGV
                 Next
             Next
         Catch ex As Exception
-            ' This catch only shows a message. Unlike the other steps it does not set
-            ' is_Error_Exist, so prc_Paste_to_dTable carries on.
+            ' This catch shows the message directly, and sets is_Error_Exist as the other steps do.
             MessageBox.Show("［cls_DGV］prc_Check_1st_Line：" & vbCr & ex.Message & vbCr & "idx1=" & idx1.ToString & ",  idx2=" & idx2.ToString)
+            frm_Main.is_Error_Exist = True
         End Try
     End Sub
 

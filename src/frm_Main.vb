@@ -439,6 +439,7 @@ Public Class frm_Main
         Catch ex As Exception
 
             MessageBox.Show("[frm_Main] prc_after_Paste_Process：" & vbCr & ex.Message)
+            is_Error_Exist = True
 
         End Try
 
@@ -932,7 +933,7 @@ Public Class frm_Main
 
         ' Table 変換 - 「行と列を入れ替える」
         cls_Summary.prc_Convert_Table()
-        If is_Error_Exist Then Exit Sub
+        If is_Error_Exist Then btn_Open_File.Enabled = True : btn_Create_Chart.Enabled = True : Exit Sub
 
 
         ' Datasource を dTable にして表示
@@ -941,7 +942,7 @@ Public Class frm_Main
 
         ' DataGridView の内容を修正
         cls_DGV.prc_Check_Before_Convert_XY()
-        If is_Error_Exist Then Exit Sub
+        If is_Error_Exist Then btn_Open_File.Enabled = True : btn_Create_Chart.Enabled = True : Exit Sub
         ' DataGridView を整形
         cls_DGV.prc_Styling_dgv_Chart()
 
@@ -965,7 +966,7 @@ Public Class frm_Main
         Dim total As Boolean = False
         Dim i As Integer
         For i = 1 To dgv_Chart.ColumnCount - 1
-            If IsDBNull(dgv_Chart.Item(i, 0).Value) Then ' column i of the first row
+            If dgv_Chart.RowCount = 0 OrElse IsDBNull(dgv_Chart.Item(i, 0).Value) Then ' column i of the first row
             Else
                 total = True
                 Exit For
@@ -973,6 +974,7 @@ Public Class frm_Main
         Next
         If Not total Then
             lbl_Message.Text = "この集計結果ではチャートを作れません。"
+            btn_Open_File.Enabled = True                ' ファイル選択 | 利用可
             cls_MsgBox.disp_Info_Msg(
                 "正しい集計ではありません。" & vbCr &
                 "「２列目を集計サブキーにする」必要がないか確認して下さい。")
