@@ -198,6 +198,8 @@ Partial Public Class frm_Chart_Settings
 
 
     Private Sub txt_Axis_Min_Value_TextChanged(sender As Object, e As EventArgs) Handles txt_Axis_Min_Value.TextChanged
+        Dim set_MinValue, set_MaxValue As Long
+
         If do_Ignore_Event = True Then
             Exit Sub
         ElseIf frm_Main.is_License_Professional = False Then
@@ -208,9 +210,14 @@ Partial Public Class frm_Chart_Settings
             OrElse txt_Axis_Min_Value.Text = "-" Then
             cls_MsgBox.disp_Err_Msg("最小値が未入力です。")
             Exit Sub
+        ElseIf Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) = False Then
+            cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
+                                  & "訂正して下さい。")
+            Exit Sub
         End If
         If chk_Axis_Logarithmic.Checked = True Then
-            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
+            ' The other box is tested only while it holds a number; its own handler reports the rest.
+            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse (Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) AndAlso set_MaxValue <= 0) Then
                 cls_MsgBox.disp_Err_Msg("対数で表示する場合、ゼロまたは負の値にすることはできません。")
                 Exit Sub
             End If
@@ -222,6 +229,8 @@ Partial Public Class frm_Chart_Settings
     End Sub
 
     Private Sub txt_Axis_Max_Value_TextChanged(sender As Object, e As EventArgs) Handles txt_Axis_Max_Value.TextChanged
+        Dim set_MaxValue, set_MinValue As Long
+
         If do_Ignore_Event = True Then
             Exit Sub
         ElseIf frm_Main.is_License_Professional = False Then
@@ -232,9 +241,14 @@ Partial Public Class frm_Chart_Settings
             OrElse txt_Axis_Max_Value.Text = "-" Then
             cls_MsgBox.disp_Err_Msg("最大値が未入力です。")
             Exit Sub
+        ElseIf Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) = False Then
+            cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                  & "訂正して下さい。")
+            Exit Sub
         End If
         If chk_Axis_Logarithmic.Checked = True Then
-            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
+            ' The other box is tested only while it holds a number; its own handler reports the rest.
+            If (Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) AndAlso set_MinValue <= 0) OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
                 cls_MsgBox.disp_Err_Msg("対数で表示する場合、ゼロまたは負の値にすることはできません。")
                 Exit Sub
             End If
@@ -247,6 +261,7 @@ Partial Public Class frm_Chart_Settings
         '' ＊＊＊ キーイベント（エンター時＝確定）で値を更新（最小値、最大値の大小関係も判定する） ＊＊＊
         If e.KeyCode = Keys.Enter Then
 
+            Dim set_MinValue As Long
             Dim set_MaxValue As Long
 
             If (IsDBNull(txt_Axis_Max_Value.Text) = False _
@@ -254,6 +269,11 @@ Partial Public Class frm_Chart_Settings
                 AndAlso Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) Then
             Else
                 cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                      & "訂正して下さい。")
+                Exit Sub
+            End If
+            If Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) = False Then
+                cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
                                       & "訂正して下さい。")
                 Exit Sub
             End If
@@ -275,19 +295,24 @@ Partial Public Class frm_Chart_Settings
     Private Sub txt_Axis_Max_Value_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles txt_Axis_Max_Value.PreviewKeyDown
         '' ＊＊＊ キーイベント（エンター時＝確定）で値を更新（最大値、最小値の大小関係も判定する） ＊＊＊
         Dim set_MinValue As Long
+        Dim set_MaxValue As Long
 
-        ' This check runs for every key, before the Enter test. The minimum box checks only on
-        ' Enter.
-        If (IsDBNull(txt_Axis_Min_Value.Text) = False _
-            AndAlso Len(txt_Axis_Min_Value.Text) <> 0) _
-            AndAlso Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) Then
-        Else
-            cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
-                                    & "訂正して下さい。")
-            Exit Sub
-        End If
-
+        ' As in the minimum box, the values are checked only on Enter.
         If e.KeyCode = Keys.Enter Then
+            If (IsDBNull(txt_Axis_Min_Value.Text) = False _
+                AndAlso Len(txt_Axis_Min_Value.Text) <> 0) _
+                AndAlso Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) Then
+            Else
+                cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
+                                        & "訂正して下さい。")
+                Exit Sub
+            End If
+            If Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) = False Then
+                cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                      & "訂正して下さい。")
+                Exit Sub
+            End If
+
             If CLng(txt_Axis_Min_Value.Text) > CLng(txt_Axis_Max_Value.Text) Then
                 cls_MsgBox.disp_Err_Msg("最大値が最小値より小さくなりました。" & vbCr _
                                       & "訂正して下さい。")

@@ -135,7 +135,9 @@ Public Class SettingsSeriesAxisTests
             F.txt_Axis_Min_Value.Text = "10" : Enter(F.txt_Axis_Min_Value)
             F.txt_Axis_Max_Value.Text = "40" : Enter(F.txt_Axis_Max_Value)
             F.txt_Axis_Min_Value.Text = "50" : Enter(F.txt_Axis_Min_Value)
-            F.txt_Axis_Max_Value.Text = "-" : Enter(F.txt_Axis_Min_Value)
+            F.txt_Axis_Max_Value.Text = "-" : Enter(F.txt_Axis_Min_Value) : Enter(F.txt_Axis_Max_Value)
+            F.txt_Axis_Max_Value.Text = "40" : F.txt_Axis_Min_Value.Text = "-" : Enter(F.txt_Axis_Min_Value)
+            F.txt_Axis_Min_Value.Text = "1-2" ' the key filter lets a minus sign in anywhere
             F.txt_Axis_Max_Value.Text = "40" : F.txt_Axis_Min_Value.Text = "0"
             F.chk_Axis_Logarithmic.Checked = True
             logAfterZero = Chart.ChartAreas(0).AxisY.IsLogarithmic
@@ -145,6 +147,8 @@ Public Class SettingsSeriesAxisTests
             F.chk_Axis_Logarithmic.Checked = True
             baseFirst = Chart.ChartAreas(0).AxisY.LogarithmBase
             F.cmb_Axis_Logarithmic_Base.SelectedIndex = 0
+            F.txt_Axis_Max_Value.Text = "" : F.txt_Axis_Min_Value.Text = "20" ' the other box is empty while the log axis is on
+            F.txt_Axis_Min_Value.Text = "-" : F.txt_Axis_Max_Value.Text = "40"
             y = Chart.ChartAreas(0).AxisY
             F.cmb_Axis_Y_SeriesName.SelectedIndex = -1 : F.btn_Axis_Add_Y.PerformClick()
             F.cmb_Axis_Y_SeriesName.SelectedIndex = 2 : F.btn_Axis_Add_Y.PerformClick()
@@ -155,7 +159,11 @@ Public Class SettingsSeriesAxisTests
         Assert.Equal({"エラー: 最小値が最大値より大きくなりました。" & vbCr & "訂正して下さい。",
                       "エラー: 最大値が未入力です。",
                       "エラー: 最大値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最大値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最小値が未入力です。", "エラー: 最小値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最小値が未入力、または不正です。" & vbCr & "訂正して下さい。",
                       "情報: 対数で表示する場合、Ｙ軸のオプション（最小値）にゼロまたは負の値は使えません。" & vbCr & "訂正して下さい。",
+                      "エラー: 最大値が未入力です。", "エラー: 最小値が未入力です。",
                       ": 対象にする系列を選択してください。"}, shown)
         Assert.False(logAfterZero)
         Assert.Equal({10.0, 40, 5, 2, 10}, {y.Minimum, y.Maximum, y.Interval, baseFirst, y.LogarithmBase})
