@@ -67,16 +67,16 @@ Partial Public Class frm_Chart_Settings
                 ' The test reads the data range from cls_DGV. A logarithmic axis cannot show zero
                 ' or negative values, so the axis falls back to 1 to 2.
                 If cls_DGV.minValue <= 0 OrElse cls_DGV.maxValue <= 0 Then
+                    ' This unchecks without setting do_Ignore_Event, so
+                    ' chk_Axis_Logarithmic_CheckedChanged runs its Else branch and resets
+                    ' IsLogarithmic, the base list and an automatic Maximum before 1 and 2 are set.
+                    chk_Axis_Logarithmic.Checked = False
                     frm_Main.Chart1.ChartAreas(0).AxisY.Minimum = 1
                     frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = 2
                     ' These assignments raise TextChanged for both boxes. Their handlers validate
-                    ' and store the values while the log box is still checked.
+                    ' and store the values.
                     txt_Axis_Min_Value.Text = "1"
                     txt_Axis_Max_Value.Text = "2"
-                    ' This unchecks without setting do_Ignore_Event, so
-                    ' chk_Axis_Logarithmic_CheckedChanged runs its Else branch and resets
-                    ' IsLogarithmic, the base list and Maximum.
-                    chk_Axis_Logarithmic.Checked = False
                     cls_MsgBox.disp_Info_Msg("対数で表示する場合、ゼロまたは負の値は無効です。" & vbCr _
                                            & "最小値を１に、最大値を２にセットしました。")
                 End If
@@ -128,11 +128,11 @@ Partial Public Class frm_Chart_Settings
 
             If chk_Axis_Logarithmic.Checked = True Then
                 If cls_DGV.minValue <= 0 OrElse cls_DGV.maxValue <= 0 Then
+                    chk_Axis_Logarithmic.Checked = False
                     frm_Main.Chart1.ChartAreas(0).AxisY.Minimum = 1
                     frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = 2
                     txt_Axis_Min_Value.Text = "1"
                     txt_Axis_Max_Value.Text = "2"
-                    chk_Axis_Logarithmic.Checked = False
                     cls_MsgBox.disp_Info_Msg("対数で表示する場合、ゼロまたは負の値は無効です。" _
                                            & vbCr _
                                            & "最小値を１に、最大値を２にセットしました。")
@@ -463,8 +463,11 @@ Partial Public Class frm_Chart_Settings
                 ' With the box now unchecked, the SelectedIndexChanged raised here only clears
                 ' IsLogarithmic.
                 cmb_Axis_Logarithmic_Base.SelectedIndex = -1
-                ' Only Maximum is restored from the data range. Minimum keeps its current value.
-                frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = cls_DGV.maxValue
+                ' Only an automatic Maximum is restored from the data range. Minimum and a fixed
+                ' Maximum keep their current values.
+                If rbt_Axis_Max_Auto.Checked = True Then
+                    frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = cls_DGV.maxValue
+                End If
                 cls_Variables.sv_Axis_Logarithmic_YesNo = False
             End If
         Catch ex As Exception

@@ -128,6 +128,7 @@ Public Class SettingsSeriesAxisTests
     Public Sub Axis_range_interval_and_logarithm_apply_and_check_their_input_and_a_Y_axis_is_added()
         MakeChart()
         Dim y As Axis = Nothing, baseFirst As Double, logAfterZero As Boolean, areas As String() = Nothing, s3 As Series = Nothing, copy As Series = Nothing
+        Dim fallback = ""
         Dim shown = Pro(Sub()
             F.Tab_Settings.SelectedIndex = 3
             F.rbt_Axis_Min_Manual.Checked = True
@@ -174,6 +175,16 @@ Public Class SettingsSeriesAxisTests
         Assert.Equal(8, copy.Points.Count)
         Assert.Equal(Color.Transparent, copy.Color)
         Assert.Equal(AxisType.Primary, s3.YAxisType)
+        ' Toggling 自動 with the log axis on and a zero in the data falls back to 1 to 2, as the message says.
+        App.PasteTable("月,東京", "1月,0", "2月,8") : App.Run(Sub() Forms.frm_Main.btn_Create_Chart.PerformClick())
+        Pro(Sub()
+                F.Tab_Settings.SelectedIndex = 3
+                F.rbt_Axis_Min_Manual.Checked = True : F.txt_Axis_Min_Value.Text = "1"
+                F.chk_Axis_Logarithmic.Checked = True
+                F.rbt_Axis_Min_Auto.Checked = True
+                fallback = String.Join(" ", Chart.ChartAreas(0).AxisY.Minimum, Chart.ChartAreas(0).AxisY.Maximum, Chart.ChartAreas(0).AxisY.IsLogarithmic)
+            End Sub)
+        Assert.Equal("1 2 False", fallback)
     End Sub
 
     <Fact>
