@@ -518,7 +518,10 @@ Partial Public Class frm_Chart_Settings
 
             Dim this_Series As DataVisualization.Charting.Series = frm_Main.Chart1.Series(series_Name)
             this_Series.Name = series_Name  ''系列名を設定
-            Call prc_Create_AxisY(frm_Main.Chart1, frm_Main.Chart1.ChartAreas(0), this_Series, 0, 0)  ''Ｙ軸作成
+            ' A series that already has its own Y axis keeps it.
+            If frm_Main.Chart1.ChartAreas.IndexOf("ChartArea_" + series_Name) < 0 Then
+                Call prc_Create_AxisY(frm_Main.Chart1, frm_Main.Chart1.ChartAreas(0), this_Series, 0, 0)  ''Ｙ軸作成
+            End If
             prc_Count_AxisY()
         End If
     End Sub
@@ -610,9 +613,15 @@ Partial Public Class frm_Chart_Settings
 
             series_Name = cmb_Axis_Y_SeriesName.Text
 
-            ' Only YAxisType is reset. The areas and the _Copy series added by prc_Create_AxisY
-            ' stay in the chart.
+            ' The series goes back to the first area, and the areas and the _Copy series added by
+            ' prc_Create_AxisY are removed.
             frm_Main.Chart1.Series(series_Name).YAxisType = DataVisualization.Charting.AxisType.Primary
+            If frm_Main.Chart1.ChartAreas.IndexOf("ChartArea_" + series_Name) >= 0 Then
+                frm_Main.Chart1.Series(series_Name).ChartArea = frm_Main.Chart1.ChartAreas(0).Name
+                frm_Main.Chart1.Series.Remove(frm_Main.Chart1.Series(series_Name + "_Copy"))
+                frm_Main.Chart1.ChartAreas.Remove(frm_Main.Chart1.ChartAreas("AxisY_ChartArea_" + series_Name))
+                frm_Main.Chart1.ChartAreas.Remove(frm_Main.Chart1.ChartAreas("ChartArea_" + series_Name))
+            End If
             prc_Count_AxisY()
         End If
     End Sub
@@ -622,12 +631,13 @@ Partial Public Class frm_Chart_Settings
         Dim y_count As Int32 = 0
         Dim i As DataVisualization.Charting.Axis
 
-        ' Only the axes of the first area are counted.
+        ' The axes of the first area are counted, and one for each Y axis added by prc_Create_AxisY.
         For Each i In frm_Main.Chart1.ChartAreas(0).Axes
             If i.Name.Contains("Y (Value)") = True Then
                 y_count += 1
             End If
         Next
+        y_count += frm_Main.Chart1.ChartAreas.Where(Function(a) a.Name.StartsWith("AxisY_")).Count()
 
         ' Assigning the Integer to Text relies on implicit conversion, which Option Strict On
         ' rejects.

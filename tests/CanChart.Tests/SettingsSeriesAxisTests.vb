@@ -128,7 +128,7 @@ Public Class SettingsSeriesAxisTests
     Public Sub Axis_range_interval_and_logarithm_apply_and_check_their_input_and_a_Y_axis_is_added()
         MakeChart()
         Dim y As Axis = Nothing, baseFirst As Double, logAfterZero As Boolean, areas As String() = Nothing, s3 As Series = Nothing, copy As Series = Nothing
-        Dim fallback = ""
+        Dim s3Area = "", afterDelete = "", fallback = ""
         Dim shown = Pro(Sub()
             F.Tab_Settings.SelectedIndex = 3
             F.rbt_Axis_Min_Manual.Checked = True
@@ -152,10 +152,13 @@ Public Class SettingsSeriesAxisTests
             F.txt_Axis_Min_Value.Text = "-" : F.txt_Axis_Max_Value.Text = "40"
             y = Chart.ChartAreas(0).AxisY
             F.cmb_Axis_Y_SeriesName.SelectedIndex = -1 : F.btn_Axis_Add_Y.PerformClick()
-            F.cmb_Axis_Y_SeriesName.SelectedIndex = 2 : F.btn_Axis_Add_Y.PerformClick()
-            F.btn_Axis_Delete_Y.PerformClick()
+            F.cmb_Axis_Y_SeriesName.SelectedIndex = 2 : F.btn_Axis_Add_Y.PerformClick() : F.btn_Axis_Add_Y.PerformClick()
             areas = Chart.ChartAreas.Select(Function(a) a.Name).ToArray()
-            s3 = Chart.Series("名古屋") : copy = Chart.Series("名古屋_Copy")
+            s3 = Chart.Series("名古屋") : copy = Chart.Series("名古屋_Copy") : s3Area = s3.ChartArea
+            F.btn_Axis_Delete_Y.PerformClick()
+            afterDelete = String.Join(" ", Chart.ChartAreas.Count, Chart.Series.Count, s3.ChartArea)
+            F.btn_Axis_Add_Y.PerformClick()
+            afterDelete &= " " & Chart.ChartAreas.Count
         End Sub)
         Assert.Equal({"エラー: 最小値が最大値より大きくなりました。" & vbCr & "訂正して下さい。",
                       "エラー: 最大値が未入力です。",
@@ -171,10 +174,11 @@ Public Class SettingsSeriesAxisTests
         Assert.True(y.IsLogarithmic)
         ' 名古屋 is drawn in an area of its own, over the first, beside a transparent copy that shows its Y axis.
         Assert.Equal({"ChartArea1", "ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, areas)
-        Assert.Equal({"ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, {s3.ChartArea, copy.ChartArea})
+        Assert.Equal({"ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, {s3Area, copy.ChartArea})
         Assert.Equal(8, copy.Points.Count)
         Assert.Equal(Color.Transparent, copy.Color)
         Assert.Equal(AxisType.Primary, s3.YAxisType)
+        Assert.Equal("1 3 ChartArea1 3", afterDelete) ' deleted, then added again
         ' Toggling 自動 with the log axis on and a zero in the data falls back to 1 to 2, as the message says.
         App.PasteTable("月,東京", "1月,0", "2月,8") : App.Run(Sub() Forms.frm_Main.btn_Create_Chart.PerformClick())
         Pro(Sub()
