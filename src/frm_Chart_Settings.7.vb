@@ -67,16 +67,16 @@ Partial Public Class frm_Chart_Settings
                 ' The test reads the data range from cls_DGV. A logarithmic axis cannot show zero
                 ' or negative values, so the axis falls back to 1 to 2.
                 If cls_DGV.minValue <= 0 OrElse cls_DGV.maxValue <= 0 Then
+                    ' This unchecks without setting do_Ignore_Event, so
+                    ' chk_Axis_Logarithmic_CheckedChanged runs its Else branch and resets
+                    ' IsLogarithmic, the base list and an automatic Maximum before 1 and 2 are set.
+                    chk_Axis_Logarithmic.Checked = False
                     frm_Main.Chart1.ChartAreas(0).AxisY.Minimum = 1
                     frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = 2
                     ' These assignments raise TextChanged for both boxes. Their handlers validate
-                    ' and store the values while the log box is still checked.
+                    ' and store the values.
                     txt_Axis_Min_Value.Text = "1"
                     txt_Axis_Max_Value.Text = "2"
-                    ' This unchecks without setting do_Ignore_Event, so
-                    ' chk_Axis_Logarithmic_CheckedChanged runs its Else branch and resets
-                    ' IsLogarithmic, the base list and Maximum.
-                    chk_Axis_Logarithmic.Checked = False
                     cls_MsgBox.disp_Info_Msg("対数で表示する場合、ゼロまたは負の値は無効です。" & vbCr _
                                            & "最小値を１に、最大値を２にセットしました。")
                 End If
@@ -128,11 +128,11 @@ Partial Public Class frm_Chart_Settings
 
             If chk_Axis_Logarithmic.Checked = True Then
                 If cls_DGV.minValue <= 0 OrElse cls_DGV.maxValue <= 0 Then
+                    chk_Axis_Logarithmic.Checked = False
                     frm_Main.Chart1.ChartAreas(0).AxisY.Minimum = 1
                     frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = 2
                     txt_Axis_Min_Value.Text = "1"
                     txt_Axis_Max_Value.Text = "2"
-                    chk_Axis_Logarithmic.Checked = False
                     cls_MsgBox.disp_Info_Msg("対数で表示する場合、ゼロまたは負の値は無効です。" _
                                            & vbCr _
                                            & "最小値を１に、最大値を２にセットしました。")
@@ -198,6 +198,8 @@ Partial Public Class frm_Chart_Settings
 
 
     Private Sub txt_Axis_Min_Value_TextChanged(sender As Object, e As EventArgs) Handles txt_Axis_Min_Value.TextChanged
+        Dim set_MinValue, set_MaxValue As Long
+
         If do_Ignore_Event = True Then
             Exit Sub
         ElseIf frm_Main.is_License_Professional = False Then
@@ -208,9 +210,14 @@ Partial Public Class frm_Chart_Settings
             OrElse txt_Axis_Min_Value.Text = "-" Then
             cls_MsgBox.disp_Err_Msg("最小値が未入力です。")
             Exit Sub
+        ElseIf Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) = False Then
+            cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
+                                  & "訂正して下さい。")
+            Exit Sub
         End If
         If chk_Axis_Logarithmic.Checked = True Then
-            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
+            ' The other box is tested only while it holds a number; its own handler reports the rest.
+            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse (Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) AndAlso set_MaxValue <= 0) Then
                 cls_MsgBox.disp_Err_Msg("対数で表示する場合、ゼロまたは負の値にすることはできません。")
                 Exit Sub
             End If
@@ -222,6 +229,8 @@ Partial Public Class frm_Chart_Settings
     End Sub
 
     Private Sub txt_Axis_Max_Value_TextChanged(sender As Object, e As EventArgs) Handles txt_Axis_Max_Value.TextChanged
+        Dim set_MaxValue, set_MinValue As Long
+
         If do_Ignore_Event = True Then
             Exit Sub
         ElseIf frm_Main.is_License_Professional = False Then
@@ -232,9 +241,14 @@ Partial Public Class frm_Chart_Settings
             OrElse txt_Axis_Max_Value.Text = "-" Then
             cls_MsgBox.disp_Err_Msg("最大値が未入力です。")
             Exit Sub
+        ElseIf Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) = False Then
+            cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                  & "訂正して下さい。")
+            Exit Sub
         End If
         If chk_Axis_Logarithmic.Checked = True Then
-            If CLng(txt_Axis_Min_Value.Text) <= 0 OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
+            ' The other box is tested only while it holds a number; its own handler reports the rest.
+            If (Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) AndAlso set_MinValue <= 0) OrElse CLng(txt_Axis_Max_Value.Text) <= 0 Then
                 cls_MsgBox.disp_Err_Msg("対数で表示する場合、ゼロまたは負の値にすることはできません。")
                 Exit Sub
             End If
@@ -247,6 +261,7 @@ Partial Public Class frm_Chart_Settings
         '' ＊＊＊ キーイベント（エンター時＝確定）で値を更新（最小値、最大値の大小関係も判定する） ＊＊＊
         If e.KeyCode = Keys.Enter Then
 
+            Dim set_MinValue As Long
             Dim set_MaxValue As Long
 
             If (IsDBNull(txt_Axis_Max_Value.Text) = False _
@@ -254,6 +269,11 @@ Partial Public Class frm_Chart_Settings
                 AndAlso Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) Then
             Else
                 cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                      & "訂正して下さい。")
+                Exit Sub
+            End If
+            If Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) = False Then
+                cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
                                       & "訂正して下さい。")
                 Exit Sub
             End If
@@ -275,19 +295,24 @@ Partial Public Class frm_Chart_Settings
     Private Sub txt_Axis_Max_Value_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles txt_Axis_Max_Value.PreviewKeyDown
         '' ＊＊＊ キーイベント（エンター時＝確定）で値を更新（最大値、最小値の大小関係も判定する） ＊＊＊
         Dim set_MinValue As Long
+        Dim set_MaxValue As Long
 
-        ' This check runs for every key, before the Enter test. The minimum box checks only on
-        ' Enter.
-        If (IsDBNull(txt_Axis_Min_Value.Text) = False _
-            AndAlso Len(txt_Axis_Min_Value.Text) <> 0) _
-            AndAlso Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) Then
-        Else
-            cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
-                                    & "訂正して下さい。")
-            Exit Sub
-        End If
-
+        ' As in the minimum box, the values are checked only on Enter.
         If e.KeyCode = Keys.Enter Then
+            If (IsDBNull(txt_Axis_Min_Value.Text) = False _
+                AndAlso Len(txt_Axis_Min_Value.Text) <> 0) _
+                AndAlso Long.TryParse(txt_Axis_Min_Value.Text, set_MinValue) Then
+            Else
+                cls_MsgBox.disp_Err_Msg("最小値が未入力、または不正です。" & vbCr _
+                                        & "訂正して下さい。")
+                Exit Sub
+            End If
+            If Long.TryParse(txt_Axis_Max_Value.Text, set_MaxValue) = False Then
+                cls_MsgBox.disp_Err_Msg("最大値が未入力、または不正です。" & vbCr _
+                                      & "訂正して下さい。")
+                Exit Sub
+            End If
+
             If CLng(txt_Axis_Min_Value.Text) > CLng(txt_Axis_Max_Value.Text) Then
                 cls_MsgBox.disp_Err_Msg("最大値が最小値より小さくなりました。" & vbCr _
                                       & "訂正して下さい。")
@@ -438,8 +463,11 @@ Partial Public Class frm_Chart_Settings
                 ' With the box now unchecked, the SelectedIndexChanged raised here only clears
                 ' IsLogarithmic.
                 cmb_Axis_Logarithmic_Base.SelectedIndex = -1
-                ' Only Maximum is restored from the data range. Minimum keeps its current value.
-                frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = cls_DGV.maxValue
+                ' Only an automatic Maximum is restored from the data range. Minimum and a fixed
+                ' Maximum keep their current values.
+                If rbt_Axis_Max_Auto.Checked = True Then
+                    frm_Main.Chart1.ChartAreas(0).AxisY.Maximum = cls_DGV.maxValue
+                End If
                 cls_Variables.sv_Axis_Logarithmic_YesNo = False
             End If
         Catch ex As Exception
@@ -490,7 +518,10 @@ Partial Public Class frm_Chart_Settings
 
             Dim this_Series As DataVisualization.Charting.Series = frm_Main.Chart1.Series(series_Name)
             this_Series.Name = series_Name  ''系列名を設定
-            Call prc_Create_AxisY(frm_Main.Chart1, frm_Main.Chart1.ChartAreas(0), this_Series, 0, 0)  ''Ｙ軸作成
+            ' A series that already has its own Y axis keeps it.
+            If frm_Main.Chart1.ChartAreas.IndexOf("ChartArea_" + series_Name) < 0 Then
+                Call prc_Create_AxisY(frm_Main.Chart1, frm_Main.Chart1.ChartAreas(0), this_Series, 0, 0)  ''Ｙ軸作成
+            End If
             prc_Count_AxisY()
         End If
     End Sub
@@ -582,9 +613,15 @@ Partial Public Class frm_Chart_Settings
 
             series_Name = cmb_Axis_Y_SeriesName.Text
 
-            ' Only YAxisType is reset. The areas and the _Copy series added by prc_Create_AxisY
-            ' stay in the chart.
+            ' The series goes back to the first area, and the areas and the _Copy series added by
+            ' prc_Create_AxisY are removed.
             frm_Main.Chart1.Series(series_Name).YAxisType = DataVisualization.Charting.AxisType.Primary
+            If frm_Main.Chart1.ChartAreas.IndexOf("ChartArea_" + series_Name) >= 0 Then
+                frm_Main.Chart1.Series(series_Name).ChartArea = frm_Main.Chart1.ChartAreas(0).Name
+                frm_Main.Chart1.Series.Remove(frm_Main.Chart1.Series(series_Name + "_Copy"))
+                frm_Main.Chart1.ChartAreas.Remove(frm_Main.Chart1.ChartAreas("AxisY_ChartArea_" + series_Name))
+                frm_Main.Chart1.ChartAreas.Remove(frm_Main.Chart1.ChartAreas("ChartArea_" + series_Name))
+            End If
             prc_Count_AxisY()
         End If
     End Sub
@@ -594,12 +631,13 @@ Partial Public Class frm_Chart_Settings
         Dim y_count As Int32 = 0
         Dim i As DataVisualization.Charting.Axis
 
-        ' Only the axes of the first area are counted.
+        ' The axes of the first area are counted, and one for each Y axis added by prc_Create_AxisY.
         For Each i In frm_Main.Chart1.ChartAreas(0).Axes
             If i.Name.Contains("Y (Value)") = True Then
                 y_count += 1
             End If
         Next
+        y_count += frm_Main.Chart1.ChartAreas.Where(Function(a) a.Name.StartsWith("AxisY_")).Count()
 
         ' Assigning the Integer to Text relies on implicit conversion, which Option Strict On
         ' rejects.

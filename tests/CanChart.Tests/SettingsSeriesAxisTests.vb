@@ -128,6 +128,7 @@ Public Class SettingsSeriesAxisTests
     Public Sub Axis_range_interval_and_logarithm_apply_and_check_their_input_and_a_Y_axis_is_added()
         MakeChart()
         Dim y As Axis = Nothing, baseFirst As Double, logAfterZero As Boolean, areas As String() = Nothing, s3 As Series = Nothing, copy As Series = Nothing
+        Dim s3Area = "", afterDelete = "", fallback = ""
         Dim shown = Pro(Sub()
             F.Tab_Settings.SelectedIndex = 3
             F.rbt_Axis_Min_Manual.Checked = True
@@ -135,7 +136,9 @@ Public Class SettingsSeriesAxisTests
             F.txt_Axis_Min_Value.Text = "10" : Enter(F.txt_Axis_Min_Value)
             F.txt_Axis_Max_Value.Text = "40" : Enter(F.txt_Axis_Max_Value)
             F.txt_Axis_Min_Value.Text = "50" : Enter(F.txt_Axis_Min_Value)
-            F.txt_Axis_Max_Value.Text = "-" : Enter(F.txt_Axis_Min_Value)
+            F.txt_Axis_Max_Value.Text = "-" : Enter(F.txt_Axis_Min_Value) : Enter(F.txt_Axis_Max_Value)
+            F.txt_Axis_Max_Value.Text = "40" : F.txt_Axis_Min_Value.Text = "-" : Enter(F.txt_Axis_Min_Value)
+            F.txt_Axis_Min_Value.Text = "1-2" ' the key filter lets a minus sign in anywhere
             F.txt_Axis_Max_Value.Text = "40" : F.txt_Axis_Min_Value.Text = "0"
             F.chk_Axis_Logarithmic.Checked = True
             logAfterZero = Chart.ChartAreas(0).AxisY.IsLogarithmic
@@ -145,27 +148,47 @@ Public Class SettingsSeriesAxisTests
             F.chk_Axis_Logarithmic.Checked = True
             baseFirst = Chart.ChartAreas(0).AxisY.LogarithmBase
             F.cmb_Axis_Logarithmic_Base.SelectedIndex = 0
+            F.txt_Axis_Max_Value.Text = "" : F.txt_Axis_Min_Value.Text = "20" ' the other box is empty while the log axis is on
+            F.txt_Axis_Min_Value.Text = "-" : F.txt_Axis_Max_Value.Text = "40"
             y = Chart.ChartAreas(0).AxisY
             F.cmb_Axis_Y_SeriesName.SelectedIndex = -1 : F.btn_Axis_Add_Y.PerformClick()
-            F.cmb_Axis_Y_SeriesName.SelectedIndex = 2 : F.btn_Axis_Add_Y.PerformClick()
-            F.btn_Axis_Delete_Y.PerformClick()
+            F.cmb_Axis_Y_SeriesName.SelectedIndex = 2 : F.btn_Axis_Add_Y.PerformClick() : F.btn_Axis_Add_Y.PerformClick()
             areas = Chart.ChartAreas.Select(Function(a) a.Name).ToArray()
-            s3 = Chart.Series("名古屋") : copy = Chart.Series("名古屋_Copy")
+            s3 = Chart.Series("名古屋") : copy = Chart.Series("名古屋_Copy") : s3Area = s3.ChartArea
+            F.btn_Axis_Delete_Y.PerformClick()
+            afterDelete = String.Join(" ", Chart.ChartAreas.Count, Chart.Series.Count, s3.ChartArea)
+            F.btn_Axis_Add_Y.PerformClick()
+            afterDelete &= " " & Chart.ChartAreas.Count
         End Sub)
         Assert.Equal({"エラー: 最小値が最大値より大きくなりました。" & vbCr & "訂正して下さい。",
                       "エラー: 最大値が未入力です。",
                       "エラー: 最大値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最大値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最小値が未入力です。", "エラー: 最小値が未入力、または不正です。" & vbCr & "訂正して下さい。",
+                      "エラー: 最小値が未入力、または不正です。" & vbCr & "訂正して下さい。",
                       "情報: 対数で表示する場合、Ｙ軸のオプション（最小値）にゼロまたは負の値は使えません。" & vbCr & "訂正して下さい。",
+                      "エラー: 最大値が未入力です。", "エラー: 最小値が未入力です。",
                       ": 対象にする系列を選択してください。"}, shown)
         Assert.False(logAfterZero)
         Assert.Equal({10.0, 40, 5, 2, 10}, {y.Minimum, y.Maximum, y.Interval, baseFirst, y.LogarithmBase})
         Assert.True(y.IsLogarithmic)
         ' 名古屋 is drawn in an area of its own, over the first, beside a transparent copy that shows its Y axis.
         Assert.Equal({"ChartArea1", "ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, areas)
-        Assert.Equal({"ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, {s3.ChartArea, copy.ChartArea})
+        Assert.Equal({"ChartArea_名古屋", "AxisY_ChartArea_名古屋"}, {s3Area, copy.ChartArea})
         Assert.Equal(8, copy.Points.Count)
         Assert.Equal(Color.Transparent, copy.Color)
         Assert.Equal(AxisType.Primary, s3.YAxisType)
+        Assert.Equal("1 3 ChartArea1 3", afterDelete) ' deleted, then added again
+        ' Toggling 自動 with the log axis on and a zero in the data falls back to 1 to 2, as the message says.
+        App.PasteTable("月,東京", "1月,0", "2月,8") : App.Run(Sub() Forms.frm_Main.btn_Create_Chart.PerformClick())
+        Pro(Sub()
+                F.Tab_Settings.SelectedIndex = 3
+                F.rbt_Axis_Min_Manual.Checked = True : F.txt_Axis_Min_Value.Text = "1"
+                F.chk_Axis_Logarithmic.Checked = True
+                F.rbt_Axis_Min_Auto.Checked = True
+                fallback = String.Join(" ", Chart.ChartAreas(0).AxisY.Minimum, Chart.ChartAreas(0).AxisY.Maximum, Chart.ChartAreas(0).AxisY.IsLogarithmic)
+            End Sub)
+        Assert.Equal("1 2 False", fallback)
     End Sub
 
     <Fact>
