@@ -126,11 +126,11 @@ Partial Public Class frm_Chart_Settings
         If e.KeyCode <> Keys.Enter Then Exit Sub
 
         ' From must be strictly below To, so From 5 with To 5 is rejected.
-        If Len(txt_Zoom_From.Text) = 0 Then
+        If Long.TryParse(txt_Zoom_From.Text, Nothing) = False Then
             cls_MsgBox.disp_Err_Msg("開始値が未入力です。" & vbCr &
                                     "入力して下さい。")
 
-        ElseIf Len(txt_Zoom_To.Text) = 0 Then
+        ElseIf Long.TryParse(txt_Zoom_To.Text, Nothing) = False Then
             cls_MsgBox.disp_Err_Msg("終了値が未入力です。" & vbCr &
                                     "入力して下さい。")
 
@@ -161,11 +161,11 @@ Partial Public Class frm_Chart_Settings
 
         If e.KeyCode <> Keys.Enter Then Exit Sub
 
-        If Len(txt_Zoom_To.Text) = 0 Then
+        If Long.TryParse(txt_Zoom_To.Text, Nothing) = False Then
             cls_MsgBox.disp_Err_Msg("終了値が未入力です。" & vbCr &
                                     "入力して下さい。")
 
-        ElseIf Len(txt_Zoom_From.Text) = 0 Then
+        ElseIf Long.TryParse(txt_Zoom_From.Text, Nothing) = False Then
             cls_MsgBox.disp_Err_Msg("開始値が未入力です。" & vbCr &
                                     "入力して下さい。")
 

@@ -207,7 +207,7 @@ Public Class SettingsSeriesAxisTests
             F.txt_Zoom_From.Text = "3" : F.txt_Zoom_To.Text = "2" : Enter(F.txt_Zoom_To)
             F.txt_Zoom_To.Text = "" : Enter(F.txt_Zoom_From)
             F.txt_Zoom_To.Text = "4" : Enter(F.txt_Zoom_To)
-            F.txt_Zoom_From.Text = "" : Enter(F.txt_Zoom_To)
+            F.txt_Zoom_From.Text = "-" : Enter(F.txt_Zoom_To) ' a lone minus sign is no value either
             F.txt_Zoom_From.Text = "2" : Enter(F.txt_Zoom_From)
             Chart.Refresh()
             xRange = Chart.ChartAreas(0).AxisX.Minimum & ".." & Chart.ChartAreas(0).AxisX.Maximum
