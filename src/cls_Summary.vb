@@ -98,18 +98,18 @@ Public Class cls_Summary : Inherits frm_Main
       If frm_Main.workTable.Rows(rowCnt)(0).ToString.Contains("/") Then
         readKey1 = Format(Date.Parse(frm_Main.workTable.Rows(rowCnt)(0)), ("yyyy/MM/dd"))
       Else
-        readKey1 = frm_Main.workTable.Rows(rowCnt)(0)
+        readKey1 = frm_Main.workTable.Rows(rowCnt)(0).ToString
       End If
       If frm_Main.workTable.Rows(rowCnt)(1).ToString.Contains("/") Then
         readKey2 = Format(Date.Parse(frm_Main.workTable.Rows(rowCnt)(1)), ("yyyy/MM/dd"))
       Else
-        readKey2 = frm_Main.workTable.Rows(rowCnt)(1)
+        readKey2 = frm_Main.workTable.Rows(rowCnt)(1).ToString
       End If
     Else
       If frm_Main.workTable.Rows(rowCnt)(0).ToString.Contains("/") Then
         readKey1 = Format(Date.Parse(frm_Main.workTable.Rows(rowCnt)(0)), ("yyyy/MM/dd"))
       Else
-        readKey1 = frm_Main.workTable.Rows(rowCnt)(0)
+        readKey1 = frm_Main.workTable.Rows(rowCnt)(0).ToString
       End If
       ' With one key, readKey2 stays blank and only the first column can break a group.
       readKey2 = ""

@@ -48,6 +48,16 @@ Public Class EditTests
     Public Sub Summary_with_one_key_totals_each_key()
         Assert.Equal({"店|金額", "名古屋|400", "大阪|700", "東京|400"},
                      Summed("店,金額", "東京,100", "大阪,200", "東京,300", "名古屋,400", "大阪,500"))
+        ' A key left blank, as a row added in the editor and saved with its value only, is a group of its own.
+        App.PasteTable("店,金額", "東京,100", "大阪,200", "東京,300")
+        Dim grid As String() = Nothing
+        App.Run(Sub()
+                    Forms.frm_Main.dTable.Rows(1)(0) = DBNull.Value
+                    Forms.frm_Main.btn_Summary.PerformClick()
+                    grid = Cells(Forms.frm_Main.dgv_Chart)
+                    Forms.frm_Main.is_Summary_On = False
+                End Sub)
+        Assert.Equal({"店|金額", "|200", "東京|400"}, grid)
     End Sub
 
     <Fact>
