@@ -1756,23 +1756,24 @@ Public Class frm_Main
                     Downloaded_FileName_FullPath)
 
         Catch ex As Exception
-            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms
-            If Me.InvokeRequired Then Me.BeginInvoke(New MethodInvoker(AddressOf prc_Compare_Version)) : Exit Sub
+            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms:
+            ' the report runs on the main thread (Invoke runs it at once when called there)
+            Me.Invoke(Sub()
+                          cls_Main_Supplement.ExPlace = "［frm_Main］" &
+                              "prc_Compare_Version"
+                          cls_Main_Supplement.ExMsg = ex.Message
+                          cls_Main_Supplement.Ex_UserMsg =
+                              "［prc_Compare_Version］" & vbCr &
+                              "サーバーからバージョン情報を取得できませんでした。" & vbCr &
+                              "青葉ソフトにご連絡下さい。"
+                          cls_Main_Supplement.ExFileName = txt_InputFileName.Text
+                          cls_Main_Supplement.prc_Write_Exception()
 
-            cls_Main_Supplement.ExPlace = "［frm_Main］" &
-                "prc_Compare_Version"
-            cls_Main_Supplement.ExMsg = ex.Message
-            cls_Main_Supplement.Ex_UserMsg =
-                "［prc_Compare_Version］" & vbCr &
-                "サーバーからバージョン情報を取得できませんでした。" & vbCr &
-                "青葉ソフトにご連絡下さい。"
-            cls_Main_Supplement.ExFileName = txt_InputFileName.Text
-            cls_Main_Supplement.prc_Write_Exception()
+                          is_Error_Exist = True
 
-            is_Error_Exist = True
-
-            frm_SendMail.is_Environment_Exit = False
-            frm_SendMail.ShowDialog()
+                          frm_SendMail.is_Environment_Exit = False
+                          frm_SendMail.ShowDialog()
+                      End Sub)
 
             Exit Sub
 
@@ -1790,7 +1791,7 @@ Public Class frm_Main
 
 
         ' Update の要否
-        If Me.str_Server_Version > Me.str_PC_Version Then
+        If New Version(Me.str_Server_Version.Trim()) > New Version(Me.str_PC_Version) Then
 
             Me.is_Exist_New_Version = True
 

@@ -33,11 +33,11 @@ Public Class UpdateMailTests
         Throw New TimeoutException(args)
     End Function
 
-    ' An update server of the test's own holding a newer CC_Version.txt; the version setting points at it.
-    Private Shared Function ServeNewerVersion(ByRef dir As String) As Process
+    ' An update server of the test's own holding a newer CC_Version.txt (or the given one, or none); the version setting points at it.
+    Private Shared Function ServeNewerVersion(ByRef dir As String, Optional version As String = "1.0.0.0002") As Process
         dir = IO.Path.Combine(IO.Path.GetTempPath(), "cc_update_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
-        IO.File.WriteAllText(IO.Path.Combine(dir, "CC_Version.txt"), "1.0.0.0002")
+        If version IsNot Nothing Then IO.File.WriteAllText(IO.Path.Combine(dir, "CC_Version.txt"), version)
         Dim port As Integer
         Dim server = Serve("-m http.server --bind 127.0.0.1 {0} --directory " & dir, port)
         SetSetting("LiveUpdate_Version_Url", "http://127.0.0.1:" & port & "/CC_Version.txt")
@@ -78,6 +78,45 @@ Public Class UpdateMailTests
         Assert.Equal("アップデートできます。" & vbCr & "［実行］ボタンをクリックして下さい。", msg)
         Assert.Equal("現在 ver. 1.0.0.0001" & vbCr & "最新 ver. 1.0.0.0002", version)
         Assert.True(runEnabled)
+
+        ' The same version in a file that ends in a newline is no update.
+        server = ServeNewerVersion(dir, "1.0.0.0001" & vbLf)
+        App.Answer = DialogResult.No
+        Try
+            sameShown = App.Run(Sub()
+                                    RaiseShown()
+                                    sameNew = Forms.frm_Main.is_Exist_New_Version
+                                End Sub)
+        Finally
+            App.Answer = DialogResult.Yes
+            SetSetting("LiveUpdate_Version_Url", SharedVersionUrl)
+            server.Kill() : IO.Directory.Delete(dir, True)
+        End Try
+        Assert.False(sameNew)
+        Assert.Empty(sameShown)
+
+        ' No version file: the check on the BackgroundWorker asks once and the main thread reports it.
+        server = ServeNewerVersion(dir, Nothing)
+        Dim reported = False, log = ""
+        Try
+            newShown = ClickWithDialog(Sub()
+                                           RaiseShown()
+                                           Dim limit = Now.AddSeconds(10)
+                                           Do Until reported OrElse Now > limit
+                                               Application.DoEvents() : Threading.Thread.Sleep(50)
+                                           Loop
+                                       End Sub, Function() Forms.frm_SendMail,
+                                       Sub()
+                                           reported = True
+                                           Forms.frm_SendMail.btn_Cancel.PerformClick()
+                                       End Sub)
+        Finally
+            SetSetting("LiveUpdate_Version_Url", SharedVersionUrl)
+            server.Kill() : log = server.StandardError.ReadToEnd() : IO.Directory.Delete(dir, True)
+        End Try
+        Assert.True(reported)
+        Assert.Contains("情報: ［prc_Compare_Version］" & vbCr & "サーバーからバージョン情報を取得できませんでした。" & vbCr & "青葉ソフトにご連絡下さい。", newShown)
+        Assert.Single(log.Split({vbLf}, StringSplitOptions.None), Function(l) l.Contains("GET /CC_Version.txt"))
     End Sub
 
     <Fact>
