@@ -158,20 +158,6 @@ Public Class frm_SendMail
                          "Excel   ：" & cls_Main_Supplement.Excel_Name & vbCr &
                          "連絡事項：" & Me.txt_Memo.Text
 
-        ' 添付ファイル
-        Call prc_Make_AttachedFile()
-        ' These attachments are created before the Try, so a failure here leaves this method
-        ' without being logged.
-        myMessage.Attachments.Add(New System.Net.Mail.Attachment(Attached_FileName))
-        If Me.chk_Attach_Excel.Checked Then
-            ' An empty name means no spreadsheet is selected, so only the log is sent even when
-            ' the box is checked.
-            If cls_Excel.xlFileNameSelected <> "" Then
-                myMessage.Attachments.Add(New System.Net.Mail.Attachment(cls_Excel.xlFileNameSelected))
-            End If
-        End If
-
-
         With mySmtp
             'SMTPサーバーを指定
             .Host = My.Settings.SendMail_Smtp_Host
@@ -189,9 +175,21 @@ Public Class frm_SendMail
 
         End With
 
-        ' Only Send is guarded; on failure is_Error_Exist tells frm_Main to stop further
+        ' The attachments are made inside the Try, so a locked or missing spreadsheet is logged and
+        ' reported like a failed send; on failure is_Error_Exist tells frm_Main to stop further
         ' processing.
         Try
+            ' 添付ファイル
+            Call prc_Make_AttachedFile()
+            myMessage.Attachments.Add(New System.Net.Mail.Attachment(Attached_FileName))
+            If Me.chk_Attach_Excel.Checked Then
+                ' An empty name means no spreadsheet is selected, so only the log is sent even when
+                ' the box is checked.
+                If cls_Excel.xlFileNameSelected <> "" Then
+                    myMessage.Attachments.Add(New System.Net.Mail.Attachment(cls_Excel.xlFileNameSelected))
+                End If
+            End If
+
             ' SMTPメールの送信
             mySmtp.Send(myMessage)
 

@@ -167,10 +167,11 @@ Public Class UpdateMailTests
         Dim server = Serve(Root & "/stubs/mail_server/mail_server.py {0}", port)
         Dim shown As List(Of String)
         SetSetting("SendMail_Smtp_Port", port)
+        Dim ctrlBackspace As Action = Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
+                                                Forms.frm_Main, {New KeyEventArgs(Keys.Control Or Keys.Back)})
         Try
             shown = ClickWithDialog(
-                Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
-                          Forms.frm_Main, {New KeyEventArgs(Keys.Control Or Keys.Back)}),
+                ctrlBackspace,
                 Function() Forms.frm_SendMail,
                 Sub()
                     With Forms.frm_SendMail
@@ -199,6 +200,26 @@ Public Class UpdateMailTests
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.StartsWith("Subject: 【CanChart 連絡】 ") AndAlso l.EndsWith("山田 太郎 様"))
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.Contains("連絡事項：グラフが出ません"))
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.StartsWith("[attachment] attached.txt ("))
+
+            ' The spreadsheet to attach is gone by the time the report is sent: reported, not sent.
+            Dim selected = ""
+            App.Run(Sub()
+                        selected = Forms.cls_Excel.xlFileNameSelected
+                        Forms.cls_Excel.xlFileNameSelected = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+                    End Sub)
+            Try
+                shown = ClickWithDialog(ctrlBackspace, Function() Forms.frm_SendMail,
+                                        Sub()
+                                            With Forms.frm_SendMail
+                                                .txt_UserName.Text = "山田 太郎" : .txt_address_1.Text = "taro" : .txt_Domain_1.Text = "example.com"
+                                                .txt_Address_2.Text = "taro" : .txt_Domain_2.Text = "example.com" : .chk_Attach_Excel.Checked = True
+                                                .btn_Send.PerformClick()
+                                            End With
+                                        End Sub)
+            Finally
+                App.Run(Sub() Forms.cls_Excel.xlFileNameSelected = selected)
+            End Try
+            Assert.Equal("エラー: メール送信ができませんでした。" & vbCr & "お手数ですが、次のアドレス宛にご連絡下さい。" & vbCr & "from_user@sample-works.example", shown.Last())
         Finally
             SetSetting("SendMail_Smtp_Port", 8587)
             server.Kill()
