@@ -10,10 +10,10 @@ Public Class cls_Excel
     Inherits frm_Main
 
     ''' <summary>
-    ''' HDR=No makes the provider read the first row as data instead of as column names. The copied
-    ''' file's path is appended at connection time.
+    ''' HDR=No makes the provider read the first row as data instead of as column names; the Excel
+    ''' options go in Extended Properties. The copied file's path is appended at connection time.
     ''' </summary>
-    Private Const const_xlOleDbProvider As String = "Provider=Microsoft.ACE.OLEDB.12.0;Excel 12.0 XML;HDR=No;Data Source="
+    Private Const const_xlOleDbProvider As String = "Provider=Microsoft.ACE.OLEDB.12.0;Extended Properties=""Excel 12.0 Xml;HDR=No"";Data Source="
     Public xlFileNameSelected As String
     Public xlFileNameCopied As String
 
