@@ -399,11 +399,15 @@ Public Class cls_Excel
     '20190204 Added
     Public Sub prc_Recreate_Excel_Objects()
         ' The copy is recreated before connecting because the connection string points at it.
+        frm_Main.is_Error_Exist = False
         prc_Create_CopiedFile()
+        If frm_Main.is_Error_Exist Then Exit Sub
         prc_Connect_Excel_OleDb()
+        If frm_Main.is_Error_Exist Then Exit Sub
         xlApplication = New Excel.ApplicationClass
         xlBooks = xlApplication.Workbooks
-        xlBook = xlApplication.ActiveWorkbook
+        xlBook = xlBooks.Open(xlFileNameCopied)
+        xlSheets = xlBook.Worksheets
     End Sub
 
 End Class
