@@ -5,7 +5,7 @@ Public Class cls_Main_Supplement
 
     Dim regkey As Microsoft.Win32.RegistryKey
     Dim str_RegValue As String
-    Private Const Reg_KeyName As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"    '検索対象のキーの指定
+    Private Const Reg_KeyName As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"    '検索対象のキーの指定（HKEY_LOCAL_MACHINE）
     Private Const Reg_SearchString As String = "Access database engine 2010"                                                           '検索対象の文字列の指定
     Public str_Reg_DBEngine As String
 
@@ -146,8 +146,7 @@ Public Class cls_Main_Supplement
     End Sub
     Public Sub prc_Check_DBEngine()
         Try
-            Dim val As Object = ""
-            If Registry.GetValue(Reg_KeyName, Reg_SearchString, val) = Nothing Then
+            If Registry.LocalMachine.OpenSubKey(Reg_KeyName + "\" + Reg_SearchString) Is Nothing Then
                 str_Reg_DBEngine = "not installed"
             Else
                 str_Reg_DBEngine = Reg_SearchString
@@ -172,6 +171,7 @@ Public Class cls_Main_Supplement
                          "北窓舎にご連絡下さい。"
             prc_Write_Exception()
             frm_SendMail.is_Environment_Exit = False
+            frm_SendMail.ShowDialog()
             frm_Main.is_Error_Exist = True
         End Try
     End Sub
