@@ -132,6 +132,7 @@ Public Class cls_Main_Supplement
 
             frm_Version_Info.lbl_Excel_Name.Text = Excel_Name
             Excel_Version = objXLA.version.ToString
+            objXLA.Quit()
         Catch ex As Exception
             ExPlace = "［cls_Main_Supplement］prc_Get_Excel_Version"
             ExMsg = ex.Message
