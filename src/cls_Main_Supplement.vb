@@ -40,7 +40,7 @@ Public Class cls_Main_Supplement
         sWriter = My.Computer.FileSystem.OpenTextFileWriter(Exception_FileName, True)
         ExDate = Format(Now(), "yyyy-MM-dd HH:mm.ss")
 
-        ExFileName = cls_Excel.xlFileNameSelected
+        If ExFileName = "" Then ExFileName = cls_Excel.xlFileNameSelected
         str_ForException =
             OS_Name + ", " +
             Excel_Version + ", " +
@@ -54,6 +54,7 @@ Public Class cls_Main_Supplement
         str_ForException = str_ForException.Replace(vbCrLf, "") ' 改行コードを空にする
         sWriter.WriteLine(str_ForException) ' 書き込む
         sWriter.Close()
+        ExFileName = "" ' 呼び出し元が指定したファイル名は、この記録だけに使う
 
     End Sub
 
