@@ -279,7 +279,11 @@ Public Class cls_Main_Supplement
         Dim paths As String() = System.IO.Directory.GetFiles(frm_Main.str_Install_Path)
         For Each p As String In paths
             If Path.GetFileName(p).StartsWith("~$", StringComparison.Ordinal) Then
-                File.Delete(p)
+                Try
+                    File.Delete(p)
+                Catch ex As IOException
+                    Continue For ' 開いているブックのロックファイルは残す
+                End Try
                 ExPlace = "［cls_Main_Supplement］prc_Delete_Junk_Files"
                 ExMsg = "ジャンクファイルあり：" + p
                 prc_Write_Exception()
