@@ -306,11 +306,19 @@ Public Class frm_Main
 
             ' 作業用Excel ファイルを作成（xlFileNameSelected を上書き）
             cls_Excel.prc_Create_CopiedFile()
-            If is_Error_Exist Then Exit Sub
+            If is_Error_Exist Then
+                lbl_Message.Text = "①....."
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             ' 作業用Excel ファイルに接続
             cls_Excel.prc_Connect_Excel_OleDb()
-            If is_Error_Exist Then Exit Sub
+            If is_Error_Exist Then
+                lbl_Message.Text = "②....."
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             ' Sheet は先頭から
             cls_Excel.xlSheetNo = 1
