@@ -1099,19 +1099,19 @@ Public Class frm_Main
 
             Dim cif As ChartImageFormat = ChartImageFormat.Bmp
 
-            If SaveFileDialog1.FileName.EndsWith("emf") Then
+            If LCase(SaveFileDialog1.FileName).EndsWith("emf") Then
                 cif = ChartImageFormat.Emf
-            ElseIf SaveFileDialog1.FileName.EndsWith("gif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("gif") Then
                 cif = ChartImageFormat.Gif
-            ElseIf SaveFileDialog1.FileName.EndsWith("jpg") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("jpg") Then
                 cif = ChartImageFormat.Jpeg
-            ElseIf SaveFileDialog1.FileName.EndsWith("tif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("tif") Then
                 cif = ChartImageFormat.Tiff
-            ElseIf SaveFileDialog1.FileName.EndsWith("png") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("png") Then
                 cif = ChartImageFormat.Png
-            ElseIf SaveFileDialog1.FileName.EndsWith("tif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("tif") Then
                 cif = ChartImageFormat.Tiff
-            ElseIf SaveFileDialog1.FileName.EndsWith("bmp") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("bmp") Then
                 cif = ChartImageFormat.Bmp
             End If
 
