@@ -171,7 +171,7 @@ Partial Class frm_Main
         '
         Me.MenuItem_Option.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem_Option_Manual, Me.MenuItem_Option_About, Me.MenuItem_Option_Purchase, Me.MenuItem_Option_LiveUpdate})
         Me.MenuItem_Option.Name = "MenuItem_Option"
-        Me.MenuItem_Option.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys)
+        Me.MenuItem_Option.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.MenuItem_Option.Size = New System.Drawing.Size(92, 31)
         Me.MenuItem_Option.Text = "オプション(&P)"
         '
