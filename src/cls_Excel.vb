@@ -10,10 +10,10 @@ Public Class cls_Excel
     Inherits frm_Main
 
     ''' <summary>
-    ''' HDR=No makes the provider read the first row as data instead of as column names. The copied
-    ''' file's path is appended at connection time.
+    ''' HDR=No makes the provider read the first row as data instead of as column names; the Excel
+    ''' options go in Extended Properties. The copied file's path is appended at connection time.
     ''' </summary>
-    Private Const const_xlOleDbProvider As String = "Provider=Microsoft.ACE.OLEDB.12.0;Excel 12.0 XML;HDR=No;Data Source="
+    Private Const const_xlOleDbProvider As String = "Provider=Microsoft.ACE.OLEDB.12.0;Extended Properties=""Excel 12.0 Xml;HDR=No"";Data Source="
     Public xlFileNameSelected As String
     Public xlFileNameCopied As String
 
@@ -399,11 +399,15 @@ Public Class cls_Excel
     '20190204 Added
     Public Sub prc_Recreate_Excel_Objects()
         ' The copy is recreated before connecting because the connection string points at it.
+        frm_Main.is_Error_Exist = False
         prc_Create_CopiedFile()
+        If frm_Main.is_Error_Exist Then Exit Sub
         prc_Connect_Excel_OleDb()
+        If frm_Main.is_Error_Exist Then Exit Sub
         xlApplication = New Excel.ApplicationClass
         xlBooks = xlApplication.Workbooks
-        xlBook = xlApplication.ActiveWorkbook
+        xlBook = xlBooks.Open(xlFileNameCopied)
+        xlSheets = xlBook.Worksheets
     End Sub
 
 End Class

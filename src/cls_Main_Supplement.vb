@@ -5,7 +5,7 @@ Public Class cls_Main_Supplement
 
     Dim regkey As Microsoft.Win32.RegistryKey
     Dim str_RegValue As String
-    Private Const Reg_KeyName As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"    '検索対象のキーの指定
+    Private Const Reg_KeyName As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"    '検索対象のキーの指定（HKEY_LOCAL_MACHINE）
     Private Const Reg_SearchString As String = "Access database engine 2010"                                                           '検索対象の文字列の指定
     Public str_Reg_DBEngine As String
 
@@ -40,7 +40,7 @@ Public Class cls_Main_Supplement
         sWriter = My.Computer.FileSystem.OpenTextFileWriter(Exception_FileName, True)
         ExDate = Format(Now(), "yyyy-MM-dd HH:mm.ss")
 
-        ExFileName = cls_Excel.xlFileNameSelected
+        If ExFileName = "" Then ExFileName = cls_Excel.xlFileNameSelected
         str_ForException =
             OS_Name + ", " +
             Excel_Version + ", " +
@@ -54,6 +54,7 @@ Public Class cls_Main_Supplement
         str_ForException = str_ForException.Replace(vbCrLf, "") ' 改行コードを空にする
         sWriter.WriteLine(str_ForException) ' 書き込む
         sWriter.Close()
+        ExFileName = "" ' 呼び出し元が指定したファイル名は、この記録だけに使う
 
     End Sub
 
@@ -132,6 +133,7 @@ Public Class cls_Main_Supplement
 
             frm_Version_Info.lbl_Excel_Name.Text = Excel_Name
             Excel_Version = objXLA.version.ToString
+            objXLA.Quit()
         Catch ex As Exception
             ExPlace = "［cls_Main_Supplement］prc_Get_Excel_Version"
             ExMsg = ex.Message
@@ -146,8 +148,7 @@ Public Class cls_Main_Supplement
     End Sub
     Public Sub prc_Check_DBEngine()
         Try
-            Dim val As Object = ""
-            If Registry.GetValue(Reg_KeyName, Reg_SearchString, val) = Nothing Then
+            If Registry.LocalMachine.OpenSubKey(Reg_KeyName + "\" + Reg_SearchString) Is Nothing Then
                 str_Reg_DBEngine = "not installed"
             Else
                 str_Reg_DBEngine = Reg_SearchString
@@ -172,6 +173,7 @@ Public Class cls_Main_Supplement
                          "北窓舎にご連絡下さい。"
             prc_Write_Exception()
             frm_SendMail.is_Environment_Exit = False
+            frm_SendMail.ShowDialog()
             frm_Main.is_Error_Exist = True
         End Try
     End Sub
@@ -277,7 +279,11 @@ Public Class cls_Main_Supplement
         Dim paths As String() = System.IO.Directory.GetFiles(frm_Main.str_Install_Path)
         For Each p As String In paths
             If Path.GetFileName(p).StartsWith("~$", StringComparison.Ordinal) Then
-                File.Delete(p)
+                Try
+                    File.Delete(p)
+                Catch ex As IOException
+                    Continue For ' 開いているブックのロックファイルは残す
+                End Try
                 ExPlace = "［cls_Main_Supplement］prc_Delete_Junk_Files"
                 ExMsg = "ジャンクファイルあり：" + p
                 prc_Write_Exception()

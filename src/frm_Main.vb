@@ -306,11 +306,19 @@ Public Class frm_Main
 
             ' 作業用Excel ファイルを作成（xlFileNameSelected を上書き）
             cls_Excel.prc_Create_CopiedFile()
-            If is_Error_Exist Then Exit Sub
+            If is_Error_Exist Then
+                lbl_Message.Text = "①....."
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             ' 作業用Excel ファイルに接続
             cls_Excel.prc_Connect_Excel_OleDb()
-            If is_Error_Exist Then Exit Sub
+            If is_Error_Exist Then
+                lbl_Message.Text = "②....."
+                Me.Cursor = Cursors.Default
+                Exit Sub
+            End If
 
             ' Sheet は先頭から
             cls_Excel.xlSheetNo = 1
@@ -1093,19 +1101,19 @@ Public Class frm_Main
 
             Dim cif As ChartImageFormat = ChartImageFormat.Bmp
 
-            If SaveFileDialog1.FileName.EndsWith("emf") Then
+            If LCase(SaveFileDialog1.FileName).EndsWith("emf") Then
                 cif = ChartImageFormat.Emf
-            ElseIf SaveFileDialog1.FileName.EndsWith("gif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("gif") Then
                 cif = ChartImageFormat.Gif
-            ElseIf SaveFileDialog1.FileName.EndsWith("jpg") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("jpg") Then
                 cif = ChartImageFormat.Jpeg
-            ElseIf SaveFileDialog1.FileName.EndsWith("tif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("tif") Then
                 cif = ChartImageFormat.Tiff
-            ElseIf SaveFileDialog1.FileName.EndsWith("png") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("png") Then
                 cif = ChartImageFormat.Png
-            ElseIf SaveFileDialog1.FileName.EndsWith("tif") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("tif") Then
                 cif = ChartImageFormat.Tiff
-            ElseIf SaveFileDialog1.FileName.EndsWith("bmp") Then
+            ElseIf LCase(SaveFileDialog1.FileName).EndsWith("bmp") Then
                 cif = ChartImageFormat.Bmp
             End If
 
@@ -1758,23 +1766,24 @@ Public Class frm_Main
                     Downloaded_FileName_FullPath)
 
         Catch ex As Exception
-            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms
-            If Me.InvokeRequired Then Me.BeginInvoke(New MethodInvoker(AddressOf prc_Compare_Version)) : Exit Sub
+            ' On the BackgroundWorker's thread, cls_Main_Supplement and frm_SendMail are that thread's own new forms:
+            ' the report runs on the main thread (Invoke runs it at once when called there)
+            Me.Invoke(Sub()
+                          cls_Main_Supplement.ExPlace = "［frm_Main］" &
+                              "prc_Compare_Version"
+                          cls_Main_Supplement.ExMsg = ex.Message
+                          cls_Main_Supplement.Ex_UserMsg =
+                              "［prc_Compare_Version］" & vbCr &
+                              "サーバーからバージョン情報を取得できませんでした。" & vbCr &
+                              "青葉ソフトにご連絡下さい。"
+                          cls_Main_Supplement.ExFileName = txt_InputFileName.Text
+                          cls_Main_Supplement.prc_Write_Exception()
 
-            cls_Main_Supplement.ExPlace = "［frm_Main］" &
-                "prc_Compare_Version"
-            cls_Main_Supplement.ExMsg = ex.Message
-            cls_Main_Supplement.Ex_UserMsg =
-                "［prc_Compare_Version］" & vbCr &
-                "サーバーからバージョン情報を取得できませんでした。" & vbCr &
-                "青葉ソフトにご連絡下さい。"
-            cls_Main_Supplement.ExFileName = txt_InputFileName.Text
-            cls_Main_Supplement.prc_Write_Exception()
+                          is_Error_Exist = True
 
-            is_Error_Exist = True
-
-            frm_SendMail.is_Environment_Exit = False
-            frm_SendMail.ShowDialog()
+                          frm_SendMail.is_Environment_Exit = False
+                          frm_SendMail.ShowDialog()
+                      End Sub)
 
             Exit Sub
 
@@ -1792,7 +1801,7 @@ Public Class frm_Main
 
 
         ' Update の要否
-        If Me.str_Server_Version > Me.str_PC_Version Then
+        If New Version(Me.str_Server_Version.Trim()) > New Version(Me.str_PC_Version) Then
 
             Me.is_Exist_New_Version = True
 

@@ -33,11 +33,11 @@ Public Class UpdateMailTests
         Throw New TimeoutException(args)
     End Function
 
-    ' An update server of the test's own holding a newer CC_Version.txt; the version setting points at it.
-    Private Shared Function ServeNewerVersion(ByRef dir As String) As Process
+    ' An update server of the test's own holding a newer CC_Version.txt (or the given one, or none); the version setting points at it.
+    Private Shared Function ServeNewerVersion(ByRef dir As String, Optional version As String = "1.0.0.0002") As Process
         dir = IO.Path.Combine(IO.Path.GetTempPath(), "cc_update_" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
-        IO.File.WriteAllText(IO.Path.Combine(dir, "CC_Version.txt"), "1.0.0.0002")
+        If version IsNot Nothing Then IO.File.WriteAllText(IO.Path.Combine(dir, "CC_Version.txt"), version)
         Dim port As Integer
         Dim server = Serve("-m http.server --bind 127.0.0.1 {0} --directory " & dir, port)
         SetSetting("LiveUpdate_Version_Url", "http://127.0.0.1:" & port & "/CC_Version.txt")
@@ -78,6 +78,45 @@ Public Class UpdateMailTests
         Assert.Equal("アップデートできます。" & vbCr & "［実行］ボタンをクリックして下さい。", msg)
         Assert.Equal("現在 ver. 1.0.0.0001" & vbCr & "最新 ver. 1.0.0.0002", version)
         Assert.True(runEnabled)
+
+        ' The same version in a file that ends in a newline is no update.
+        server = ServeNewerVersion(dir, "1.0.0.0001" & vbLf)
+        App.Answer = DialogResult.No
+        Try
+            sameShown = App.Run(Sub()
+                                    RaiseShown()
+                                    sameNew = Forms.frm_Main.is_Exist_New_Version
+                                End Sub)
+        Finally
+            App.Answer = DialogResult.Yes
+            SetSetting("LiveUpdate_Version_Url", SharedVersionUrl)
+            server.Kill() : IO.Directory.Delete(dir, True)
+        End Try
+        Assert.False(sameNew)
+        Assert.Empty(sameShown)
+
+        ' No version file: the check on the BackgroundWorker asks once and the main thread reports it.
+        server = ServeNewerVersion(dir, Nothing)
+        Dim reported = False, log = ""
+        Try
+            newShown = ClickWithDialog(Sub()
+                                           RaiseShown()
+                                           Dim limit = Now.AddSeconds(10)
+                                           Do Until reported OrElse Now > limit
+                                               Application.DoEvents() : Threading.Thread.Sleep(50)
+                                           Loop
+                                       End Sub, Function() Forms.frm_SendMail,
+                                       Sub()
+                                           reported = True
+                                           Forms.frm_SendMail.btn_Cancel.PerformClick()
+                                       End Sub)
+        Finally
+            SetSetting("LiveUpdate_Version_Url", SharedVersionUrl)
+            server.Kill() : log = server.StandardError.ReadToEnd() : IO.Directory.Delete(dir, True)
+        End Try
+        Assert.True(reported)
+        Assert.Contains("情報: ［prc_Compare_Version］" & vbCr & "サーバーからバージョン情報を取得できませんでした。" & vbCr & "青葉ソフトにご連絡下さい。", newShown)
+        Assert.Single(log.Split({vbLf}, StringSplitOptions.None), Function(l) l.Contains("GET /CC_Version.txt"))
     End Sub
 
     <Fact>
@@ -128,10 +167,11 @@ Public Class UpdateMailTests
         Dim server = Serve(Root & "/stubs/mail_server/mail_server.py {0}", port)
         Dim shown As List(Of String)
         SetSetting("SendMail_Smtp_Port", port)
+        Dim ctrlBackspace As Action = Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
+                                                Forms.frm_Main, {New KeyEventArgs(Keys.Control Or Keys.Back)})
         Try
             shown = ClickWithDialog(
-                Sub() GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(
-                          Forms.frm_Main, {New KeyEventArgs(Keys.Control Or Keys.Back)}),
+                ctrlBackspace,
                 Function() Forms.frm_SendMail,
                 Sub()
                     With Forms.frm_SendMail
@@ -160,6 +200,26 @@ Public Class UpdateMailTests
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.StartsWith("Subject: 【CanChart 連絡】 ") AndAlso l.EndsWith("山田 太郎 様"))
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.Contains("連絡事項：グラフが出ません"))
             Assert.Contains(mail, Function(l) l IsNot Nothing AndAlso l.StartsWith("[attachment] attached.txt ("))
+
+            ' The spreadsheet to attach is gone by the time the report is sent: reported, not sent.
+            Dim selected = ""
+            App.Run(Sub()
+                        selected = Forms.cls_Excel.xlFileNameSelected
+                        Forms.cls_Excel.xlFileNameSelected = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+                    End Sub)
+            Try
+                shown = ClickWithDialog(ctrlBackspace, Function() Forms.frm_SendMail,
+                                        Sub()
+                                            With Forms.frm_SendMail
+                                                .txt_UserName.Text = "山田 太郎" : .txt_address_1.Text = "taro" : .txt_Domain_1.Text = "example.com"
+                                                .txt_Address_2.Text = "taro" : .txt_Domain_2.Text = "example.com" : .chk_Attach_Excel.Checked = True
+                                                .btn_Send.PerformClick()
+                                            End With
+                                        End Sub)
+            Finally
+                App.Run(Sub() Forms.cls_Excel.xlFileNameSelected = selected)
+            End Try
+            Assert.Equal("エラー: メール送信ができませんでした。" & vbCr & "お手数ですが、次のアドレス宛にご連絡下さい。" & vbCr & "from_user@sample-works.example", shown.Last())
         Finally
             SetSetting("SendMail_Smtp_Port", 8587)
             server.Kill()
