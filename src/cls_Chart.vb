@@ -142,7 +142,7 @@ Public Class cls_Chart
                 '------------------------------------------------------------------
                 '   データソースの設定
                 '------------------------------------------------------------------
-                frm_Main.Chart1.Series(frm_Main.colName).XValueMember = frm_Main.dTable.Columns.Item(0).ColumnName.ToString
+                frm_Main.Chart1.Series(frm_Main.colName).XValueMember = frm_Main.dTable.Columns.Item(0).ColumnName
                 frm_Main.Chart1.Series(frm_Main.colName).YValueMembers = frm_Main.colName
 
                 ' Type indices of 10 and above give every series the same StackedGroupName, so
