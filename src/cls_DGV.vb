@@ -465,7 +465,7 @@ Public Class cls_DGV
     Private Sub prc_Check_Blank_RowColumn()
         If RowCnt = 0 OrElse ColCnt = 0 Then
             frm_Main.is_Error_Exist = True
-            If CType(frm_Main.is_Paste_Button_Clicked, Boolean) Then
+            If frm_Main.is_Paste_Button_Clicked Then
                 '配列にデータが入らない場合とセルがすべてブランクの場合は「データがコピーされていません」
                 cls_MsgBox.disp_Err_Msg("データがコピーされていないか、チャートにできるデータではありません。" & vbCr & vbCr &
                             "あらかじめ Excel でチャートデータの範囲を選択し、コピーしてください。 ")

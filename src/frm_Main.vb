@@ -46,7 +46,7 @@ Public Class frm_Main
     Public is_DrillDown_YesNo As Boolean = False
 
     Public is_Ignore_Event_Main As Boolean
-    Public is_Paste_Button_Clicked As Object
+    Public is_Paste_Button_Clicked As Boolean
 
 
     ' バージョンアップ（LiveUpdate）
