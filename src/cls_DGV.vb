@@ -508,7 +508,7 @@ Public Class cls_DGV
                 ' Columns are typed String, so cells keep the pasted text exactly; numeric parsing
                 ' happens later on the grid values. The names are placeholders from
                 ' fnc_ColumnNameR, numbered from 1, until prc_Set_ColumnName replaces them.
-                frm_Main.dTable.Columns.Add(cls_Functions.fnc_ColumnNameR(cnt1 + 1).ToString, System.Type.GetType("System.String"))
+                frm_Main.dTable.Columns.Add(cls_Functions.fnc_ColumnNameR(cnt1 + 1), System.Type.GetType("System.String"))
             Next cnt1
 
         Catch ex As Exception
@@ -608,8 +608,8 @@ Public Class cls_DGV
                 If IsDBNull(frm_Main.dTable.Rows(0).Item(cnt)) OrElse Len(frm_Main.dTable.Rows(0).Item(cnt)) = 0 Then
                     ' Blank header cells keep their placeholder name, so aryColName and the
                     ' table's column names match position for position.
-                    frm_Main.dTable.Columns(cnt).ColumnName = cls_Functions.fnc_ColumnNameR(cnt + 1).ToString
-                    frm_Main.aryColName(cnt) = cls_Functions.fnc_ColumnNameR(cnt + 1).ToString
+                    frm_Main.dTable.Columns(cnt).ColumnName = cls_Functions.fnc_ColumnNameR(cnt + 1)
+                    frm_Main.aryColName(cnt) = cls_Functions.fnc_ColumnNameR(cnt + 1)
                 Else
                     Const cr As String = vbCr
                     Const lf As String = vbLf

@@ -46,7 +46,7 @@ Public Class cls_Main_Supplement
             Excel_Version + ", " +
             frm_Main.Text + ", " +
             "ver=" + cls_License.str_App_Version + ", " +
-            ExDate.ToString + ", " +
+            ExDate + ", " +
             ExPlace + ", " +
             ExMsg + ", " +
             "[File]=" + ExFileName

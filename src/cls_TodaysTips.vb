@@ -52,7 +52,7 @@ Public Class cls_TodaysTips : Inherits frm_Main
     ' The seed is (minute + second) × 100, in the range 0 to 11800. Times with the same sum give
     ' the same tip; for example, minute 10 with second 5 and minute 5 with second 10 both seed
     ' 1500.
-    Dim wkRnd As Integer = CInt(wkTime.Minute * 100 + wkTime.Second * 100)
+    Dim wkRnd As Integer = wkTime.Minute * 100 + wkTime.Second * 100
     Dim r As Integer
     Dim rndTip As New Random(wkRnd)
     ' The upper bound is exclusive, so r runs from 0 to Count − 1 and any entry can be picked.
