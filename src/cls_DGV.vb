@@ -538,8 +538,7 @@ Public Class cls_DGV
                     ' Every line must have at least ColCnt tab-separated fields. A shorter line
                     ' throws here and the catch sets is_Error_Exist, leaving the rows added so far
                     ' in dTable.
-                    Dim sData As String = aryColumns(cntCol)
-                    workRow.Item(cntCol) = sData
+                    workRow.Item(cntCol) = aryColumns(cntCol)
                 Next
                 frm_Main.dTable.Rows.Add(workRow)
             Next
@@ -611,14 +610,11 @@ Public Class cls_DGV
                     frm_Main.dTable.Columns(cnt).ColumnName = cls_Functions.fnc_ColumnNameR(cnt + 1)
                     frm_Main.aryColName(cnt) = cls_Functions.fnc_ColumnNameR(cnt + 1)
                 Else
-                    Const cr As String = vbCr
-                    Const lf As String = vbLf
-
                     cellData = frm_Main.dTable.Rows(0).Item(cnt)
                     ' Header cells copied with line breaks inside are joined onto one line before
                     ' becoming names.
-                    cellData = Replace(cellData, cr, "")
-                    cellData = Replace(cellData, lf, "")
+                    cellData = Replace(cellData, vbCr, "")
+                    cellData = Replace(cellData, vbLf, "")
 
                     '列名が数値の場合、列名の先頭に # を入れる
                     Dim testLong As Long

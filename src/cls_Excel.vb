@@ -109,7 +109,6 @@ Public Class cls_Excel
         Dim posSelected As Integer
         Dim charPos1 As Integer
         Dim charPos2 As Integer
-        Dim posBlock As Integer
 
         Dim txt_Substr As String
 
@@ -135,8 +134,7 @@ Public Class cls_Excel
             charPos1 = xlFileNameSelected.IndexOf("\", 0)
             charPos2 = xlFileNameSelected.IndexOf("\", charPos1 + 1)
 
-            posBlock = charPos2
-            txt_Substr = xlFileNameSelected.Substring(0, posBlock)
+            txt_Substr = xlFileNameSelected.Substring(0, charPos2)
 
             frm_Main.txt_InputFileName.Text = txt_Substr & "\ ..... \" & Path.GetFileName(xlFileNameSelected)
         Else
