@@ -106,7 +106,7 @@ Public Class cls_Excel
         ' of the text, thus, if the name is longer than a set-length,
         ' the replacement is done by a path of file after op-cit "\ ..... \"
 
-        Dim posSelected As Integer
+        Dim lenSelected As Integer
         Dim charPos1 As Integer
         Dim charPos2 As Integer
 
@@ -115,8 +115,7 @@ Public Class cls_Excel
         Dim newScreenWidth As Double
         Dim limitLength As Integer
 
-        ' This is the path length in characters, not a position.
-        posSelected = Len(xlFileNameSelected)
+        lenSelected = Len(xlFileNameSelected)
 
         newScreenWidth = frm_Main.Width
         ' The width is the main form's pixel width. Wider forms allow longer paths before
@@ -129,7 +128,7 @@ Public Class cls_Excel
             limitLength = 100
         End If
 
-        If posSelected > limitLength Then
+        If lenSelected > limitLength Then
 
             charPos1 = xlFileNameSelected.IndexOf("\", 0)
             charPos2 = xlFileNameSelected.IndexOf("\", charPos1 + 1)
