@@ -508,7 +508,7 @@ Public Class cls_DGV
                 ' Columns are typed String, so cells keep the pasted text exactly; numeric parsing
                 ' happens later on the grid values. The names are placeholders from
                 ' fnc_ColumnNameR, numbered from 1, until prc_Set_ColumnName replaces them.
-                frm_Main.dTable.Columns.Add(cls_Functions.fnc_ColumnNameR(cnt1 + 1).ToString, System.Type.GetType("System.String"))
+                frm_Main.dTable.Columns.Add(cls_Functions.fnc_ColumnNameR(cnt1 + 1), System.Type.GetType("System.String"))
             Next cnt1
 
         Catch ex As Exception
@@ -538,8 +538,7 @@ Public Class cls_DGV
                     ' Every line must have at least ColCnt tab-separated fields. A shorter line
                     ' throws here and the catch sets is_Error_Exist, leaving the rows added so far
                     ' in dTable.
-                    Dim sData As String = aryColumns(cntCol)
-                    workRow.Item(cntCol) = sData
+                    workRow.Item(cntCol) = aryColumns(cntCol)
                 Next
                 frm_Main.dTable.Rows.Add(workRow)
             Next
@@ -608,17 +607,14 @@ Public Class cls_DGV
                 If IsDBNull(frm_Main.dTable.Rows(0).Item(cnt)) OrElse Len(frm_Main.dTable.Rows(0).Item(cnt)) = 0 Then
                     ' Blank header cells keep their placeholder name, so aryColName and the
                     ' table's column names match position for position.
-                    frm_Main.dTable.Columns(cnt).ColumnName = cls_Functions.fnc_ColumnNameR(cnt + 1).ToString
-                    frm_Main.aryColName(cnt) = cls_Functions.fnc_ColumnNameR(cnt + 1).ToString
+                    frm_Main.dTable.Columns(cnt).ColumnName = cls_Functions.fnc_ColumnNameR(cnt + 1)
+                    frm_Main.aryColName(cnt) = cls_Functions.fnc_ColumnNameR(cnt + 1)
                 Else
-                    Const cr As String = vbCr
-                    Const lf As String = vbLf
-
                     cellData = frm_Main.dTable.Rows(0).Item(cnt)
                     ' Header cells copied with line breaks inside are joined onto one line before
                     ' becoming names.
-                    cellData = Replace(cellData, cr, "")
-                    cellData = Replace(cellData, lf, "")
+                    cellData = Replace(cellData, vbCr, "")
+                    cellData = Replace(cellData, vbLf, "")
 
                     '列名が数値の場合、列名の先頭に # を入れる
                     Dim testLong As Long
