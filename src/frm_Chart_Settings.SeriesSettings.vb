@@ -537,7 +537,7 @@ Partial Public Class frm_Chart_Settings
         cls_Variables.sv_Each_MarkerSizeIdx = cmb_Each_MarkerSize.SelectedIndex
     End Sub
 
-    Private Sub btn_Each_MarkerColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_MarkerBorderColor.Click
+    Private Sub btn_Each_MarkerBorderColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_MarkerBorderColor.Click
         If frm_Main.is_License_Professional = False Then
             cls_MsgBox.disp_Info_Msg("この機能は「プロフェッショナル版」専用です。" & vbCr & _
                                      "「スタンダード版」ではご利用頂けません。")
@@ -550,7 +550,7 @@ Partial Public Class frm_Chart_Settings
         End If
     End Sub
 
-    Private Sub btn_Each_MarkerColor_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_MarkerColor.Click
+    Private Sub btn_Each_MarkerColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Each_MarkerColor.Click
         If frm_Main.is_License_Professional = False Then
             cls_MsgBox.disp_Info_Msg("この機能は「プロフェッショナル版」専用です。" & vbCr & _
                                      "「スタンダード版」ではご利用頂けません。")
