@@ -47,9 +47,9 @@ Public Class frm_Chart_Data
 
         ' This runs on Shown, so the auto-sized column widths are measured.
         Dim dTable_Width As Integer = 0
-        Dim Form_Width As Integer = 22
+        Dim Margin_Width As Integer = 22
         Dim dTable_Height As Integer = 0
-        Dim Form_Height As Integer = 100
+        Dim Margin_Height As Integer = 100
 
         'データテーブルの幅を取得
         For col As Integer = 0 To dgv_Chart_Data.ColumnCount - 1
@@ -65,7 +65,7 @@ Public Class frm_Chart_Data
         If dTable_Width < 360 Then
             ' Widths under 360 get a 22 margin, e.g. 300 becomes 322; over 360 is capped at 360;
             ' exactly 360 stays unchanged, without margin.
-            dTable_Width += Form_Width      '値が360未満・・マージン分追加
+            dTable_Width += Margin_Width      '値が360未満・・マージン分追加
         ElseIf dTable_Width > 360 Then
             dTable_Width = 360
         End If
@@ -75,7 +75,7 @@ Public Class frm_Chart_Data
         If dTable_Height < frm_Main.Height / 2 Then
             ' Rows under half the main window's height get 100 added, e.g. with a 600 high main
             ' window, 150 becomes 250 and 400 is capped at 300.
-            dTable_Height += Form_Height
+            dTable_Height += Margin_Height
         ElseIf dTable_Height > frm_Main.Height / 2 Then
             dTable_Height = CInt(frm_Main.Height / 2)
         End If
