@@ -71,8 +71,7 @@ Partial Public Class frm_Chart_Settings
         End If
 
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim Col As Color = ColorDialog1.Color
-            frm_Main.Chart1.Annotations(cmb_Annotation.SelectedIndex).BackColor = Col
+            frm_Main.Chart1.Annotations(cmb_Annotation.SelectedIndex).BackColor = ColorDialog1.Color
         End If
     End Sub
 

@@ -161,11 +161,8 @@ Partial Public Class frm_Chart_Settings
     End Sub
 
     Private Sub btn_ChartTitle_BackColor_Click(sender As Object, e As EventArgs) Handles btn_ChartTitle_BackColor.Click
-        Dim selectedColor As Color
-
         If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            selectedColor = ColorDialog1.Color
-            frm_Main.Chart1.Titles(0).BackColor = selectedColor
+            frm_Main.Chart1.Titles(0).BackColor = ColorDialog1.Color
         End If
 
     End Sub

@@ -400,7 +400,6 @@ Partial Public Class frm_Chart_Settings
         If do_Ignore_Event = True Then Exit Sub
 
         Dim i As Integer
-        Dim li_rows As Integer
 
         '選択リストを全クリア
         For i = 0 To cmb_MovingAverage_Period.Items.Count - 1
@@ -420,8 +419,7 @@ Partial Public Class frm_Chart_Settings
         Else                                    '「縦」方向ならば、行の数の分だけ選択可能とする
             cls_Variables.sv_rbt_MovingAverage_Yoko = False
 
-            li_rows = frm_Main.dgv_Chart.RowCount
-            For i = 1 To li_rows
+            For i = 1 To frm_Main.dgv_Chart.RowCount
                 cmb_MovingAverage_Period.Items.Add(i.ToString)
             Next
         End If
