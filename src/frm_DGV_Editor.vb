@@ -229,7 +229,7 @@ Public Class frm_DGV_Editor
         dTable_Copy.Rows.InsertAt(dRow, 0)
 
         For myCol = 0 To dTable_Copy.Columns.Count - 1
-            dTable_Copy.Rows(0).Item(myCol) = CType(dTable_Copy.Columns.Item(myCol).ColumnName, String)
+            dTable_Copy.Rows(0).Item(myCol) = dTable_Copy.Columns.Item(myCol).ColumnName
         Next
         prc_Display_RowNumber()                         ' 行数を表示
     End Sub
