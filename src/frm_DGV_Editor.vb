@@ -461,7 +461,7 @@ Public Class frm_DGV_Editor
         btn_Change_Data_to_Header.BackColor = Color.Yellow
     End Sub
 
-    Private Sub btn_Change_Data_to_Headerbtn_Change_ColumnHeader_MouseLeave(sender As Object, e As EventArgs) Handles btn_Change_Data_to_Header.MouseLeave
+    Private Sub btn_Change_Data_to_Header_MouseLeave(sender As Object, e As EventArgs) Handles btn_Change_Data_to_Header.MouseLeave
         btn_Change_Data_to_Header.BackColor = Color.PaleGoldenrod
     End Sub
 
