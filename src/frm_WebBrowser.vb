@@ -25,9 +25,9 @@ Public Class frm_WebBrowser
 
     Private Sub TrackBar_Browser_ValueChanged(sender As Object, e As EventArgs) Handles TrackBar_Browser.ValueChanged
         Dim objWebBrowserMain As Object
-        Dim objWebBrowser2 As Object
+        Dim objZoom As Object
         objWebBrowserMain = WebBrowser1.ActiveXInstance
-        objWebBrowser2 = TrackBar_Browser.Value
+        objZoom = TrackBar_Browser.Value
         ' ActiveXInstance is Nothing until the native browser exists, so slider moves before then
         ' change nothing.
         If objWebBrowserMain IsNot Nothing Then
@@ -41,7 +41,7 @@ Public Class frm_WebBrowser
 
             typeObject = assemblyInstance.GetType("System.Windows.Forms.UnsafeNativeMethods+IWebBrowser2")
             ' The slider value, from 50 to 150, is passed as the third argument of ExecWB.
-            Dim args() As Object = New Object() {63, 0, objWebBrowser2, IntPtr.Zero}
+            Dim args() As Object = New Object() {63, 0, objZoom, IntPtr.Zero}
             typeObject.GetMethod("ExecWB").Invoke(objWebBrowserMain, Reflection.BindingFlags.InvokeMethod, Nothing, args, Nothing)
             Exit Sub
         End If
