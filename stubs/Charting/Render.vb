@@ -461,7 +461,7 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             g.SetClip(RectangleF.Inflate(plot, 1, 1))
             Dim slots As List(Of String) = ser.Where(Function(s) IsColumnLike(s.ChartType)).
                 Select(Function(s) If(IsStacked(s.ChartType), StackKey(s), "N|" & s.Name)).Distinct().ToList()
-            Dim unit As Single = CSng(Math.Abs(xPix(xmin + spacing) - xPix(xmin)))
+            Dim unit As Single = Math.Abs(xPix(xmin + spacing) - xPix(xmin))
             Dim slotW As Single = unit * 0.8F / Math.Max(1, slots.Count)
             Dim labels As New List(Of Tuple(Of Series, DataPoint, PointF))
             For Each s As Series In ser
