@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Create the chart (job 6): series from the table, settings and data windows beside the main window.
+' Create the chart: series from the table, settings and data windows beside the main window.
 <Collection("App")>
 Public Class ChartTests
 
@@ -132,7 +132,7 @@ Public Class ChartTests
         End Try
     End Sub
 
-    ' Issue 4: the settings window, opened as チャート作成 opens it, has every declared control and four tabs.
+    ' The settings window, opened as チャート作成 opens it, has every declared control and four tabs.
     <Fact>
     Public Sub Settings_window_tabs_have_their_controls_and_restore_runs()
         Assert.Empty(CreateChart(Table))

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports ClosedXML.Excel
 
-' Transpose, sum, the DGV editor and export to Excel (jobs 4 and 5), through the main window's handlers.
+' Transpose, sum, the DGV editor and export to Excel, through the main window's handlers.
 <Collection("App")>
 Public Class EditTests
 

@@ -1,4 +1,4 @@
-' Version information and licence registration (job 9), through the menu and toolbar handlers.
+' Version information and licence registration, through the menu and toolbar handlers.
 <Collection("App")>
 Public Class LicenceTests
 

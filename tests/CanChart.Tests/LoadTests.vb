@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports ClosedXML.Excel
 
-' Reading a table (jobs 2 and 3): paste, open an Excel file through the file dialog, switch sheets.
+' Reading a table: paste, open an Excel file through the file dialog, switch sheets.
 <Collection("App")>
 Public Class LoadTests
 

@@ -1,7 +1,7 @@
 Imports System.Drawing.Imaging
 Imports System.Reflection
 
-' Chart output (job 8) on a pasted table of 3 series × 8 rows: value on click, copy, save, print,
+' Chart output on a pasted table of 3 series × 8 rows: value on click, copy, save, print,
 ' through frm_Main's handlers.
 <Collection("App")>
 Public Class OutputTests

@@ -1,7 +1,7 @@
 Imports CanChart
 Imports System.Windows.Forms.DataVisualization.Charting
 
-' Chart settings (job 7, part A), through the settings window's own handlers on a chart made by
+' Chart settings, first part, through the settings window's own handlers on a chart made by
 ' チャート作成 from 3 series × 8 rows.
 <Collection("App")>
 Public Class SettingsBasicTests

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Windows.Forms.DataVisualization.Charting
 
-' Chart settings (job 7), second part: each series, the Y axis, zoom, keeping the settings, and the
+' Chart settings, second part: each series, the Y axis, zoom, keeping the settings, and the
 ' professional-only point drag and moving average; on a chart of 3 series × 8 rows made by チャート作成.
 <Collection("App")>
 Public Class SettingsSeriesAxisTests

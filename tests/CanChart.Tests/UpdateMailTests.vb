@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
 
-' Live update (at start, menu, toolbar) and the fault-report mail (Ctrl+Backspace) (job 10), against servers on
+' Live update (at start, menu, toolbar) and the fault-report mail (Ctrl+Backspace), against servers on
 ' 127.0.0.1: the shared update server (:8000, the program's own version), or one a test starts for itself.
 <Collection("App")>
 Public Class UpdateMailTests
