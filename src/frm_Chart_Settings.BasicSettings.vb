@@ -530,7 +530,7 @@ Partial Public Class frm_Chart_Settings
     End Sub
     '###イベント終了###
 
-    Private Sub chk_ALL_DataLabel_Display_0_CheckedChanged(sender As Object, e As EventArgs) Handles chk_DataLabel_Display.CheckedChanged
+    Private Sub chk_DataLabel_Display_CheckedChanged(sender As Object, e As EventArgs) Handles chk_DataLabel_Display.CheckedChanged
         '機能:チェック状態によりデータラベルの表示非表示を設定する
 
         'イベント発火が抑止されている場合

@@ -117,7 +117,7 @@ Partial Public Class frm_Chart_Settings
     ''' Only the Top button is handled. Choosing Bottom unchecks Top and raises this same event, so
     ''' both choices arrive here. The other single-button radio handlers below work the same way.
     ''' </summary>
-    Private Sub rbt_TitlePositionTop_CheckedChanged(sender As Object, e As EventArgs) Handles rbt_ChartTitlePositionTop.CheckedChanged
+    Private Sub rbt_ChartTitlePositionTop_CheckedChanged(sender As Object, e As EventArgs) Handles rbt_ChartTitlePositionTop.CheckedChanged
         If (do_Ignore_Event = True) Then
             Exit Sub
         End If
@@ -147,7 +147,7 @@ Partial Public Class frm_Chart_Settings
         cls_Variables.sv_ChartTitleTxt = txt_ChartTitle.Text
     End Sub
 
-    Private Sub btn_Font_Click(sender As Object, e As EventArgs) Handles btn_ChartTitle_Font.Click
+    Private Sub btn_ChartTitle_Font_Click(sender As Object, e As EventArgs) Handles btn_ChartTitle_Font.Click
         'フォントダイアログボックスに色の選択を表示する
         FontDialog1.ShowColor = True
 

@@ -7,7 +7,7 @@ Public Class frm_LiveUpdate
     Private client As New WebClient
     Private regkey As RegistryKey
 
-    Private Sub frm_Update_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frm_LiveUpdate_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         If frm_Main.is_LiveUpdate_Auto = True Then Exit Sub ' 自動アップデートの場合は画面を表示しない
         cls_Main_Supplement.prc_Check_Connection() ' Internet 接続確認 → please note: this check is not complete, engough in Japan
@@ -87,11 +87,11 @@ Public Class frm_LiveUpdate
         btn_Run_Update.BackColor = Color.YellowGreen
     End Sub
 
-    Private Sub btn_Cancel_MouseEnter(sender As Object, e As EventArgs) Handles btn_Quit.MouseEnter
+    Private Sub btn_Quit_MouseEnter(sender As Object, e As EventArgs) Handles btn_Quit.MouseEnter
         btn_Quit.BackColor = Color.Yellow
     End Sub
 
-    Private Sub btn_Cancel_MouseLeave(sender As Object, e As EventArgs) Handles btn_Quit.MouseLeave
+    Private Sub btn_Quit_MouseLeave(sender As Object, e As EventArgs) Handles btn_Quit.MouseLeave
         btn_Quit.BackColor = Color.Gainsboro
     End Sub
 

@@ -2,7 +2,7 @@ Option Explicit On
 
 Public Class frm_Version_Info
 
-    Private Sub frm_VersionInfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm_Version_Info_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' バージョンの関連付け
         Dim str_PC_Version As String

@@ -2,7 +2,7 @@
 <Collection("App")>
 Public Class LicenceTests
 
-    ' Clicks an item that shows a dialog modally; once the dialog is up, runs inDialog in it, then closes it.
+    ' Writes the licence status into the program's registry key, as a registration would leave it.
     Private Shared Sub SetLicenceStatus(status As String)
         Using key = Registry.CurrentUser.OpenSubKey(App.RegKey, True)
             key.SetValue("LicenseStatus", status)
